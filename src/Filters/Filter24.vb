@@ -1,0 +1,405 @@
+Imports System.IO
+
+#Region " Filter#24 "
+
+Namespace Filters
+Public Class Filter24
+
+    Sub New()
+
+        FilterFile = GetFilterFile.GetFilterFileName(FilterFile)
+
+        ' Chain Answers is checked second, so it wins when both boxes are checked.
+        If frmSYDEDEX.chkBoxSL.CheckState = CheckState.Checked Then
+            FilterFile = "Smart_List_Test.txt"
+            FilterNumber = 1
+        End If
+
+        If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
+            FilterFile = "lotto_filter30.txt"
+            FilterNumber = 1
+        End If
+
+        Dim X01 As Integer = 0
+        Dim X03 As Integer = 0
+        Dim X02 As Integer = 0
+
+        TestModeiCount = 1
+        TestModeiCount_T = 1
+        Start_Total = 0
+
+        SALoad = True
+
+        My.Application.DoEvents()
+
+        If FilterNumber = 1 Then
+            frmSYDEDEX.Label5.Text = "Loading Database..."
+            My.Application.DoEvents()
+            'Filter Count
+            DbCount(FilterFile)
+            FileLength = CInt(CountTotal)
+            frmSYDEDEX.lblDT.Text = CStr(FileLength)
+        End If
+
+        My.Application.DoEvents()
+        frmSYDEDEX.Label5.Text = "Loading Previous values..."
+        My.Application.DoEvents()
+        DbCountPrevious(FilterFilePrevious)
+
+        ' Later stages read the output of the stage before them. Their size comes from the
+        ' survivor count in lblDT, not from a fresh count.
+        If FilterNumber > 1 Then
+            Dim I As Integer = CInt(CStr(FilterNumber)) - 1
+            FilterFile = String.Format("lotto_filter{0}.txt", I)
+            FileLength = CInt(frmSYDEDEX.lblDT.Text)
+        End If
+
+        If FilterNumber < 1 Then
+            FilterNumber = 1
+        End If
+
+        My.Application.DoEvents()
+
+        Next_File = False
+
+        FilterFileSave = String.Format("lotto_filter{0}.txt", FilterNumber)
+
+        FileDel = String.Format("{0}/Database/Filters/{1}", My.Application.Info.DirectoryPath, FilterFileSave)
+
+        ' Results are appended when saved, so the old output for this stage is deleted first. This
+        ' is skipped in Smart List and test mode.
+        If frmSYDEDEX.chkBoxSL.CheckState <> CheckState.Checked AndAlso Not Test_Mode Then If System.IO.File.Exists(FileDel) = True Then System.IO.File.Delete(FileDel)
+
+        If Test_Mode Then
+
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter24.txt"
+            If System.IO.File.Exists(FileDel) = True Then System.IO.File.Delete(FileDel)
+
+        End If
+
+        If Test_Mode Then
+
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter24.txt"
+            If System.IO.File.Exists(FileDel) = True Then System.IO.File.Delete(FileDel)
+
+        End If
+
+        If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
+
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Answers/Filter24.txt"
+            If System.IO.File.Exists(FileDel) = True Then System.IO.File.Delete(FileDel)
+
+        End If
+
+        frmSYDEDEX.lblFilterName.Text = "(Fibonacci Filter)"
+        frmSYDEDEX.Label5.Text = "Running Filter..."
+        frmSYDEDEX.Label7.Text = "Calculating Combinations:"
+        My.Application.DoEvents()
+
+        ' The upper bound is FileLength and ComboT starts at 1. The input must therefore have no
+        ' more than FileLength lines.
+        Dim LoadFilterFromMemory(FileLength) As String
+        Dim Results(FileLength) As String
+        Dim ComboT As Integer
+
+        My.Application.DoEvents()
+
+        ComboT = 0
+
+        ' The test file replaces the input only after FileLength has been set.
+        If Test_Mode Then FilterFile = "Smart_List--(Test).txt"
+
+        Using inStream As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+            Do While inStream.Peek >= 0
+                If Test_Mode Then
+                    TestModeiCount += 1
+                    TestModeiCount_T += 1
+                    Dim A As New Last15
+                    A.Last15WithSingles()
+                    Dim SecondPass As New Last15SecondPass
+                    SecondPass.Last15WithSingles_Second_Pass()
+                End If
+                ComboT += 1
+                LoadFilterFromMemory(ComboT) = inStream.ReadLine
+                Dim B(7) As String
+                ' Each line holds six two-digit numbers one character apart, at columns 1, 4, 7,
+                ' 10, 13 and 16; B(1) to B(6) take them in order.
+                B(6) = Mid(LoadFilterFromMemory(ComboT), 16, 2)
+                B(5) = Mid(LoadFilterFromMemory(ComboT), 13, 2)
+                B(4) = Mid(LoadFilterFromMemory(ComboT), 10, 2)
+                B(3) = Mid(LoadFilterFromMemory(ComboT), 7, 2)
+                B(2) = Mid(LoadFilterFromMemory(ComboT), 4, 2)
+                B(1) = Mid(LoadFilterFromMemory(ComboT), 1, 2)
+                Dim C(7) As String
+                C(1) = Mid(B(1), 1, 1)
+                C(2) = Mid(B(2), 1, 1)
+                C(3) = Mid(B(3), 1, 1)
+                C(4) = Mid(B(4), 1, 1)
+                C(5) = Mid(B(5), 1, 1)
+                C(6) = Mid(B(6), 1, 1)
+                Dim D(7) As String
+                D(1) = Mid(B(1), 2, 1)
+                D(2) = Mid(B(2), 2, 1)
+                D(3) = Mid(B(3), 2, 1)
+                D(4) = Mid(B(4), 2, 1)
+                D(5) = Mid(B(5), 2, 1)
+                D(6) = Mid(B(6), 2, 1)
+                My.Application.DoEvents()
+
+                ' Only B(1) to B(5) are scored; B(6) is read for saving and display. Any single
+                ' hit sets the flag, so rule one is met if at least one of the five numbers is in
+                ' the list.
+                x = 1
+                Do While x <= 5
+                    ' Val turns "08" into 8, so two-digit text with a leading zero matches the
+                    ' Case values.
+                    Select Case Val(B(x))
+                        Case 01, 02, 03, 05, 08, 09, 13, 14, 21, 22, 23, 33, 34, 35, 36, 41, 42, 43, 44, 47, 51, 55, 56, 57, 59, 62, 64, 67, 68, 69
+                            X01 = 1
+                    End Select
+                    x += 1
+                Loop
+
+                ' D holds the units digit of each number. For "15", D is "5", which meets this
+                ' rule.
+                x = 1
+                Do While x <= 5
+                    Select Case Val(D(x))
+                        Case 1, 2, 3, 5, 7, 8
+                            X02 = 1
+                    End Select
+                    x += 1
+                Loop
+
+                ' C holds the tens digit. For "15", C is "1", which also meets this rule.
+                x = 1
+                Do While x <= 5
+                    Select Case Val(C(x))
+                        Case 01, 02, 03, 05, 08
+                            X03 = 1
+                    End Select
+                    x += 1
+                Loop
+
+                ' Save1 follows rule order: 1 is the whole number, 2 is the tens digit and 3 is
+                ' the units digit. X03 and X02 are crossed over to keep that order.
+                Save1(1) = If(X01 = 1, True, False)
+                Save1(2) = If(X03 = 1, True, False)
+                Save1(3) = If(X02 = 1, True, False)
+
+                ' The score runs from 0 to 3. For example, "15 20 31 40 46" scores 2: no number is
+                ' in the list, but 1 is a Fibonacci tens digit and 5 is a Fibonacci units digit.
+                x = 1
+                Do While x <= 3
+                    If Save1(x) = True Then Skip_Total += 1
+                    x += 1
+                Loop
+
+                If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
+
+                    Dim FileX As String = My.Application.Info.DirectoryPath & "/Database/Answers/Filter24.txt"
+
+                    Dim W As StreamWriter
+                    ' The file is opened in append mode and closed for each combination, so it
+                    ' gets one score line per combination. The old file is removed in the setup
+                    ' above.
+                    W = New StreamWriter(FileX, True)
+                    W.Write(CStr(Skip_Total) & " " & vbCrLf)
+                    W.Close()
+
+                End If
+
+                FilterN(24) = x
+
+                If Test_Mode Then
+
+                    x = 1
+                    Do Until x = 4
+
+                        ' Writes one line for each rule the combination failed, with the rule's
+                        ' index.
+                        If Not Save1(x) Then
+
+                            Dim FileX As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter24.txt"
+
+                            Dim W As StreamWriter
+                            W = New StreamWriter(FileX, True)
+
+                            W.Write(CStr(Skip_Total) & " " & CStr(x) & vbCrLf)
+
+                            W.Close()
+
+                        End If
+
+                        x += 1
+
+                    Loop
+
+                    Dim FileX_T As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter24.txt"
+
+                    Dim W_T As StreamWriter
+                    W_T = New StreamWriter(FileX_T, True)
+
+                    W_T.Write(CStr(Skip_Total) & "   " & B(1) & " " & B(2) & " " & B(3) & " " & B(4) & " " & B(5) & vbCrLf)
+
+                    W_T.Close()
+
+                    My.Application.DoEvents()
+
+                End If
+
+                If Not AutoSetA Then
+
+                    If frmSYDEDEX.chkBoxSL.CheckState = CheckState.Checked Then
+
+                        MsgBox(Skip_Total)
+                    Else
+                        SATM(24) = CStr(Skip_Total)
+                        ASAF = True
+
+                    End If
+
+                Else
+                    'Storage of Theoretical --SATM() = Auto Answers Theoretically
+                    SATM(24) = CStr(Skip_Total)
+                    ASAF = True
+
+                End If
+
+                ' Both bounds are inclusive. CInt throws if either box holds text that is not a
+                ' number.
+                If Skip_Total >= CInt(SetAnswers.sAF24.Text) AndAlso Skip_Total <= CInt(SetAnswers.sAF24b.Text) Then
+                    Next_File = True
+                    frmSYDEDEX.lblMatch.Text = "Match"
+                    ResultsSave = ResultsSave + 1
+                    Results(ResultsSave) = String.Format("{0} {1} {2} {3} {4} {5}", B(1), B(2), B(3), B(4), B(5), B(6))
+                    With frmSYDEDEX
+                        .Ft += 1
+                        .lblFT.Text = CStr(.Ft)
+                    End With
+
+                Else
+                    Fnm = Fnm + 1
+                    frmSYDEDEX.lblMatch.Text = "No Match"
+                    frmSYDEDEX.lblFNM.Text = CStr(Fnm)
+                    ' lblDT tracks how many combinations remain. The next stage reads it as its
+                    ' FileLength.
+                    frmSYDEDEX.lblDT.Text = CStr(Val(frmSYDEDEX.lblDT.Text) - 1)
+                End If
+
+                x = 1
+                Do Until x = 4
+                    Save1(3) = False
+                    x += 1
+                Loop
+
+                ' The flags are only ever set to 1 and Skip_Total only grows, so all of them must
+                ' be cleared before the next line. If not, one hit would carry over to every later
+                ' combination.
+                X01 = 0
+                X02 = 0
+                X03 = 0
+
+                Skip_Total = 0
+                Skip_Total_TM = 0
+
+                With frmSYDEDEX.PBarMain
+                    .Maximum = FileLength
+                    .Minimum = 0
+                    .Value = ComboT
+                End With
+                My.Application.DoEvents()
+                SavePlace = SavePlace + 1
+                ' The number labels are refreshed only every 60 combinations, which keeps the UI
+                ' cost down.
+                If SavePlace >= 60 Then
+
+                    My.Application.DoEvents()
+                    With frmSYDEDEX
+
+                        .lblB1.Text = B(1)
+                        .lblB2.Text = B(2)
+                        .lblB3.Text = B(3)
+                        .lblB4.Text = B(4)
+                        .lblB5.Text = B(5)
+                        .lblB6.Text = B(6)
+
+                    End With
+
+                    SavePlace = 0
+
+                    frmSYDEDEX.lblRemaining_Time.Text = "Remaining Time: " & SecsHhmmss(Remain_Time)
+
+                End If
+
+            Loop
+        End Using
+
+        If frmSYDEDEX.chkBoxSL.CheckState <> CheckState.Checked Then
+
+            If frmSYDEDEX.chkBoxTM.CheckState <> CheckState.Checked Then
+                frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
+                frmSYDEDEX.Label5.Text = "Saving Results..."
+
+                Dim FileX As String = String.Format("{0}{1}", mdlPublic.Path, FilterFileSave)
+                Dim W As StreamWriter
+
+                W = New StreamWriter(FileX, True)
+
+                Dim I As Integer = ResultsSave
+                x = 1
+
+                Do Until x > I
+                    W.WriteLine(Results(x))
+                    With frmSYDEDEX.PBarMain
+                        .Maximum = ResultsSave
+                        .Minimum = 0
+                        .Value = x
+                    End With
+
+                    ' Each entry is cleared once it has been written, to free memory.
+                    Results(x) = Nothing
+
+                    My.Application.DoEvents()
+
+                    With frmSYDEDEX.PBarMain
+                        .Maximum = ResultsSave
+                        .Minimum = 0
+                        .Value = x
+                    End With
+                    x += 1
+                Loop
+                W.Close()
+
+            End If
+
+        End If
+
+        ' The stage number moves ahead only if at least one combination matched.
+        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1
+
+        frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
+        frmSYDEDEX.Label5.Text = "Cleaning..."
+
+        Erase LoadFilterFromMemory
+        Erase Results
+        My.Application.DoEvents()
+
+        With frmSYDEDEX
+
+            .lblFilterName.Text = "Finished..."
+            .Label5.Text = "Finished..."
+            .lblMatch.Text = "..."
+            .picWait.Visible = False
+
+            ' Starts the next stage of the chain.
+            .CmdStartm_Click_1(Nothing, EventArgs.Empty)
+
+        End With
+
+    End Sub
+
+End Class
+End Namespace
+
+#End Region

@@ -1,0 +1,60 @@
+Module GetFilterFile
+
+    ''' <summary>
+    ''' The checks run in the order MD, SD, SL, TM, and each checked branch unchecks the other
+    ''' boxes, so the first checked box wins. Every branch also clears CmbResume, so a resume name
+    ''' is used only when no box is checked. With nothing selected, the argument is returned
+    ''' unchanged.
+    ''' </summary>
+    Public Function GetFilterFileName(filterFile As String) As String
+
+        If frmSYDEDEX.chkBoxMD.CheckState = CheckState.Checked Then
+            Test_Mode = False
+            filterFile = "Smart_List.txt"
+            ' Changing CheckState raises each box's CheckStateChanged event.
+            frmSYDEDEX.chkBoxTM.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked
+            frmSYDEDEX.CmbResume.Text = String.Empty
+        End If
+
+        If frmSYDEDEX.chkBoxSD.CheckState = CheckState.Checked Then
+            Test_Mode = False
+            filterFile = "Smart_List_Small.txt"
+            frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxTM.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked
+            frmSYDEDEX.CmbResume.Text = String.Empty
+        End If
+
+        If frmSYDEDEX.chkBoxSL.CheckState = CheckState.Checked Then
+            Test_Mode = False
+            filterFile = "Smart_List_Test.txt"
+            frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxTM.CheckState = CheckState.Unchecked
+            frmSYDEDEX.CmbResume.Text = String.Empty
+        End If
+
+        If frmSYDEDEX.chkBoxTM.CheckState = CheckState.Checked Then
+            Test_Mode = True
+            filterFile = "Smart_List--(Test).txt"
+            frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked
+            frmSYDEDEX.CmbResume.Text = String.Empty
+        End If
+
+        If frmSYDEDEX.CmbResume.Text <> String.Empty Then
+            Test_Mode = False
+            filterFile = frmSYDEDEX.CmbResume.Text & ".txt"
+            frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked
+            frmSYDEDEX.chkBoxTM.CheckState = CheckState.Unchecked
+        End If
+
+        Return filterFile
+    End Function
+
+End Module

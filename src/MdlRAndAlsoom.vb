@@ -1,0 +1,8 @@
+Module MdlRAndAlsoom
+    Public Function Rand(ByVal low As Integer, ByVal high As Integer) As Integer
+        ' Rnd() is below 1, so results span low to high inclusive.
+        Return CInt(Int((high - low + 1) * Rnd()) + low)
+    End Function
+
+
+End Module

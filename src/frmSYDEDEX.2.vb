@@ -1,0 +1,47 @@
+Partial Public Class frmSYDEDEX
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overloads Overrides Sub Dispose(disposing As Boolean)
+        Try
+            ' components stays Nothing when no designer components exist.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            ' Runs in Finally so base disposal still happens if disposing components throws.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+
+#End Region
+
+    Private ReadOnly _dt As Integer = CType(0, Integer)
+    ''' <summary>
+    ''' Integer 1 becomes the string "1" by implicit conversion, which compiles only with Option
+    ''' Strict Off; the other String fields set to 1 rely on this too.
+    ''' </summary>
+    Private ReadOnly _nextDrawingDate As String = 1
+
+    Private _cFmFt As Integer = CType(0, Integer)
+    Private _cFmSfn As Integer = CType(0, Integer)
+
+    Private _checkFilterCount As Integer = 1
+    Private _dd1 As String = 1
+    Private _dd2 As String = 1
+    Private _dd3P As String = 1
+    Private _ddp As Integer = CType(0, Integer)
+    Private _filterFile As String = 1
+    Private _grandTotal As String = 1
+    Private _matchKeepOld As Integer = CType(0, Integer)
+    Private _noMatchKeepOld As Integer = CType(0, Integer)
+
+End Class

@@ -1,0 +1,73 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Partial Public Class frmSYDEDEX
+    Inherits System.Windows.Forms.Form
+
+    Public Property Ft() As Integer
+        Get
+            Return _cFmFt
+        End Get
+        Set(ByVal Value As Integer)
+
+            _cFmFt = Value
+        End Set
+    End Property
+    Public Property Sfn() As Integer
+        Get
+            Return _cFmSfn
+        End Get
+        Set(ByVal Value As Integer)
+
+            _cFmSfn = Value
+        End Set
+    End Property
+
+    Sub BtnUpdatePB_Numbers_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpdatePB_Numbers.Click
+        ' Kept so that a running filter's status can be restored after the download.
+        Dim PrevStatus As String = Label5.Text
+        picWait.Visible = True
+        picUpdateWait.Visible = True
+        Label5.Text = "(Connecting)"
+        Label8.Text = String.Format("Please Wait... (Connecting)")
+        ' Lets the form repaint the new status before the download call, which runs on this
+        ' thread.
+        Application.DoEvents()
+        Label5.Text = "(Retrieving Numbers)"
+        Label8.Text = String.Format("Please Wait... (Retrieving Numbers)")
+        GetMegaMillionsNumbers()
+        Application.DoEvents()
+        Label5.Text = "Select Filters To Run... (Ready)"
+        picUpdateWait.Visible = False
+        tabPBFS.Enabled = True
+        ' Only the finished text or the initial title means no filter run is in progress.
+        ' Otherwise the run's wait image stays shown and the status saved before the download is
+        ' put back.
+        If lblFilterName.Text = "Finished..." OrElse lblFilterName.Text = "Mega Millions Filter System" Then
+            picWait.Visible = False
+        Else
+            picWait.Visible = True
+            Label5.Text = PrevStatus
+            Application.DoEvents()
+
+        End If
+
+    End Sub
+
+    Sub CmdStartm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        ' A run is already in progress, so its counters and labels are left untouched.
+        If Label5.Text = "Running Filter..." Then
+            Application.DoEvents()
+            Exit Sub
+        End If
+        Label7.Text = "Calculating Combinations"
+        Ft = 0
+        Fnm = CInt(CStr(0))
+        lblFT.Text = CStr(0)
+        lblFNM.Text = CStr(0)
+        picWait.Visible = True
+        Application.DoEvents()
+    End Sub
+
+End Class
