@@ -13,7 +13,7 @@ Module MdlCheckInternetConnection
 
             Using objClient = New WebClient()
 
-                Using objStream = objClient.OpenRead("http://www.google.com")
+                Using objStream = objClient.OpenRead(My.Settings.ConnectionCheckAddress)
 
                     Return True
 

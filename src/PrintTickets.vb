@@ -223,8 +223,9 @@ Public Class PrintTickets
             ' Those can be the same for both methods
             DlgPrint.Document = PreparePrintDocument()
 
-            ' We don't need to set the printername our own, this is acutally done by the PrintDialog
-            DlgPrint.ShowDialog()
+            ' We don't need to set the printername our own, this is acutally done by the PrintDialog.
+            ' OK prints the document on the printer chosen there.
+            If DlgPrint.ShowDialog() = DialogResult.OK Then DlgPrint.Document.Print()
         Else
             MsgBox("Select Database From List First.")
         End If
@@ -1039,6 +1040,99 @@ Public Class PrintTickets
         Return printDocument
 
     End Function
+
+    ''' <summary>
+    ''' Draws one page of play slips from FilterFile, whose lines read "NN NN NN NN NN MM": five
+    ''' lines to a ticket as PLAY A to E side by side, tickets down the page as far as they fit.
+    ''' _x is the 1-based line for ReadLine; page 1 starts every job at line 1 again. Units are
+    ''' hundredths of an inch from the margin corner.
+    ''' </summary>
+    Private Sub Print_PrintPage(sender As Object, e As PrintPageEventArgs)
+
+        Static lines As List(Of String)
+        Dim left As Integer = e.MarginBounds.Left
+        Dim px As Integer
+        Dim text As String
+
+        If _pgp = 1 Then
+
+            lines = IO.File.ReadAllLines(String.Format("{0}/Database/Filters/{1}", My.Application.Info.DirectoryPath, FilterFile)).ToList()
+            _x = 1
+
+            ' Grid cell _iL1 wide and _iL2 high; each play moves _iQp (its quick picks _iQp and
+            ' _iQppb) to the right. Row 0 holds the blocks, rows 1-7 the numbers 1-70 ten to a
+            ' row, rows 9-11 the Megaball, row 12 the quick picks, row 13 Megaplier and multidraw.
+            _iL1 = 12 : _iL2 = 10
+            _iQp = 124 : _iQppb = 124
+            _xpb = 0 : _ypb = 9 * _iL2 : _iPb = 12
+            _xqpm = 0 : _yqpm = 12 * _iL2 : _qpmw = 50 : _iQpm = 6
+            _xqpb = 60 : _yqpb = 12 * _iL2 : _qpw = 50 : _iQpb = 6
+            _xpp = 300 : _ypp = 13 * _iL2 : _iPp = 15 * _iL2
+            _iMd = 40
+
+        End If
+
+        _pgx = 5 * (e.MarginBounds.Height \ _iPp)
+        _pgm = CInt(RoundUp(FileLength / _pgx, 0))
+        _pgc = 0
+        _y = e.MarginBounds.Top
+
+        Do While _x <= FileLength AndAlso _pgc < _pgx
+
+            If _pgc Mod 5 = 0 Then
+
+                ' Once a ticket: start blocks 1 and 2 joined at the left, the end block at the
+                ' right, then the Megaplier and the one multidraw slot chosen.
+                _xb1 = left : _yb1 = _y
+                _xb2 = _xb1 + 24 : _yb2 = _y
+                _xbe = left + 5 * _iQp - 28 : _ybe = _y
+                For Each b In {New Point(_xb1, _yb1), New Point(_xb2, _yb2), New Point(_xbe, _ybe)}
+                    e.Graphics.FillPolygon(Brushes.Black, {New Point(b.X + 4, b.Y), New Point(b.X + 24, b.Y), New Point(b.X + 20, b.Y + 6), b + New Size(0, 6)})
+                Next
+
+                If _pbPrintNumbersPp = 1 Then e.Graphics.FillRectangle(Brushes.Black, left + _xpp, _y + _ypp, _iL1 - 4, _iL2 - 4)
+
+                For i = 1 To 6
+                    If _pbPrintNumbersMd(i) = 1 Then e.Graphics.FillRectangle(Brushes.Black, left + _xmd + i * _iMd, _y + _ypp + _ymd, _iL1 - 4, _iL2 - 4)
+                Next
+
+            End If
+
+            text = ReadLine(_x, lines)
+            For i = 0 To 70 : _pbPrintNumbers(i) = 0 : Next
+            For i = 0 To 26 : _pbPrintNumbersPb(i) = 0 : Next
+            For i = 0 To 4 : _pbPrintNumbers(CInt(Val(Mid(text, 3 * i + 1, 2)))) = 1 : Next
+            _pbPrintNumbersPb(CInt(Val(Mid(text, 16, 2)))) = 1
+
+            px = left + (_pgc Mod 5) * _iQp
+            For i = 1 To 70
+                If _pbPrintNumbers(i) = 1 Then e.Graphics.FillRectangle(Brushes.Black, px + ((i - 1) Mod 10) * _iL1, _y + ((i - 1) \ 10 + 1) * _iL2, _iL1 - 4, _iL2 - 4)
+            Next
+            For i = 1 To 26
+                If _pbPrintNumbersPb(i) = 1 Then e.Graphics.FillRectangle(Brushes.Black, px + _xpb + ((i - 1) Mod 10) * _iPb, _y + _ypb + ((i - 1) \ 10) * _iL2, _iL1 - 4, _iL2 - 4)
+            Next
+
+            If Choose(_pgc Mod 5 + 1, _pbPrintNumbersQpr1, _pbPrintNumbersQpr2, _pbPrintNumbersQpr3, _pbPrintNumbersQpr4, _pbPrintNumbersQpr5) = 1 Then
+                e.Graphics.FillRectangle(Brushes.Black, px + _xqpm, _y + _yqpm, _qpmw, _iQpm)
+            End If
+            If Choose(_pgc Mod 5 + 1, _pbPrintNumbersQppbr1, _pbPrintNumbersQppbr2, _pbPrintNumbersQppbr3, _pbPrintNumbersQppbr4, _pbPrintNumbersQppbr5) = 1 Then
+                e.Graphics.FillRectangle(Brushes.Black, left + (_pgc Mod 5) * _iQppb + _xqpb, _y + _yqpb, _qpw, _iQpb)
+            End If
+
+            _x += 1
+            _pgc += 1
+            If _pgc Mod 5 = 0 Then _y += _iPp
+
+        Loop
+
+        PgbPrintPB.Maximum = FileLength
+        PgbPrintPB.Value = _x - 1
+        LblPagesProgressBar.Text = String.Format("Page {0} of {1}", _pgp, _pgm)
+
+        e.HasMorePages = _x <= FileLength
+        _pgp = If(e.HasMorePages, _pgp + 1, 1)
+
+    End Sub
 
 #End Region
 

@@ -352,23 +352,23 @@ Public Class Stats
                 ' line, so only the values after the last line reach the grids. Example: 500 draws
                 ' with 25 appearances in WB1 gives 20.
                 Do Until x > 70
-                    NumberPrec1(x) = Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(FirstNumberTotal(x)))
+                    NumberPrec1(x) = If(Val(FirstNumberTotal(x)) = 0, 0, Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(FirstNumberTotal(x))))
                     If x = Val(WordArray(1)) Then
                         NumCountWordB(x) = NumberPrec1(x)
                     End If
-                    NumberPrec2(x) = Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(SecondNumberTotal(x)))
+                    NumberPrec2(x) = If(Val(SecondNumberTotal(x)) = 0, 0, Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(SecondNumberTotal(x))))
                     If x = Val(WordArray(2)) Then
                         NumCountWordC(x) = NumberPrec2(x)
                     End If
-                    NumberPrec3(x) = Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(ThirdNumberTotal(x)))
+                    NumberPrec3(x) = If(Val(ThirdNumberTotal(x)) = 0, 0, Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(ThirdNumberTotal(x))))
                     If x = Val(WordArray(3)) Then
                         NumCountWordD(x) = NumberPrec3(x)
                     End If
-                    NumberPrec4(x) = Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(ForthNumberTotal(x)))
+                    NumberPrec4(x) = If(Val(ForthNumberTotal(x)) = 0, 0, Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(ForthNumberTotal(x))))
                     If x = Val(WordArray(4)) Then
                         NumCountWordE(x) = NumberPrec4(x)
                     End If
-                    NumberPrec5(x) = Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(FifthNumberTotal(x)))
+                    NumberPrec5(x) = If(Val(FifthNumberTotal(x)) = 0, 0, Math.Abs(Val(FileLengthStats)) / Math.Abs(Val(FifthNumberTotal(x))))
                     If x = Val(WordArray(5)) Then
                         NumCountWordF(x) = NumberPrec5(x)
                     End If

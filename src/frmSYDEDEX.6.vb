@@ -191,7 +191,7 @@ Partial Public Class frmSYDEDEX
         End With
     End Sub
 
-    Private Sub Button10_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button10_Click(sender As System.Object, e As System.EventArgs) Handles Button10.Click
         gViewResults.Visible = False
     End Sub
 

@@ -30,7 +30,7 @@ Partial Public Class frmSYDEDEX
             File.Delete(FileDel)
         End If
 
-        FileDel = System.String.Format("{0}/Database/Smart_List--(Test).txt", My.Application.Info.DirectoryPath)
+        FileDel = System.String.Format("{0}/Database/Filters/Smart_List--(Test).txt", My.Application.Info.DirectoryPath)
         If File.Exists(FileDel) Then
             File.Delete(FileDel)
         End If
@@ -111,7 +111,7 @@ Partial Public Class frmSYDEDEX
         My.Application.DoEvents()
 
         '* web site to get MM info
-        Dim website As String = "http://www.lotteryusa.com/mega-millions/year"
+        Dim website As String = My.Settings.LotteryUsaAddress & "year"
 
         '* create a reader and read the entire file
         Dim Line() As String = New StreamReader(client.OpenRead(website)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
@@ -165,7 +165,7 @@ Partial Public Class frmSYDEDEX
         Next
 
 
-        Dim website2 As String = "https://portalseven.com/lottery/megamillions_winning_numbers.jsp?viewType=2&timeRange=5"
+        Dim website2 As String = My.Settings.PortalSevenAddress
 
         '* create a reader and read the entire file
         Dim Line2() As String = New StreamReader(client.OpenRead(website2)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
@@ -297,7 +297,7 @@ Partial Public Class frmSYDEDEX
         ' Append on files deleted above means each run starts them empty.
         FileOpen(1, System.String.Format("{0}/Database/MM_Drawings_Compare.txt", My.Application.Info.DirectoryPath), OpenMode.Append)
         FileOpen(2, System.String.Format("{0}/Database/MM_Drawings_Compare_Top.txt", My.Application.Info.DirectoryPath), OpenMode.Append)
-        FileOpen(3, System.String.Format("{0}/Database/Smart_List--(Test).txt", My.Application.Info.DirectoryPath), OpenMode.Append)
+        FileOpen(3, System.String.Format("{0}/Database/Filters/Smart_List--(Test).txt", My.Application.Info.DirectoryPath), OpenMode.Append)
 
         For y = 0 To Line2.Length - 1
             ' g1 walks the numbers in steps of five. Draw 1 uses indices 1–5 and draw 2 uses 6–10.
@@ -448,12 +448,12 @@ Partial Public Class frmSYDEDEX
 
             Dim TMAACQX As New TestModeAnswersAllCode
 
-            TMAACQX.Test_Mode_All_Answers_Full_Code()
+            TMAACQX.LoadTestModeAnswersAll()
             My.Application.DoEvents()
 
             Dim SASC As New SetAnswersStatsCode
 
-            SASC.Set_Answers_Stats_Code()
+            SASC.SetStatsCode()
             My.Application.DoEvents()
 
             lblInformation.Text = "Please Wait... (Updating Mega Millions Numbers)"
@@ -476,7 +476,7 @@ Partial Public Class frmSYDEDEX
 
 
         '* web site to get Mega Millions
-        Dim website As String = "http://www.lotteryusa.com/mega-millions/"
+        Dim website As String = My.Settings.LotteryUsaAddress
 
         '* create a reader and read the entire file
         Dim arrLines() As String = New StreamReader(client.OpenRead(website)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
@@ -567,7 +567,7 @@ Partial Public Class frmSYDEDEX
         lblNext_Drawing.Text = "Next Drawing: " & lblNext_Drawing.Text
 
 
-        Dim website3 As String = "https://portalseven.com/lottery/megamillions_winning_numbers.jsp?viewType=2&timeRange=5"
+        Dim website3 As String = My.Settings.PortalSevenAddress
 
         '* create a reader and read the entire file
         Dim arrLines3() As String = New StreamReader(client.OpenRead(website3)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))

@@ -145,8 +145,9 @@ Partial Public Class frmSYDEDEX
         ' Distance between lblDT and lblFT, whichever is larger. Example: 1000 and 400 give 600.
         End_Total = MdlFindMax.FindMax(Val(lblDT.Text), Val(lblFT.Text)) - MdlFindMin.FindMin(Val(lblDT.Text), Val(lblFT.Text))
         lblPerSecond.Text = "Calculations Second: (" & Start_Total & ")"
-        ' Remaining work divided by the per-second rate. Example: 600 / 300 = 2.
-        Calculate_Total = Val(End_Total / Start_Total)
+        ' Remaining work divided by the per-second rate. Example: 600 / 300 = 2. With no rate yet
+        ' (Start_Total 0) the previous estimate stays.
+        If Start_Total <> 0 Then Calculate_Total = Val(End_Total / Start_Total)
         Remain_Time = Calculate_Total
         Elapse_Time.Visible = True
         lblRemaining_Time.Visible = True

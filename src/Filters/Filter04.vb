@@ -99,10 +99,10 @@ Public Class Filter04
                     TestModeiCount = TestModeiCount + 1
                     TestModeiCount_T = TestModeiCount_T + 1
                     '----------------/SMARTLIST--------------
-                    Dim Last15WithSingles = New Filters.Last15
+                    Dim Last15WithSingles = New Last15
                     Last15WithSingles.Last15WithSingles()
                     'Last 15
-                    Dim Last15WithSinglesPass = New Filters.Last15SecondPass
+                    Dim Last15WithSinglesPass = New Last15SecondPass
                     Last15WithSinglesPass.Last15WithSingles_Second_Pass()
                 End If
                 '=================================================================================

@@ -71,7 +71,7 @@ Public Class Filter28
         ' lotto_filter3.txt.
         FilterFileSave = "lotto_filter" & CInt(FilterNumber) & ".txt"
 
-        FileDel = String.Format("{0}/Database/Filters/{1}", Application.Info.DirectoryPath, FilterFileSave)
+        FileDel = String.Format("{0}/Database/Filters/{1}", My.Application.Info.DirectoryPath, FilterFileSave)
         If frmSYDEDEX.chkBoxSL.CheckState <> CheckState.Checked Then 'Do not delete file if smart list is in use!
             If Test_Mode = False Then
                 ' Smart List keeps its existing output file, and in test mode the file is left in
@@ -83,14 +83,14 @@ Public Class Filter28
         If Test_Mode = True Then
             ' This file is opened in append mode once per draw below, so it is cleared here at the
             ' start of each run.
-            FileDel = Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter28.txt"
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter28.txt"
             If File.Exists(FileDel) Then File.Delete(FileDel)
         End If
 
         If Test_Mode = True Then
             ' This file gets one appended line per failed check per draw, so it is cleared here at
             ' the start of each run.
-            FileDel = Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter28.txt"
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter28.txt"
             If File.Exists(FileDel) Then File.Delete(FileDel)
         End If
 
@@ -98,7 +98,7 @@ Public Class Filter28
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
             ' The answer file is appended once per draw, so it is cleared here before a Combined
             ' Analysis run.
-            FileDel = Application.Info.DirectoryPath & "/Database/Answers/Filter28.txt" 'Delete current file
+            FileDel = My.Application.Info.DirectoryPath & "/Database/Answers/Filter28.txt" 'Delete current file
             If File.Exists(FileDel) Then File.Delete(FileDel)
         End If
 
@@ -189,11 +189,11 @@ Public Class Filter28
         p5 = p5.Distinct().ToArray()
 
         '*************************************************************************************************
-        If IO.File.Exists(Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt") Then
-            File.Delete(Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt")
+        If IO.File.Exists(My.Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt") Then
+            File.Delete(My.Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt")
         End If
 
-        Dim FileDelD = Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt"
+        Dim FileDelD = My.Application.Info.DirectoryPath & "/Database/Previous/Other/Sorted_Numbers.txt"
 
         '**************************************************************************************************
         '' @ Start of Program sub
@@ -208,7 +208,7 @@ Public Class Filter28
         i = 0
 
         'Open file1
-        Using file1 As New StreamReader(Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+        Using file1 As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
 
             ' Peek returns -1 at end of file. An empty input runs no passes, leaves Next_File
             ' False, and FilterNumber is then not advanced.
@@ -772,7 +772,7 @@ Public Class Filter28
 
                 'Write the search results to the Answer file
                 If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then 'Save the data to the same folder, not the filters folder
-                    Dim AnswerFileNm As String = Application.Info.DirectoryPath & "/Database/Answers/Filter28.txt"
+                    Dim AnswerFileNm As String = My.Application.Info.DirectoryPath & "/Database/Answers/Filter28.txt"
                     ' This writes one line per draw: the count followed by a space. The writer is
                     ' opened and closed for each draw, so earlier lines are already on disk if the
                     ' run stops part way.
@@ -789,14 +789,14 @@ Public Class Filter28
                             ' This writes one line for each check that failed on this draw: the
                             ' count, the check number and the positional match total. Example:
                             ' "229 46 2".
-                            Dim Failed_Save As String = Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter28.txt"
+                            Dim Failed_Save As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter28.txt"
                             Dim Failed_Save_Results As New StreamWriter(Failed_Save, True)
                             Failed_Save_Results.Write(CStr(Skip_Total) & " " & CStr(x) & " " & Matched_Numbers_Total & vbCrLf)
                             Failed_Save_Results.Close()
                         End If
                     Next
 
-                    Dim strPathPrevious As String = Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter28.txt"
+                    Dim strPathPrevious As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter28.txt"
                     Dim Previous As New StreamWriter(strPathPrevious, True)
                     ' The raw fields keep their leading zeros here. Example: "230 05 12 23 34 41".
                     Previous.Write(CStr(Skip_Total) & " " & v(1) & " " & v(2) & " " & v(3) & " " & v(4) & " " & v(5) & vbCrLf)

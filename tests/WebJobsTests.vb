@@ -1,0 +1,93 @@
+''' <summary>
+''' Update PB Numbers and Update Database, each against the DrawSite stand-in (stubs/DrawSite) that
+''' the test starts on a free local port, with the program's site addresses pointed at it.
+''' </summary>
+Public Class WebJobsTests
+    Implements IDisposable
+
+    Private ReadOnly Site As Process
+    Private ReadOnly SavedAddresses As String()
+
+    Public Sub New()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+
+        Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" {1}", IO.Path.Combine(My.Application.Info.DirectoryPath, "DrawSite.exe"), port))
+        start.UseShellExecute = False
+        start.RedirectStandardOutput = True
+        Site = Process.Start(start)
+        ' The stand-in writes its one line once it listens.
+        Assert.StartsWith("DrawSite listening", Site.StandardOutput.ReadLine())
+
+        Dim settings = Global.EvriDor.My.MySettings.Default
+        SavedAddresses = {settings.LotteryUsaAddress, settings.PortalSevenAddress}
+        settings.Item("LotteryUsaAddress") = String.Format("http://127.0.0.1:{0}/mega-millions/", port)
+        settings.Item("PortalSevenAddress") = String.Format("http://127.0.0.1:{0}/lottery/megamillions_winning_numbers.jsp?viewType=2&timeRange=5", port)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim settings = Global.EvriDor.My.MySettings.Default
+        settings.Item("LotteryUsaAddress") = SavedAddresses(0)
+        settings.Item("PortalSevenAddress") = SavedAddresses(1)
+        Site.Kill()
+        Site.WaitForExit()
+    End Sub
+
+    ''' <summary>The labels show the site's latest draw, the newest one in stubs/DrawSite/draws.txt.</summary>
+    <Fact>
+    Public Sub UpdatePBNumbersShowsTheLatestDraw()
+        Ui.Run(Sub()
+                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                   f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
+                   Assert.Equal({"7", "10", "20", "42", "51", "18", "2"}, {f.lblWb1.Text, f.lblWb2.Text, f.lblWb3.Text, f.lblWb4.Text, f.lblWb5.Text, f.lblPb.Text, f.lblPp.Text})
+                   Assert.Equal("12/11/2026", f.lblDd.Text)
+                   Assert.Equal("Next Drawing: Tuesday", f.lblNext_Drawing.Text)
+                   Assert.Equal("$123,000,000", f.Label11.Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The three history files are rebuilt from the sites' 40 draws, newest first, and the closing
+    ''' question is answered No by a timer. The files are put back as they were afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateDatabaseRewritesTheHistoryFiles()
+        Dim names = {"MM_Drawings_Compare.txt", "MM_Drawings_Compare_Top.txt", "Filters/Smart_List--(Test).txt", "Updated_Database.txt"}
+        Dim saved = names.Select(Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllBytes(Ui.Db(n)), Nothing)).ToArray()
+        Try
+            Dim question As String = Nothing
+            Ui.Run(Sub()
+                       Dim answer As New Timer With {.Interval = 100}
+                       AddHandler answer.Tick, Sub()
+                                                   ' Under Mono the message box is an open modal form.
+                                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal)
+                                                   If box IsNot Nothing Then
+                                                       question = box.Text
+                                                       box.DialogResult = DialogResult.No
+                                                   End If
+                                               End Sub
+                       answer.Start()
+                       ' The handler is private and PerformClick does nothing while the form is hidden.
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       GetType(EvriDor.frmSYDEDEX).GetMethod("CmdUpdateDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.cmdUpdateDB, EventArgs.Empty})
+                       answer.Stop()
+                   End Sub)
+            Assert.Equal("Restart", question)
+
+            Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
+            Assert.Equal(40, history.Length)
+            Assert.StartsWith("07 10 20 42 51 18 2026-12-11", history(0))
+            Assert.StartsWith("05 08 28 47 65 03 2026-12-08", history(1))
+            Assert.StartsWith("04 28 33 38 65 08 2026-07-28", history(39))
+            Assert.Equal(history.Skip(1), File.ReadAllLines(Ui.Db("MM_Drawings_Compare_Top.txt")))
+            Assert.Equal(history.Select(Function(l) l.Substring(0, 17)), File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt")))
+        Finally
+            For i = 0 To names.Length - 1
+                If saved(i) Is Nothing Then File.Delete(Ui.Db(names(i))) Else File.WriteAllBytes(Ui.Db(names(i)), saved(i))
+            Next
+        End Try
+    End Sub
+
+End Class
