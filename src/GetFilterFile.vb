@@ -39,6 +39,8 @@ Module GetFilterFile
         If frmSYDEDEX.chkBoxTM.CheckState = CheckState.Checked Then
             Test_Mode = True
             filterFile = "Smart_List--(Test).txt"
+            ' Test mode writes no stage output, so every stage reads and counts the whole list.
+            FilterNumber = 1
             frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
             frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
             frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked

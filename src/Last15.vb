@@ -30,13 +30,14 @@ Public Class Last15
                        "/" & "Database/MM_Drawings_Compare.txt")
 
 
+                    ' The draws before the one under test start TestModeiCount - 1 lines down.
+                    For x = 1 To (TestModeiCount - 1)
+                        sr.ReadLine()
+                    Next
+
                     Do While sr.Peek() >= 0
 
                         Counter += 1
-
-                        For x = 1 To (TestModeiCount - 1)
-                            sr.ReadLine()
-                        Next
 
                         ' Counter counts kept lines, not file lines, and starts at slot 1.
                         list(Counter) = sr.ReadLine

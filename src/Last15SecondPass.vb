@@ -18,12 +18,12 @@ Public Class Last15SecondPass
         If Test_Mode = True Then
             Using sr As New StreamReader(My.Application.Info.DirectoryPath & "/Database/" & "MM_Drawings_Compare_Top.txt")
 
+                For x = 1 To TestModeiCount_T - 1
+                    sr.ReadLine()
+                Next
+
                 While sr.Peek >= 0
                     pLTopCount += 1
-                    For x = 1 To TestModeiCount_T - 1
-                        sr.ReadLine()
-
-                    Next
 
                     pLTop(pLTopCount) = sr.ReadLine()
                     ' Fields sit at columns 1, 4, 7, 10, 13 and 16, one character apart.

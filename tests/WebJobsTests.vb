@@ -49,7 +49,7 @@ Public Class WebJobsTests
     End Sub
 
     ''' <summary>
-    ''' The three history files are rebuilt from the sites' 40 draws, newest first, and the closing
+    ''' The three history files are rebuilt from the sites' 120 draws, newest first, and the closing
     ''' question is answered No by a timer. The files are put back as they were afterwards.
     ''' </summary>
     <Fact>
@@ -77,10 +77,10 @@ Public Class WebJobsTests
             Assert.Equal("Restart", question)
 
             Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
-            Assert.Equal(40, history.Length)
+            Assert.Equal(120, history.Length)
             Assert.StartsWith("07 10 20 42 51 18 2026-12-11", history(0))
             Assert.StartsWith("05 08 28 47 65 03 2026-12-08", history(1))
-            Assert.StartsWith("04 28 33 38 65 08 2026-07-28", history(39))
+            Assert.StartsWith("11 22 27 40 54 23 2025-10-21", history(119))
             Assert.Equal(history.Skip(1), File.ReadAllLines(Ui.Db("MM_Drawings_Compare_Top.txt")))
             Assert.Equal(history.Select(Function(l) l.Substring(0, 17)), File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt")))
         Finally

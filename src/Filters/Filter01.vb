@@ -417,7 +417,7 @@ Public Class Filter01
                     Dim TestModeFile As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter1.txt"
                     Dim file As New System.IO.StreamWriter(TestModeFile, True)
                     ' The test log is appended to, one line per combination, across runs.
-                    file.Write(Skip_Total & " " & FilterB(1) & " " & FilterB(2) & " " & FilterB(3) & " " & FilterB(4) & " " & FilterB(5) & vbCrLf)
+                    file.Write(Skip_Total & "   " & FilterB(1) & " " & FilterB(2) & " " & FilterB(3) & " " & FilterB(4) & " " & FilterB(5) & vbCrLf)
                     file.Close()
                     Application.DoEvents()
                 End If

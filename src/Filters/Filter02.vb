@@ -598,7 +598,7 @@ Public Class Filter02
                     Loop
                     Dim Path2 As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter2.txt"
                     Dim objWriter2 As New System.IO.StreamWriter(Path2, True) 'append numbers to file two for TestMode
-                    objWriter2.Write(CStr(Skip_Total) & " " & FirstLineArray(1) _
+                    objWriter2.Write(CStr(Skip_Total) & "   " & FirstLineArray(1) _
                                      & " " & FirstLineArray(2) & " " & FirstLineArray(3) & " " & FirstLineArray(4) _
                                      & " " & FirstLineArray(5) & vbCrLf)
                     My.Application.DoEvents()

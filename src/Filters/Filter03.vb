@@ -223,7 +223,7 @@ Public Class Filter03
                     Next
                     Dim FileTM = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/" & "Filter3.txt"
                     Dim swTM = New StreamWriter(FileTM, True)
-                    swTM.Write(Skip_Total & " " & FD(1) & " " & FD(2) & " " & FD(3) & " " & FD(4) & " " & FD(5) & " " & vbNewLine)
+                    swTM.Write(Skip_Total & "   " & FD(1) & " " & FD(2) & " " & FD(3) & " " & FD(4) & " " & FD(5) & " " & vbNewLine)
                     swTM.Close()
                     My.Application.DoEvents()
                 End If

@@ -199,7 +199,7 @@ Public Class Filter04
                     Loop Until x > 12
                     Dim FileName As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter4.txt"
                     Dim TotalFileWrite As System.IO.StreamWriter = New System.IO.StreamWriter(FileName, True)
-                    TotalFileWrite.Write(Skip_Total & " " & DBSplitEval(1) & " " & DBSplitEval(2) & " " & DBSplitEval(3) & " " & DBSplitEval(4) & " " & DBSplitEval(5) & " " & Chr(13) & Chr(10))
+                    TotalFileWrite.Write(Skip_Total & "   " & DBSplitEval(1) & " " & DBSplitEval(2) & " " & DBSplitEval(3) & " " & DBSplitEval(4) & " " & DBSplitEval(5) & " " & Chr(13) & Chr(10))
                     TotalFileWrite.Close()
                     My.Application.DoEvents()
                 End If

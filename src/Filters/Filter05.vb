@@ -420,7 +420,7 @@ SkipTo4_5:
 
                     Dim TR4 = "" : Dim FiltersFTM As StreamWriter : TR4 = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter5.txt"
                     FiltersFTM = New StreamWriter(TR4, True)
-                    FiltersFTM.Write(Skip_Total & " " & QRA(1) & " " & QRA(2) & " " & QRA(3) & " " & QRA(4) & " " & QRA(5) & " " & vbNewLine)
+                    FiltersFTM.Write(Skip_Total & "   " & QRA(1) & " " & QRA(2) & " " & QRA(3) & " " & QRA(4) & " " & QRA(5) & " " & vbNewLine)
                     FiltersFTM.Close()
                     My.Application.DoEvents()
                 End If

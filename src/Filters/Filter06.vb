@@ -565,7 +565,7 @@ Public Class Filter06
                     'save results to txt file
                     Dim File_Num_Save As String = (My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter6.txt")
                     Dim sw1 As New StreamWriter(File_Num_Save, True)
-                    sw1.Write(Skip_Total & " " & iStrLine(1) & " " & iStrLine(2) & " " & iStrLine(3) & " " & iStrLine(4) & " " & iStrLine(5) & " " & vbNewLine)
+                    sw1.Write(Skip_Total & "   " & iStrLine(1) & " " & iStrLine(2) & " " & iStrLine(3) & " " & iStrLine(4) & " " & iStrLine(5) & " " & vbNewLine)
                     sw1.Close()
 
                     Application.DoEvents()

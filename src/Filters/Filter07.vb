@@ -497,7 +497,7 @@ SkipSave2:
                     Dim TestModePathG As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter7.txt"
                     Dim FailedWriterG As System.IO.StreamWriter
                     FailedWriterG = New System.IO.StreamWriter(TestModePathG, True)
-                    FailedWriterG.Write(Skip_Total & " " & Both(1) & " " & Both(2) & " " & Both(3) & " " & Both(4) & " " & Both(5) & vbCrLf)
+                    FailedWriterG.Write(Skip_Total & "   " & Both(1) & " " & Both(2) & " " & Both(3) & " " & Both(4) & " " & Both(5) & vbCrLf)
                     FailedWriterG.Close()
                     My.Application.DoEvents()
                 End If

@@ -394,7 +394,7 @@ Public Class Filter08
                     'The True in StreamWriter tell it Not to overwrite file
                     writerT = New StreamWriter(pathT, True)
 
-                    writerT.Write(Skip_Total & " " & ReadF(1) & " " & ReadF(2) & " " & ReadF(3) & " " & ReadF(4) & " " & ReadF(5) & vbCrLf)
+                    writerT.Write(Skip_Total & "   " & ReadF(1) & " " & ReadF(2) & " " & ReadF(3) & " " & ReadF(4) & " " & ReadF(5) & vbCrLf)
 
                     writerT.Close()
                     My.Application.DoEvents()

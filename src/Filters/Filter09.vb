@@ -535,7 +535,7 @@ Sub New()
                 PathFailureFile = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter9.txt"
                 Dim af0 As StreamWriter
                 af0 = New StreamWriter(PathFailureFile, True)
-                af0.Write(Skip_Total & " " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & vbNewLine)
+                af0.Write(Skip_Total & "   " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & vbNewLine)
                 af0.Close()
 
                 Application.DoEvents()

@@ -229,7 +229,7 @@ Public Class Filter10
                     Next X
                     Dim FilterW As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter10.txt"
                     Dim WRFF As New StreamWriter(FilterW, True)
-                    WRFF.Write(CStr(Skip_Total) & " " & Bring_Together(1) & " " & Bring_Together(2) & " " & Bring_Together(3) & " " & Bring_Together(4) & " " & Bring_Together(5) & vbNewLine)
+                    WRFF.Write(CStr(Skip_Total) & "   " & Bring_Together(1) & " " & Bring_Together(2) & " " & Bring_Together(3) & " " & Bring_Together(4) & " " & Bring_Together(5) & vbNewLine)
                     WRFF.Close()
                     My.Application.DoEvents()
                 End If

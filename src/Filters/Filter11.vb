@@ -641,7 +641,7 @@ Namespace Filters
                         Dim objWriter1 As System.IO.StreamWriter
                         objWriter1 = New System.IO.StreamWriter(Path1, True)
 
-                        objWriter1.Write(CStr(Skip_Total) & " " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & Chr(13) & Chr(10))
+                        objWriter1.Write(CStr(Skip_Total) & "   " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & Chr(13) & Chr(10))
                         objWriter1.Close()
                         My.Application.DoEvents()
                     End If

@@ -216,7 +216,7 @@ Public Class Filter19
 
                     Dim FileT As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/" & "Filter19" & ".txt"                         'Test Mode
                     Dim swT As New StreamWriter(FileT, True)
-                    swT.Write(Skip_Total & " " & ZeroA(1) & " " & ZeroA(2) & " " & ZeroA(3) & " " & ZeroA(4) & " " & ZeroA(5) & vbNewLine)        'Write used value to file
+                    swT.Write(Skip_Total & "   " & ZeroA(1) & " " & ZeroA(2) & " " & ZeroA(3) & " " & ZeroA(4) & " " & ZeroA(5) & vbNewLine)        'Write used value to file
                     swT.Close()                                                                                        'Close file
                     My.Application.DoEvents()
                 End If

@@ -366,7 +366,7 @@ TestQQ:
                     If x <= 12 Then GoTo TestQQ
                     Dim Filter20re As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/" & "Filter20.txt"
                     Dim objWriter20re As New StreamWriter(Filter20re, True)
-                    objWriter20re.Write(CStr(Skip_Total) & " " & CStr(xValB(1)) & " " & CStr(xValB(2)) & " " & CStr(xValB(3)) & " " & CStr(xValB(4)) & " " & CStr(xValB(5)) & vbCrLf)
+                    objWriter20re.Write(CStr(Skip_Total) & "   " & CStr(xValB(1)) & " " & CStr(xValB(2)) & " " & CStr(xValB(3)) & " " & CStr(xValB(4)) & " " & CStr(xValB(5)) & vbCrLf)
                     objWriter20re.Close()
                     Application.DoEvents()
                 End If

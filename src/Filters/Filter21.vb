@@ -115,9 +115,10 @@ Public Class Filter21
                         swF.Write(Skip_Total & " " & x & vbCrLf) : swF.Close()
                     End If
                 Next
-                ' Scores run to three digits, so one space is enough before the numbers.
+                ' Three spaces after the score keep the first three characters, which the test-mode
+                ' readers take, to the score alone.
                 Dim swTM As New StreamWriter(My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter21.txt", True)
-                swTM.Write(Skip_Total & " " & sM(1) & " " & sM(2) & " " & sM(3) & " " & sM(4) & " " & sM(5) & vbCrLf) : swTM.Close()
+                swTM.Write(Skip_Total & "   " & sM(1) & " " & sM(2) & " " & sM(3) & " " & sM(4) & " " & sM(5) & vbCrLf) : swTM.Close()
                 My.Application.DoEvents()
             End If
             ' In smart-list mode without AutoSetA, the score is shown and not stored in SATM.

@@ -497,7 +497,7 @@ Public Class Filter22
                     Dim StkC2 As String = CStr(My.Application.Info.DirectoryPath) + "/Database/Previous/TestMode/Filter22.txt"
                     Dim sw2 As StreamWriter
                     sw2 = New StreamWriter(StkC2, True)
-                    sw2.Write(CStr(Skip_Total) + " " + n(1) + " " + n(2) + " " + n(3) + " " + n(4) + " " + n(5) + vbNewLine)
+                    sw2.Write(CStr(Skip_Total) + "   " + n(1) + " " + n(2) + " " + n(3) + " " + n(4) + " " + n(5) + vbNewLine)
                     sw2.Close()
                     My.Application.DoEvents()
                 End If

@@ -674,7 +674,7 @@ Public Class Filter23
                     Dim RESULTS_TM As StreamWriter
                     RESULTS_TM = New StreamWriter(TMfile23, True)
                     ' Writes the score followed by the first five numbers of the candidate.
-                    RESULTS_TM.Write(Skip_Total & " " & strArray7(1) & " " & strArray7(2) & " " & strArray7(3) & " " & strArray7(4) & " " & strArray7(5) & vbCrLf)
+                    RESULTS_TM.Write(Skip_Total & "   " & strArray7(1) & " " & strArray7(2) & " " & strArray7(3) & " " & strArray7(4) & " " & strArray7(5) & vbCrLf)
                     RESULTS_TM.Close()
                     My.Application.DoEvents()
                 End If

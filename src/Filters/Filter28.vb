@@ -798,8 +798,8 @@ Public Class Filter28
 
                     Dim strPathPrevious As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter28.txt"
                     Dim Previous As New StreamWriter(strPathPrevious, True)
-                    ' The raw fields keep their leading zeros here. Example: "230 05 12 23 34 41".
-                    Previous.Write(CStr(Skip_Total) & " " & v(1) & " " & v(2) & " " & v(3) & " " & v(4) & " " & v(5) & vbCrLf)
+                    ' The raw fields keep their leading zeros here. Example: "230   05 12 23 34 41".
+                    Previous.Write(CStr(Skip_Total) & "   " & v(1) & " " & v(2) & " " & v(3) & " " & v(4) & " " & v(5) & vbCrLf)
                     Previous.Close()
                     Application.DoEvents()
                 End If

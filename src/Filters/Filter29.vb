@@ -510,7 +510,7 @@ Public Class Filter29
                     Next
                     Dim TesTFileLocation As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter" & Fnumber & ".txt"
                     Dim TestFileWriter As New StreamWriter(TesTFileLocation, True)
-                    TestFileWriter.Write(CStr(iCount) & " " & str(1) & " " & str(2) & " " & str(3) & " " & str(4) & " " & str(5) & vbCrLf)
+                    TestFileWriter.Write(CStr(iCount) & "   " & str(1) & " " & str(2) & " " & str(3) & " " & str(4) & " " & str(5) & vbCrLf)
 
                     TestFileWriter.Close()
                     My.Application.DoEvents()
