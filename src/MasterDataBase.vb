@@ -48,6 +48,7 @@ Public Class MasterDataBase
             End If
 
             ' The buffer has 150,000,001 slots, indexed by ResultsSave.
+            ResultsSave = 0
             Dim list As String() = New String(150000000) {}
 
             Dim sw As IO.StreamWriter
