@@ -1,0 +1,306 @@
+Imports System.Reflection
+
+''' <summary>
+''' The filter runs as the window starts them: a mode box (or a resume name) and some ChkFilterN
+''' boxes, then the start handler, which each stage calls again to chain into the next. Filters
+''' 3, 4, 21 and 26 are fast on short lists.
+''' </summary>
+Public Class FilterRunTests
+
+    ' Filter21 scores these 324, 323, 278 and 322 against the seed history (see Filter21Tests), so
+    ' its range 300 to 324 drops the third line alone.
+    Private ReadOnly Lines As String() = {"66 67 68 69 70 25", "35 40 50 60 69 10", "06 07 08 29 51 18", "35 40 50 60 70 10"}
+
+    ''' <summary>Shows the window, reads the latest draws, sets the stages' ranges and checks the boxes.</summary>
+    Private Sub Prepare(ParamArray boxes As CheckBox())
+        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+        f.Show()
+        Test_Mode = False
+        Call New Last15().Last15WithSingles()
+        FilterNumber = 1
+        Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
+        sa.sAF3.Text = "0" : sa.sAF3b.Text = "22"
+        sa.sAF4.Text = "0" : sa.sAF4b.Text = "12"
+        sa.sAF21.Text = "300" : sa.sAF21b.Text = "324"
+        sa.sAF26.Text = "0" : sa.sAF26b.Text = "999"
+        For Each box In boxes
+            box.Enabled = True
+            box.CheckState = CheckState.Checked
+        Next
+    End Sub
+
+    ''' <summary>Unchecks the mode boxes and the resume name, and enables the stage boxes again.</summary>
+    Private Sub Restore(f As frmSYDEDEX, ParamArray boxes As CheckBox())
+        f.chkBoxSD.Checked = False : f.chkBoxCA.Checked = False : f.chkBoxTM.Checked = False
+        f.CmbResume.Text = String.Empty
+        Test_Mode = False
+        For Each box In boxes
+            box.CheckState = CheckState.Unchecked
+            box.Enabled = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs body on the UI thread and then puts the named files back as they were (or deletes
+    ''' them), all on that thread so no other test's run sees them half restored.
+    ''' </summary>
+    Private Shared Sub RunKeeping(names As String(), body As Action(Of Byte()()))
+        Ui.Run(Sub()
+                   Dim saved = names.Select(Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllBytes(Ui.Db(n)), Nothing)).ToArray()
+                   Try
+                       body(saved)
+                   Finally
+                       For i = 0 To names.Length - 1
+                           If saved(i) Is Nothing Then File.Delete(Ui.Db(names(i))) Else File.WriteAllBytes(Ui.Db(names(i)), saved(i))
+                       Next
+                   End Try
+               End Sub)
+    End Sub
+
+    Private Shared Function Output(n As Integer) As String()
+        Return File.ReadAllLines(Ui.Db("Filters/lotto_filter" & n & ".txt"))
+    End Function
+
+    ''' <summary>
+    ''' The small list with boxes 26, 3 and 21 checked: stage 1 is Filter03 (keeps all), stage 2
+    ''' Filter21 (drops the third line), stage 3 Filter26 (keeps all), each ticked and unchecked.
+    ''' </summary>
+    <Fact>
+    Public Sub SmallListRunsEachCheckedStageInOrder()
+        RunKeeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt", "Filters/lotto_filter3.txt"},
+                   Sub()
+                       File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Dim boxes = {f.ChkFilter26, f.ChkFilter3, f.ChkFilter21}
+                       Try
+                           Prepare(boxes)
+                           f.chkBoxSD.Checked = True
+                           f.picCheck03.Visible = False : f.picCheck21.Visible = False : f.picCheck26.Visible = False
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+
+                           Assert.Equal(Lines, Output(1))
+                           Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(2))
+                           Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(3))
+                           Assert.Equal(4, FilterNumber)
+                           f.tabPBFS.SelectedTab = f.tabFilters
+                           Assert.True(f.picCheck03.Visible AndAlso f.picCheck21.Visible AndAlso f.picCheck26.Visible)
+                           Assert.All(boxes, Sub(b) Assert.Equal(CheckState.Unchecked, b.CheckState))
+                           Assert.Equal("3", f.lblDT.Text)
+                           Assert.Equal("Finished...", f.lblFilterName.Text)
+                       Finally
+                           Restore(f, boxes)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Entering the Settings page lists the saved lotto_filter98; choosing it and Select clears
+    ''' the mode box, and the run reads it.
+    ''' </summary>
+    <Fact>
+    Public Sub ResumeReadsTheChosenSavedList()
+        RunKeeping({"Filters/lotto_filter98.txt", "Filters/lotto_filter1.txt"},
+                   Sub()
+                       File.WriteAllLines(Ui.Db("Filters/lotto_filter98.txt"), Lines)
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Try
+                           Prepare(f.ChkFilter21)
+                           f.chkBoxSD.Checked = True
+                           f.CmbResume.Items.Clear()
+                           GetType(frmSYDEDEX).GetMethod("TabSetings_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.tabSetings, EventArgs.Empty})
+                           f.CmbResume.SelectedItem = "lotto_filter98"
+                           GetType(frmSYDEDEX).GetMethod("Button12_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnSelectResume, EventArgs.Empty})
+                           Assert.False(f.chkBoxSD.Checked)
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+
+                           Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(1))
+                           Assert.Equal("Finished...", f.lblFilterName.Text)
+                       Finally
+                           Restore(f, f.ChkFilter21)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' With the CA box, Filter03 and Filter21 each score the 120 lines of lotto_filter30.txt into
+    ''' Database/Answers/FilterN.txt, one score a line, the last being the score kept in SATM.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckAnswersScoresTheListIntoAnswers()
+        RunKeeping({"Answers/Filter3.txt", "Answers/Filter21.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt"},
+                   Sub()
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Try
+                           Prepare(f.ChkFilter3, f.ChkFilter21)
+                           f.chkBoxCA.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+
+                           For Each n In {3, 21}
+                               Dim answers = File.ReadAllLines(Ui.Db("Answers/Filter" & n & ".txt"))
+                               Assert.Equal(120, answers.Length)
+                               Assert.All(answers, Sub(a) Assert.Matches("^\d+ *$", a))
+                               Assert.Equal(SATM(n), answers(119).Trim())
+                           Next
+                           Assert.Equal("Finished...", f.lblFilterName.Text)
+                       Finally
+                           Restore(f, f.ChkFilter3, f.ChkFilter21)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A test-mode run with Filter04 and Filter21 over the shipped history writes
+    ''' Previous/TestMode/FilterN.txt, one line per draw of Smart_List--(Test).txt: the score alone
+    ''' in the first three characters, then the draw. The program's own answers over this history
+    ''' are shipped, so the lines match them. No stage output is written.
+    ''' </summary>
+    <Fact>
+    Public Sub TestModeWritesOneScoreLinePerDraw()
+        Dim names = {"Previous/TestMode/Filter4.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Failed/Filter4.txt", "Previous/TestMode/Failed/Filter21.txt", "Filters/lotto_filter1.txt"}
+        RunKeeping(names,
+                   Sub(saved)
+                       File.Delete(Ui.Db(names(4)))
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Try
+                           Prepare(f.ChkFilter4, f.ChkFilter21)
+                           f.chkBoxTM.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           Assert.Equal("Finished...", f.lblFilterName.Text)
+                       Finally
+                           Restore(f, f.ChkFilter4, f.ChkFilter21)
+                       End Try
+
+                       Dim draws = File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt"))
+                       For Each i In {0, 1}
+                           Dim written = File.ReadAllLines(Ui.Db(names(i)))
+                           Assert.Equal(draws.Length, written.Length)
+                           For d = 0 To draws.Length - 1
+                               Assert.Matches("^\d+ *$", written(d).Substring(0, 3))
+                               Assert.Equal(draws(d).Substring(0, 14), written(d).Substring(3).Trim().Substring(0, 14))
+                           Next
+                           Assert.Equal(Text.Encoding.ASCII.GetString(saved(i)), File.ReadAllText(Ui.Db(names(i))))
+                       Next
+                       Assert.False(File.Exists(Ui.Db(names(4))))
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Defaults, then small maxima, then Create, its question answered Yes and the closing restart
+    ''' question No by a timer. The loops start at 1, 3, 11, 20 and 36, so the list holds the
+    ''' ascending sets of 1-4, 3-4, 11-12, 20-21, 36-37 in loop order, each with a bonus of 01 to 25.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateMasterDatabaseWritesTheAscendingSetsInRange()
+        RunKeeping({"Filters/Smart_List.txt"},
+                   Sub()
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       f.Show()
+                       GetType(frmSYDEDEX).GetMethod("BtnDefaults_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnDefaults, EventArgs.Empty})
+                       f.txtFirstNumberMaxMD.Text = "4" : f.txtSecondNumberMaxMD.Text = "4" : f.txtThirdNumberMaxMD.Text = "12"
+                       f.txtForthNumberMaxMD.Text = "21" : f.txtFifthNumberMaxMD.Text = "37"
+                       Dim questions As New List(Of String)
+                       Dim answer As New Timer With {.Interval = 100}
+                       AddHandler answer.Tick, Sub()
+                                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal)
+                                                   If box IsNot Nothing Then
+                                                       questions.Add(box.Text)
+                                                       box.DialogResult = If(box.Text = "Restart", DialogResult.No, DialogResult.Yes)
+                                                   End If
+                                               End Sub
+                       ' As a filter stage leaves it: the count of lines it kept.
+                       ResultsSave = 3
+                       answer.Start()
+                       Try
+                           GetType(frmSYDEDEX).GetMethod("BtnCreate_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnCreate, EventArgs.Empty})
+                       Finally
+                           answer.Stop()
+                       End Try
+                       Assert.Equal({"The Question", "Restart"}, questions)
+                       Assert.Equal("Master Database Created Successfully...", f.Label5.Text)
+
+                       Dim expected = From a In Enumerable.Range(1, 4) From b In {3, 4} From c In {11, 12} From d In {20, 21} From e In {36, 37}
+                                      Where a < b Select String.Format("{0:00} {1:00} {2} {3} {4}", a, b, c, d, e)
+                       Dim written = File.ReadAllLines(Ui.Db("Filters/Smart_List.txt"))
+                       Assert.Equal(expected, written.Select(Function(l) Mid(l, 1, 14)))
+                       Assert.All(written, Sub(l) Assert.Matches("^ (0[1-9]|1\d|2[0-5])$", l.Substring(14)))
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The input each mode box chooses, the resume name when no box is checked, and the argument
+    ''' when there is neither. Test mode alone sets Test_Mode and starts the stage at 1.
+    ''' </summary>
+    <Fact>
+    Public Sub GetFilterFileNameChoosesTheInputByModeBox()
+        Ui.Run(Sub()
+                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                   Try
+                       For Each mode In {Tuple.Create(f.chkBoxMD, "Smart_List.txt"), Tuple.Create(f.chkBoxSD, "Smart_List_Small.txt"), Tuple.Create(f.chkBoxSL, "Smart_List_Test.txt"), Tuple.Create(f.chkBoxTM, "Smart_List--(Test).txt")}
+                           mode.Item1.Checked = True
+                           FilterNumber = 5
+                           Assert.Equal(mode.Item2, GetFilterFileName("lotto_filter30.txt"))
+                           Assert.Equal(mode.Item1 Is f.chkBoxTM, Test_Mode)
+                           Assert.Equal(If(mode.Item1 Is f.chkBoxTM, 1, 5), FilterNumber)
+                       Next
+                       f.chkBoxTM.Checked = False
+                       f.CmbResume.Text = "lotto_filter7"
+                       Assert.Equal("lotto_filter7.txt", GetFilterFileName("lotto_filter30.txt"))
+                       Assert.False(Test_Mode)
+                       f.CmbResume.Text = String.Empty
+                       Assert.Equal("lotto_filter30.txt", GetFilterFileName("lotto_filter30.txt"))
+                   Finally
+                       f.chkBoxMD.Checked = False : f.chkBoxSD.Checked = False : f.chkBoxSL.Checked = False : f.chkBoxTM.Checked = False
+                       f.CmbResume.Text = String.Empty
+                       Test_Mode = False
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' In test mode, with TestModeiCount n, Last15 fills BothLastA and BothLast_PBA from line n of
+    ''' the history on, the draws before the one under test, and past the last line reads nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub Last15InTestModeReadsFromTheLineAfterTheDrawUnderTest()
+        Ui.Run(Sub()
+                   Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
+                   Dim fill = Sub()
+                                  For j = 1 To 15 : BothLastA(j) = "x" : Next
+                                  For j = 1 To 3 : BothLast_PBA(j) = "x" : Next
+                              End Sub
+                   Try
+                       Test_Mode = True
+                       fill()
+                       TestModeiCount = history.Length - 1
+                       Call New Last15().Last15WithSingles()
+                       Dim expected = history.Skip(history.Length - 2).SelectMany(Function(l) l.Substring(0, 14).Split(" "c)).Concat({"x", "x", "x", "x", "x"})
+                       Assert.Equal(expected, BothLastA.Skip(1).Take(15))
+                       Assert.Equal({history(history.Length - 2).Substring(15, 2), history(history.Length - 1).Substring(15, 2), "x"}, BothLast_PBA.Skip(1).Take(3))
+                       fill()
+                       TestModeiCount = history.Length + 1
+                       Call New Last15().Last15WithSingles()
+                       Assert.All(BothLastA.Skip(1).Take(15).Concat(BothLast_PBA.Skip(1).Take(3)), Sub(v) Assert.Equal("x", v))
+                   Finally
+                       Test_Mode = False
+                       Call New Last15().Last15WithSingles()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The elapsed-time tick at a stage's start, lblFT and lblFNM still 0 and no rate yet, keeps the
+    ''' previous remaining-time estimate instead of dividing by zero.
+    ''' </summary>
+    <Fact>
+    Public Sub Timer2TickBeforeAnyCountKeepsTheEstimate()
+        Ui.Run(Sub()
+                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                   f.lblDT.Text = "120" : f.lblFT.Text = "0" : f.lblFNM.Text = "0"
+                   Start_Total = 0 : Calculate_Total = 7
+                   GetType(frmSYDEDEX).GetMethod("Timer2_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.Timer2, EventArgs.Empty})
+                   Assert.Equal(7, Remain_Time)
+                   Assert.Equal("Calculations Second: (0)", f.lblPerSecond.Text)
+               End Sub)
+    End Sub
+
+End Class
