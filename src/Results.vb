@@ -142,7 +142,11 @@ Public Class Results
         ' Index 0 stays empty because i is incremented before each store, so the file must not
         ' hold more lines than DbCount reported.
         Dim text(FileLength) As String 'Do not Update.
-        i = 0
+        ' The view reads the matches at 1 to x_Count, so the previous run's are cleared first.
+        For Each matched In {WB1_DgV, WB2_DgV, WB3_DgV, WB4_DgV, WB5_DgV, PB_DgV}
+            Array.Clear(matched, 0, x_Count + 1)
+        Next
+        i = 0 : x_Count = 0
 
         Using openFileDialog As New IO.StreamReader(
                 My.Application.Info.DirectoryPath & "/Database/Filters/" &
