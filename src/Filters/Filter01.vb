@@ -71,7 +71,7 @@ Public Class Filter01
         If File.Exists(FileDel) Then File.Delete(FileDel)
 
         If Test_Mode Then
-            FileDel = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Pattern_Match.txt"
+            FileDel = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter1.txt"
             If File.Exists(FileDel) Then File.Delete(FileDel)
         End If
 
@@ -416,7 +416,7 @@ Public Class Filter01
                 If Test_Mode = True Then
                     Dim TestModeFile As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter1.txt"
                     Dim file As New System.IO.StreamWriter(TestModeFile, True)
-                    ' The test log is appended to, one line per combination, across runs.
+                    ' One line per combination is appended; the log is cleared when the run starts.
                     file.Write(Skip_Total & "   " & FilterB(1) & " " & FilterB(2) & " " & FilterB(3) & " " & FilterB(4) & " " & FilterB(5) & vbCrLf)
                     file.Close()
                     Application.DoEvents()
