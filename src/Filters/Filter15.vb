@@ -624,7 +624,7 @@ Public Class Filter15
 
                     Dim FilePathTM As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter15.txt"
                     Dim writerTM As New StreamWriter(FilePathTM, True)
-                    writerTM.Write(CStr(Pass) + "  " + Fin1(1) + " " + Fin1(2) + " " + Fin1(3) + " " + Fin1(4) + " " + Fin1(5) + CStr(x) + vbCrLf)
+                    writerTM.Write(CStr(Pass) + "   " + Fin1(1) + " " + Fin1(2) + " " + Fin1(3) + " " + Fin1(4) + " " + Fin1(5) + CStr(x) + vbCrLf)
                     writerTM.Close()
                     My.Application.DoEvents()
                 End If
