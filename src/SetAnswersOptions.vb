@@ -185,13 +185,15 @@ Public Class SetAnswersOptions
 
                 filtlines(i) = reader.ReadLine 'Read line from file
 
-                ' Same fixed-width layout as SAP.txt, without the MB and date fields.
+                ' The score is written with three spaces after it, so the numbers start three
+                ' characters after the first space, whether the score has one, two or three digits.
                 al(i) = Mid(filtlines(i), 1, 3)
-                wb1(i) = Mid(filtlines(i), 5, 2)
-                wb2(i) = Mid(filtlines(i), 8, 2)
-                wb3(i) = Mid(filtlines(i), 11, 2)
-                wb4(i) = Mid(filtlines(i), 14, 2)
-                wb5(i) = Mid(filtlines(i), 17, 2)
+                Dim wbStart As Integer = InStr(filtlines(i), " ") + 3
+                wb1(i) = Mid(filtlines(i), wbStart, 2)
+                wb2(i) = Mid(filtlines(i), wbStart + 3, 2)
+                wb3(i) = Mid(filtlines(i), wbStart + 6, 2)
+                wb4(i) = Mid(filtlines(i), wbStart + 9, 2)
+                wb5(i) = Mid(filtlines(i), wbStart + 12, 2)
 
 
                 'check number of integers whit returns 1 or 2
