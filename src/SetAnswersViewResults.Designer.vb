@@ -33,6 +33,7 @@ Partial Class SetAnswersViewResults
         '
         'dgvSAVR
         '
+        Me.dgvSAVR.AllowUserToAddRows = False
         Me.dgvSAVR.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.dgvSAVR.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
         Me.dgvSAVR.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
