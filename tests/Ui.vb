@@ -1,6 +1,10 @@
 Imports System.Collections.Concurrent
 Imports System.Threading
 
+' The tests share the program's one thread, its module state and its Database folder, and some
+' change files there before or after their work on that thread: one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs test bodies on one long-lived STA thread, as the program runs on its one UI thread, so
 ''' that the Visual Basic default form instances (kept per thread) are the same in every test.
