@@ -90,7 +90,7 @@ Public Class AnswersTests
                    Dim grid = EvriDor.My.MyProject.Forms.TestModeAnswers.dgvTMA
                    Try
                        Dim start = Count(grid)
-                       ShowTestModeAnswers("Filter21")
+                       OpenOptions().cmbTMA.SelectedItem = "Filter21"
                        Assert.True(EvriDor.My.MyProject.Forms.TestModeAnswers.Visible)
                        Assert.Equal(start + 120, Count(grid))
                        Assert.Equal({"300", "07", "10", "20", "42", "51"}, Row(grid, start))
@@ -103,12 +103,12 @@ Public Class AnswersTests
                End Sub)
     End Sub
 
-    ''' <summary>Opens Set Answer Options afresh (it lists the files when made) and picks a filter.</summary>
-    Private Shared Sub ShowTestModeAnswers(filter As String)
+    ''' <summary>Opens Set Answer Options afresh, as it lists the saved files when it is made.</summary>
+    Private Shared Function OpenOptions() As EvriDor.SetAnswersOptions
         EvriDor.My.MyProject.Forms.SetAnswersOptions = Nothing
         Click(EvriDor.My.MyProject.Forms.frmSYDEDEX, "btnSAO_Click")
-        EvriDor.My.MyProject.Forms.SetAnswersOptions.cmbTMA.SelectedItem = filter
-    End Sub
+        Return EvriDor.My.MyProject.Forms.SetAnswersOptions
+    End Function
 
     ''' <summary>
     ''' A test-mode run of Filters 1, 2, 15 and 21 over the history's three newest draws writes
@@ -137,8 +137,9 @@ Public Class AnswersTests
                                      FilterNumber = 1
                                      f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
                                      Assert.Equal("Finished...", f.lblFilterName.Text)
-                                     Assert.Equal({"1   07 10 20 42 51", "34   07 10 20 42 51", "2   07 10 20 42 514", "300   07 10 20 42 51"}, written.Select(Function(n) File.ReadAllLines(Ui.Db("Previous/TestMode/" & n & ".txt"))(0)))
-                                     Assert.All(written, Sub(n) Assert.Equal(3, File.ReadAllLines(Ui.Db("Previous/TestMode/" & n & ".txt")).Length))
+                                     Dim logs = written.Select(Function(n) File.ReadAllLines(Ui.Db("Previous/TestMode/" & n & ".txt"))).ToArray()
+                                     Assert.Equal({"1   07 10 20 42 51", "34   07 10 20 42 51", "2   07 10 20 42 514", "300   07 10 20 42 51"}, logs.Select(Function(l) l(0)))
+                                     Assert.All(logs, Sub(l) Assert.Equal(3, l.Length))
 
                                      Call New TestModeAnswersAllCode().LoadTestModeAnswersAll()
                                      Assert.Equal({1, 34, 2, 300}, {CInt(saTMAA1(1)), CInt(saTMAA2(1)), CInt(saTMAA15(1)), CInt(saTMAA21(1))})
@@ -146,7 +147,7 @@ Public Class AnswersTests
                                      Dim grid = EvriDor.My.MyProject.Forms.TestModeAnswers.dgvTMA
                                      For Each n As String In written
                                          Dim start = Count(grid)
-                                         ShowTestModeAnswers(n)
+                                         OpenOptions().cmbTMA.SelectedItem = n
                                          Assert.Equal(start + 3, Count(grid))
                                          Assert.Equal({"07", "10", "20", "42", "51"}, Row(grid, start).Skip(1))
                                      Next
@@ -175,10 +176,7 @@ Public Class AnswersTests
                                  File.WriteAllLines(Ui.Db("Answers/SAP.txt"), Enumerable.Range(1, 30).Select(Function(n) n.ToString("000") & " 07 10 20 42 51 18 12/11/2026 $123,000,000"))
                                  File.WriteAllLines(Ui.Db("Answers/SAP7.txt"), {"012 03 14 22 37 41 09 12/04/2026 $5", "300 05 08 28 47 65 03 12/08/2026 $7"})
                                  Dim keep = FilterFile
-                                 ' The saved lists are found when the window is made.
-                                 EvriDor.My.MyProject.Forms.SetAnswersOptions = Nothing
-                                 Click(EvriDor.My.MyProject.Forms.frmSYDEDEX, "btnSAO_Click")
-                                 Dim o = EvriDor.My.MyProject.Forms.SetAnswersOptions
+                                 Dim o = OpenOptions()
                                  Try
                                      Dim results = EvriDor.My.MyProject.Forms.SetAnswersViewResults
                                      results.dgvSAVR.Rows.Clear()
@@ -228,12 +226,11 @@ Public Class AnswersTests
                    Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
                    Dim boxes = Enumerable.Range(1, 29).SelectMany(Function(n) {"sAF" & n, "sAF" & n & "b"}).Select(Function(b) sa.Controls.Find(b, True)(0)).ToArray()
                    Dim ranges = boxes.Select(Function(b) b.Text).ToArray()
-                   Dim o = EvriDor.My.MyProject.Forms.SetAnswersOptions
+                   Dim o = OpenOptions()
                    Try
                        Call New TestModeAnswersAllCode().LoadTestModeAnswersAll()
                        Call New SetAnswersStatsCode().SetStatsCode()
 
-                       Click(EvriDor.My.MyProject.Forms.frmSYDEDEX, "btnSAO_Click")
                        Click(o, "btnViewAllTMA_Click")
                        Assert.True(EvriDor.My.MyProject.Forms.TestModeAnswersAll.Visible)
                        Assert.Equal(1000, Count(all))
