@@ -20,18 +20,6 @@ Public Class AnswersTests
         Return grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
     End Function
 
-    ''' <summary>Keeps the named Database files and puts them back (or removes them) afterwards.</summary>
-    Private Shared Sub Keeping(names As IEnumerable(Of String), body As Action)
-        Dim saved = names.ToDictionary(Function(n) Ui.Db(n), Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllBytes(Ui.Db(n)), Nothing))
-        Try
-            body()
-        Finally
-            For Each kv In saved
-                If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllBytes(kv.Key, kv.Value)
-            Next
-        End Try
-    End Sub
-
     Private Shared Function SapFiles() As String()
         Return {"Answers/SAP.txt"}.Concat(Enumerable.Range(1, 9).Select(Function(n) "Answers/SAP" & n & ".txt")).ToArray()
     End Function

@@ -20,14 +20,23 @@ Public Class Filter21Tests
     ''' <summary>Writes the list, checks only ChkFilter21 and clicks start; returns the stage output.</summary>
     Private Function RunStage(low As Integer, high As Integer) As String()
         Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-        File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
-        f.chkBoxSD.Checked = True
-        FilterNumber = 1
-        Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
-        sa.sAF21.Text = CStr(low) : sa.sAF21b.Text = CStr(high)
-        f.ChkFilter21.CheckState = CheckState.Checked
-        f.CmdStartm_Click_1(Nothing, EventArgs.Empty)
-        Return File.ReadAllLines(Ui.Db("Filters/lotto_filter1.txt"))
+        Dim kept As String() = Nothing
+        Keeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt"},
+                Sub()
+                    File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
+                    Try
+                        f.chkBoxSD.Checked = True
+                        FilterNumber = 1
+                        Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
+                        sa.sAF21.Text = CStr(low) : sa.sAF21b.Text = CStr(high)
+                        f.ChkFilter21.CheckState = CheckState.Checked
+                        f.CmdStartm_Click_1(Nothing, EventArgs.Empty)
+                        kept = File.ReadAllLines(Ui.Db("Filters/lotto_filter1.txt"))
+                    Finally
+                        f.chkBoxSD.Checked = False
+                    End Try
+                End Sub)
+        Return kept
     End Function
 
     <Fact>

@@ -40,21 +40,9 @@ Public Class FilterRunTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Runs body on the UI thread and then puts the named files back as they were (or deletes
-    ''' them), all on that thread so no other test's run sees them half restored.
-    ''' </summary>
-    Private Shared Sub RunKeeping(names As String(), body As Action(Of Byte()()))
-        Ui.Run(Sub()
-                   Dim saved = names.Select(Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllBytes(Ui.Db(n)), Nothing)).ToArray()
-                   Try
-                       body(saved)
-                   Finally
-                       For i = 0 To names.Length - 1
-                           If saved(i) Is Nothing Then File.Delete(Ui.Db(names(i))) Else File.WriteAllBytes(Ui.Db(names(i)), saved(i))
-                       Next
-                   End Try
-               End Sub)
+    ''' <summary>Runs body on the UI thread, keeping the named files as they were.</summary>
+    Private Shared Sub RunKeeping(names As String(), body As Action)
+        Ui.Run(Sub() Keeping(names, body))
     End Sub
 
     Private Shared Function Output(n As Integer) As String()
@@ -158,7 +146,8 @@ Public Class FilterRunTests
     Public Sub TestModeWritesOneScoreLinePerDraw()
         Dim names = {"Previous/TestMode/Filter4.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Failed/Filter4.txt", "Previous/TestMode/Failed/Filter21.txt", "Filters/lotto_filter1.txt"}
         RunKeeping(names,
-                   Sub(saved)
+                   Sub()
+                       Dim shipped = {File.ReadAllText(Ui.Db(names(0))), File.ReadAllText(Ui.Db(names(1)))}
                        File.Delete(Ui.Db(names(4)))
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        Try
@@ -178,7 +167,7 @@ Public Class FilterRunTests
                                Assert.Matches("^\d+ *$", written(d).Substring(0, 3))
                                Assert.Equal(draws(d).Substring(0, 14), written(d).Substring(3).Trim().Substring(0, 14))
                            Next
-                           Assert.Equal(Text.Encoding.ASCII.GetString(saved(i)), File.ReadAllText(Ui.Db(names(i))))
+                           Assert.Equal(shipped(i), File.ReadAllText(Ui.Db(names(i))))
                        Next
                        Assert.False(File.Exists(Ui.Db(names(4))))
                    End Sub)

@@ -125,22 +125,19 @@ Public Class ResultsTests
     ''' </summary>
     <Fact>
     Public Sub CheckResultsMasterDatabaseOneDigitMegaballAndZeroMegaplier()
-        Dim path = Ui.Db("Filters/Smart_List.txt")
-        Dim saved = If(File.Exists(path), File.ReadAllBytes(path), Nothing)
-        File.WriteAllLines(path, {"02 11 12 13 14 02", "01 02 03 11 12 15"})
-        Try
-            Ui.Run(Sub()
-                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                       CheckList({"1", "2", "3", "4", "5", "2", "0"}, "Master Database")
-                       Assert.Equal({"02", "0"}, {f.PBR.Text, f.CmbPP.Text})
-                       Assert.Equal({"1", "1"}, {f._lblNumbers_0.Text, f._lblNumbers_4.Text})
-                       Assert.Equal("2", f.lblTotalF.Text)
-                       Assert.Equal(String.Format("{0:C}", 11), f.lblw.Text)
-                       Assert.Equal(String.Format("{0:C}", 22), f.lblwpp.Text)
-                   End Sub)
-        Finally
-            If saved Is Nothing Then File.Delete(path) Else File.WriteAllBytes(path, saved)
-        End Try
+        Keeping({"Filters/Smart_List.txt"},
+                Sub()
+                    File.WriteAllLines(Ui.Db("Filters/Smart_List.txt"), {"02 11 12 13 14 02", "01 02 03 11 12 15"})
+                    Ui.Run(Sub()
+                               Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                               CheckList({"1", "2", "3", "4", "5", "2", "0"}, "Master Database")
+                               Assert.Equal({"02", "0"}, {f.PBR.Text, f.CmbPP.Text})
+                               Assert.Equal({"1", "1"}, {f._lblNumbers_0.Text, f._lblNumbers_4.Text})
+                               Assert.Equal("2", f.lblTotalF.Text)
+                               Assert.Equal(String.Format("{0:C}", 11), f.lblw.Text)
+                               Assert.Equal(String.Format("{0:C}", 22), f.lblwpp.Text)
+                           End Sub)
+                End Sub)
     End Sub
 
 End Class

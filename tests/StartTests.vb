@@ -7,6 +7,8 @@ Public Class StartTests
     <Fact>
     Public Sub MainFormLoadsToReadyOffline()
         Ui.Run(Sub()
+                   ' A new window, as the program makes at its start; other tests may have shown the last one.
+                   EvriDor.My.MyProject.Forms.frmSYDEDEX = Nothing
                    Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                    f.Show()
                    Assert.Equal("Ready...", f.lblInformation.Text)

@@ -49,4 +49,16 @@ Public Module Ui
         Return IO.Path.Combine(My.Application.Info.DirectoryPath, "Database", relative)
     End Function
 
+    ''' <summary>Runs body, then puts the named Database files back as they were (or removes them).</summary>
+    Public Sub Keeping(names As IEnumerable(Of String), body As Action)
+        Dim saved = names.ToDictionary(Function(n) Db(n), Function(n) If(File.Exists(Db(n)), File.ReadAllBytes(Db(n)), Nothing))
+        Try
+            body()
+        Finally
+            For Each kv In saved
+                If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllBytes(kv.Key, kv.Value)
+            Next
+        End Try
+    End Sub
+
 End Module

@@ -55,39 +55,35 @@ Public Class WebJobsTests
     <Fact>
     Public Sub UpdateDatabaseRewritesTheHistoryFiles()
         Dim names = {"MM_Drawings_Compare.txt", "MM_Drawings_Compare_Top.txt", "Filters/Smart_List--(Test).txt", "Updated_Database.txt"}
-        Dim saved = names.Select(Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllBytes(Ui.Db(n)), Nothing)).ToArray()
-        Try
-            Dim question As String = Nothing
-            Ui.Run(Sub()
-                       Dim answer As New Timer With {.Interval = 100}
-                       AddHandler answer.Tick, Sub()
-                                                   ' Under Mono the message box is an open modal form.
-                                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal)
-                                                   If box IsNot Nothing Then
-                                                       question = box.Text
-                                                       box.DialogResult = DialogResult.No
-                                                   End If
-                                               End Sub
-                       answer.Start()
-                       ' The handler is private and PerformClick does nothing while the form is hidden.
-                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                       GetType(EvriDor.frmSYDEDEX).GetMethod("CmdUpdateDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.cmdUpdateDB, EventArgs.Empty})
-                       answer.Stop()
-                   End Sub)
-            Assert.Equal("Restart", question)
+        Keeping(names,
+                Sub()
+                    Dim question As String = Nothing
+                    Ui.Run(Sub()
+                               Dim answer As New Timer With {.Interval = 100}
+                               AddHandler answer.Tick, Sub()
+                                                           ' Under Mono the message box is an open modal form.
+                                                           Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal)
+                                                           If box IsNot Nothing Then
+                                                               question = box.Text
+                                                               box.DialogResult = DialogResult.No
+                                                           End If
+                                                       End Sub
+                               answer.Start()
+                               ' The handler is private and PerformClick does nothing while the form is hidden.
+                               Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                               GetType(EvriDor.frmSYDEDEX).GetMethod("CmdUpdateDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.cmdUpdateDB, EventArgs.Empty})
+                               answer.Stop()
+                           End Sub)
+                    Assert.Equal("Restart", question)
 
-            Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
-            Assert.Equal(120, history.Length)
-            Assert.StartsWith("07 10 20 42 51 18 2026-12-11", history(0))
-            Assert.StartsWith("05 08 28 47 65 03 2026-12-08", history(1))
-            Assert.StartsWith("11 22 27 40 54 23 2025-10-21", history(119))
-            Assert.Equal(history.Skip(1), File.ReadAllLines(Ui.Db("MM_Drawings_Compare_Top.txt")))
-            Assert.Equal(history.Select(Function(l) l.Substring(0, 17)), File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt")))
-        Finally
-            For i = 0 To names.Length - 1
-                If saved(i) Is Nothing Then File.Delete(Ui.Db(names(i))) Else File.WriteAllBytes(Ui.Db(names(i)), saved(i))
-            Next
-        End Try
+                    Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
+                    Assert.Equal(120, history.Length)
+                    Assert.StartsWith("07 10 20 42 51 18 2026-12-11", history(0))
+                    Assert.StartsWith("05 08 28 47 65 03 2026-12-08", history(1))
+                    Assert.StartsWith("11 22 27 40 54 23 2025-10-21", history(119))
+                    Assert.Equal(history.Skip(1), File.ReadAllLines(Ui.Db("MM_Drawings_Compare_Top.txt")))
+                    Assert.Equal(history.Select(Function(l) l.Substring(0, 17)), File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt")))
+                End Sub)
     End Sub
 
 End Class
