@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Auto Set Answers and the Set Answer Options window, through the window's own handlers and the
 ''' shipped Database (120 past draws, test-mode answers for all filters but 18 and 25). Filter21's
@@ -7,14 +5,6 @@ Imports System.Reflection
 ''' (44 times), and Filter1 scores 1 on every line.
 ''' </summary>
 Public Class AnswersTests
-
-    Private Shared Sub Click(form As Form, handler As String)
-        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {Nothing, EventArgs.Empty})
-    End Sub
-
-    Private Shared Function Row(grid As DataGridView, index As Integer) As String()
-        Return grid.Rows(index).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray()
-    End Function
 
     Private Shared Function Count(grid As DataGridView) As Integer
         Return grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
@@ -49,7 +39,7 @@ Public Class AnswersTests
                                  f.lblWb1.Text = "3" : f.lblWb2.Text = "14" : f.lblWb3.Text = "22" : f.lblWb4.Text = "37" : f.lblWb5.Text = "41" : f.lblPb.Text = "9"
                                  f.lblDd.Text = "12/11/2026" : f.Label11.Text = "$123,000,000"
                                  Try
-                                     Click(f, "btnAutoSA_Click")
+                                     CallHandler(f, "btnAutoSA_Click")
                                      Assert.Equal("03 14 22 37 41 09", File.ReadAllText(Ui.Db("Filters/Smart_List_Test.txt")))
                                      Assert.True(f.ChkFilter1.Checked AndAlso f.ChkFilter29.Checked AndAlso f.chkBoxSL.Checked)
                                      f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
@@ -94,7 +84,7 @@ Public Class AnswersTests
     ''' <summary>Opens Set Answer Options afresh, as it lists the saved files when it is made.</summary>
     Private Shared Function OpenOptions() As EvriDor.SetAnswersOptions
         EvriDor.My.MyProject.Forms.SetAnswersOptions = Nothing
-        Click(EvriDor.My.MyProject.Forms.frmSYDEDEX, "btnSAO_Click")
+        CallHandler(EvriDor.My.MyProject.Forms.frmSYDEDEX, "btnSAO_Click")
         Return EvriDor.My.MyProject.Forms.SetAnswersOptions
     End Function
 
@@ -168,7 +158,7 @@ Public Class AnswersTests
                                  Try
                                      Dim results = EvriDor.My.MyProject.Forms.SetAnswersViewResults
                                      results.dgvSAVR.Rows.Clear()
-                                     Click(o, "btnViewPreviousAnswers_Click")
+                                     CallHandler(o, "btnViewPreviousAnswers_Click")
                                      Assert.True(results.Visible)
                                      Assert.Equal({"1", "001", "07", "10", "20", "42", "51", "18", "12/11/2026 $123,000,000"}, Row(results.dgvSAVR, 0))
                                      Assert.Equal({"29", "029"}, Row(results.dgvSAVR, 28).Take(2))
@@ -219,7 +209,7 @@ Public Class AnswersTests
                        Call New TestModeAnswersAllCode().LoadTestModeAnswersAll()
                        Call New SetAnswersStatsCode().SetStatsCode()
 
-                       Click(o, "btnViewAllTMA_Click")
+                       CallHandler(o, "btnViewAllTMA_Click")
                        Assert.True(EvriDor.My.MyProject.Forms.TestModeAnswersAll.Visible)
                        Assert.Equal(1000, Count(all))
                        Assert.Equal("Filter21:", all.Columns(21).Name)
@@ -229,13 +219,13 @@ Public Class AnswersTests
                        Assert.Equal("120", Row(all, 119)(0))
                        Assert.Null(Row(all, 120)(21))
 
-                       Click(o, "btnSAStats_Click")
+                       CallHandler(o, "btnSAStats_Click")
                        Assert.True(EvriDor.My.MyProject.Forms.SetAnswersViewStats.Visible)
                        Assert.Equal(10, Count(stats))
                        Assert.Equal({"1 | 120", "34  | 44"}, Row(stats, 0).Take(2))
                        Assert.Equal({"300 | 2", "295 | 3"}, {Row(stats, 0)(20), Row(stats, 1)(20)})
 
-                       Click(o, "btnSetAnswersPer_Click")
+                       CallHandler(o, "btnSetAnswersPer_Click")
                        Assert.True(EvriDor.My.MyProject.Forms.frmGetAveragesAnswers.Visible)
                        Assert.Equal({"1 | 99%", "34  | 36%"}, Row(averages, 0).Take(2))
                        Assert.Equal({"300 | 01%", "295 | 02%"}, {Row(averages, 0)(20), Row(averages, 1)(20)})
@@ -251,7 +241,7 @@ Public Class AnswersTests
                                                    End If
                                                End Sub
                        answer.Start()
-                       Click(o, "btnAutoCA_Click")
+                       CallHandler(o, "btnAutoCA_Click")
                        answer.Stop()
                        Assert.True(answered)
                        Assert.Equal({"1", "1"}, {sa.sAF1.Text, sa.sAF1b.Text})

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The filter runs as the window starts them: a mode box (or a resume name) and some ChkFilterN
 ''' boxes, then the start handler, which each stage calls again to chain into the next. Filters
@@ -95,9 +93,9 @@ Public Class FilterRunTests
                            Prepare(f.ChkFilter21)
                            f.chkBoxSD.Checked = True
                            f.CmbResume.Items.Clear()
-                           GetType(frmSYDEDEX).GetMethod("TabSetings_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.tabSetings, EventArgs.Empty})
+                           CallHandler(f, "TabSetings_Click", f.tabSetings)
                            f.CmbResume.SelectedItem = "lotto_filter98"
-                           GetType(frmSYDEDEX).GetMethod("Button12_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnSelectResume, EventArgs.Empty})
+                           CallHandler(f, "Button12_Click", f.btnSelectResume)
                            Assert.False(f.chkBoxSD.Checked)
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
 
@@ -184,7 +182,7 @@ Public Class FilterRunTests
                    Sub()
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        f.Show()
-                       GetType(frmSYDEDEX).GetMethod("BtnDefaults_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnDefaults, EventArgs.Empty})
+                       CallHandler(f, "BtnDefaults_Click", f.btnDefaults)
                        f.txtFirstNumberMaxMD.Text = "4" : f.txtSecondNumberMaxMD.Text = "4" : f.txtThirdNumberMaxMD.Text = "12"
                        f.txtForthNumberMaxMD.Text = "21" : f.txtFifthNumberMaxMD.Text = "37"
                        Dim questions As New List(Of String)
@@ -200,7 +198,7 @@ Public Class FilterRunTests
                        ResultsSave = 3
                        answer.Start()
                        Try
-                           GetType(frmSYDEDEX).GetMethod("BtnCreate_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnCreate, EventArgs.Empty})
+                           CallHandler(f, "BtnCreate_Click", f.btnCreate)
                        Finally
                            answer.Stop()
                        End Try
@@ -286,7 +284,7 @@ Public Class FilterRunTests
                    Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                    f.lblDT.Text = "120" : f.lblFT.Text = "0" : f.lblFNM.Text = "0"
                    Start_Total = 0 : Calculate_Total = 7
-                   GetType(frmSYDEDEX).GetMethod("Timer2_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.Timer2, EventArgs.Empty})
+                   CallHandler(f, "Timer2_Tick", f.Timer2)
                    Assert.Equal(7, Remain_Time)
                    Assert.Equal("Calculations Second: (0)", f.lblPerSecond.Text)
                End Sub)

@@ -6,21 +6,15 @@ Imports System.Reflection
 ''' </summary>
 Public Class ResultsTests
 
-    ''' <summary>Calls a private member of the main window; a handler gets (sender, EventArgs.Empty).</summary>
-    Private Shared Sub Click(name As String, sender As Object, Optional isHandler As Boolean = True)
-        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-        GetType(EvriDor.frmSYDEDEX).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, If(isHandler, {sender, EventArgs.Empty}, Nothing))
-    End Sub
-
     ''' <summary>Shows a draw as Update PB Numbers leaves it, enters the page, picks the list and starts.</summary>
     Private Shared Sub CheckList(draw As String(), list As String)
         Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
         f.lblWb1.Text = draw(0) : f.lblWb2.Text = draw(1) : f.lblWb3.Text = draw(2)
         f.lblWb4.Text = draw(3) : f.lblWb5.Text = draw(4) : f.lblPb.Text = draw(5) : f.lblPp.Text = draw(6)
-        Click("TabCheck_Results_Enter", f.tabCheck_Results)
+        CallHandler(f, "TabCheck_Results_Enter", f.tabCheck_Results)
         Assert.Contains(list, f.cmbFilter.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
         f.cmbFilter.SelectedItem = list
-        Click("BtnCheck_Results_Start_Click", f.btnCheck_Results_Start)
+        CallHandler(f, "BtnCheck_Results_Start_Click", f.btnCheck_Results_Start)
     End Sub
 
     Private Shared ReadOnly Draw As String() = {"7", "10", "20", "42", "51", "18", "3"}
@@ -78,7 +72,7 @@ Public Class ResultsTests
                        ' Megaball only (not shown: no white hit), two numbers, four numbers.
                        File.WriteAllLines(path, {"01 02 03 04 05 18", "10 20 01 02 03 04", "20 07 10 42 01 05"})
                        CheckList(Draw, "lotto_filter97")
-                       Click("BtnView_Results_Click", Nothing)
+                       CallHandler(EvriDor.My.MyProject.Forms.frmSYDEDEX, "BtnView_Results_Click")
                        Dim grid = EvriDor.My.MyProject.Forms.ViewResults.DgvView_Results
                        rows = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(c.Value, "").ToString()).ToArray()).ToArray()
                        EvriDor.My.MyProject.Forms.ViewResults.Close()
@@ -103,10 +97,10 @@ Public Class ResultsTests
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        f.Show()
                        f.tabPBFS.SelectedIndex = 0
-                       Click("Update_Check_numbers", Nothing, False)
+                       GetType(frmSYDEDEX).GetMethod("Update_Check_numbers", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
                        f.cmbViewResults.SelectedItem = "lotto_filter96"
                        Assert.Equal("lotto_filter96", f.cmbViewResults.Text)
-                       Click("BtnViewResults_Click", f.btnViewResults)
+                       CallHandler(f, "BtnViewResults_Click", f.btnViewResults)
                        Assert.True(f.gViewResults.Visible)
                        Dim rows = f.dgvViewResults.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))).ToArray()
                        Assert.Equal(File.ReadAllLines(path), rows)

@@ -28,15 +28,14 @@ Public Class StatsTests
 
                        Call New Stats().GetUpdateStats()
 
-                       Dim row = Function(grid As DataGridView, number As Integer) grid.Rows(number - 1).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray()
                        Assert.Equal(70, f.DgvCounts.Rows.Count)
-                       Assert.Equal({"5", "3", "1", "0", "0", "0", "4"}, row(f.DgvCounts, 5))
-                       Assert.Equal({"5", "1", "4", "0", "0", "0", "5"}, row(f.DgvValue, 5))
-                       Assert.Equal({"70", "0", "0", "0", "0", "1", "1"}, row(f.DgvCounts, 70))
-                       Assert.Equal({"70", "0", "0", "0", "0", "4", "4"}, row(f.DgvValue, 70))
+                       Assert.Equal({"5", "3", "1", "0", "0", "0", "4"}, Row(f.DgvCounts, 4))
+                       Assert.Equal({"5", "1", "4", "0", "0", "0", "5"}, Row(f.DgvValue, 4))
+                       Assert.Equal({"70", "0", "0", "0", "0", "1", "1"}, Row(f.DgvCounts, 69))
+                       Assert.Equal({"70", "0", "0", "0", "0", "4", "4"}, Row(f.DgvValue, 69))
                        For Each never In {2, 69}
-                           Assert.Equal({CStr(never), "0", "0", "0", "0", "0", "0"}, row(f.DgvCounts, never))
-                           Assert.Equal({CStr(never), "0", "0", "0", "0", "0", "0"}, row(f.DgvValue, never))
+                           Assert.Equal({CStr(never), "0", "0", "0", "0", "0", "0"}, Row(f.DgvCounts, never - 1))
+                           Assert.Equal({CStr(never), "0", "0", "0", "0", "0", "0"}, Row(f.DgvValue, never - 1))
                        Next
                        Assert.True(TabStats_Updated)
                    Finally

@@ -1,4 +1,5 @@
 Imports System.Collections.Concurrent
+Imports System.Reflection
 Imports System.Threading
 
 ' The tests share the program's one thread, its module state and its Database folder, and some
@@ -47,6 +48,16 @@ Public Module Ui
     ''' <summary>The Database folder beside the program, as the build copies it.</summary>
     Public Function Db(relative As String) As String
         Return IO.Path.Combine(My.Application.Info.DirectoryPath, "Database", relative)
+    End Function
+
+    ''' <summary>Calls a form's private event handler as its event would, with sender and EventArgs.Empty.</summary>
+    Public Sub CallHandler(form As Form, handler As String, Optional sender As Object = Nothing)
+        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {sender, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The text of a grid row's cells.</summary>
+    Public Function Row(grid As DataGridView, index As Integer) As String()
+        Return grid.Rows(index).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)).ToArray()
     End Function
 
     ''' <summary>Runs body, then puts the named Database files back as they were (or removes them).</summary>

@@ -71,7 +71,7 @@ Public Class WebJobsTests
                                answer.Start()
                                ' The handler is private and PerformClick does nothing while the form is hidden.
                                Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                               GetType(EvriDor.frmSYDEDEX).GetMethod("CmdUpdateDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.cmdUpdateDB, EventArgs.Empty})
+                               CallHandler(f, "CmdUpdateDB_Click", f.cmdUpdateDB)
                                answer.Stop()
                            End Sub)
                     Assert.Equal("Restart", question)
