@@ -22,7 +22,7 @@ Public Class MasterDataBase
 
 
             ' This is the progress bar bound, the product of the five maxima. For example,
-            ' 5×10×20×30×40 gives 1,200,000. Kept rows are fewer, because loops start above 1 and
+            ' 5×10×20×30×40 gives 1,200,000. Kept rows are fewer, because loops start at the Min fields and
             ' must ascend.
             CounterMain = Val(frmSYDEDEX.txtFirstNumberMaxMD.Text) * _
             Val(frmSYDEDEX.txtSecondNumberMaxMD.Text) * _
@@ -53,17 +53,16 @@ Public Class MasterDataBase
 
             Dim sw As IO.StreamWriter
 
-            For N1L = 1 To Val(frmSYDEDEX.txtFirstNumberMaxMD.Text)
+            For N1L = Val(frmSYDEDEX.txtFirstNumberMinMD.Text) To Val(frmSYDEDEX.txtFirstNumberMaxMD.Text)
 
-                ' The start values 3, 11, 20 and 36 set the smallest number each position can
-                ' hold.
-                For N2L = 3 To Val(frmSYDEDEX.txtSecondNumberMaxMD.Text)
+                ' The Min fields set the smallest number each position can hold.
+                For N2L = Val(frmSYDEDEX.txtSecondNumberMinMD.Text) To Val(frmSYDEDEX.txtSecondNumberMaxMD.Text)
 
-                    For N3L = 11 To Val(frmSYDEDEX.txtThirdNumberMaxMD.Text)
+                    For N3L = Val(frmSYDEDEX.txtThirdNumberMinMD.Text) To Val(frmSYDEDEX.txtThirdNumberMaxMD.Text)
 
-                        For N4L = 20 To Val(frmSYDEDEX.txtForthNumberMaxMD.Text)
+                        For N4L = Val(frmSYDEDEX.txtForthNumberMinMD.Text) To Val(frmSYDEDEX.txtForthNumberMaxMD.Text)
 
-                            For N5L = 36 To Val(frmSYDEDEX.txtFifthNumberMaxMD.Text)
+                            For N5L = Val(frmSYDEDEX.txtFifthNumberMinMD.Text) To Val(frmSYDEDEX.txtFifthNumberMaxMD.Text)
 
                                 ' Only ascending sets pass, so repeats and reorderings of the same
                                 ' numbers are never written.

@@ -80,29 +80,37 @@ Public Class FilterRunTests
     End Sub
 
     ''' <summary>
-    ''' Entering the Settings page lists the saved lotto_filter98; choosing it and Select clears
-    ''' the mode box, and the run reads it.
+    ''' After a small-list run through stages 1 (Filter03) and 2 (Filter21), entering the Settings
+    ''' page lists lotto_filter1; choosing it and Select clears the mode box, and the run reads it
+    ''' and writes its stage (Filter26, keeps all) as lotto_filter2.txt.
     ''' </summary>
     <Fact>
-    Public Sub ResumeReadsTheChosenSavedList()
-        RunKeeping({"Filters/lotto_filter98.txt", "Filters/lotto_filter1.txt"},
+    Public Sub ResumeReadsTheChosenSavedListAndWritesTheNextStage()
+        RunKeeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt", "Filters/lotto_filter3.txt"},
                    Sub()
-                       File.WriteAllLines(Ui.Db("Filters/lotto_filter98.txt"), Lines)
+                       File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        Try
-                           Prepare(f.ChkFilter21)
+                           Prepare(f.ChkFilter3, f.ChkFilter21)
+                           f.chkBoxSD.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(2))
+
+                           f.ChkFilter26.Enabled = True : f.ChkFilter26.Checked = True
                            f.chkBoxSD.Checked = True
                            f.CmbResume.Items.Clear()
                            CallHandler(f, "TabSetings_Click", f.tabSetings)
-                           f.CmbResume.SelectedItem = "lotto_filter98"
+                           f.CmbResume.SelectedItem = "lotto_filter1"
                            CallHandler(f, "Button12_Click", f.btnSelectResume)
                            Assert.False(f.chkBoxSD.Checked)
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
 
-                           Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(1))
+                           Assert.Equal(Lines, Output(1))
+                           Assert.Equal(Lines, Output(2))
+                           Assert.Equal(3, FilterNumber)
                            Assert.Equal("Finished...", f.lblFilterName.Text)
                        Finally
-                           Restore(f, f.ChkFilter21)
+                           Restore(f, f.ChkFilter3, f.ChkFilter21, f.ChkFilter26)
                        End Try
                    End Sub)
     End Sub
@@ -135,30 +143,31 @@ Public Class FilterRunTests
     End Sub
 
     ''' <summary>
-    ''' A test-mode run with Filter04 and Filter21 over the shipped history writes
+    ''' A test-mode run with Filter04, Filter21 and Filter28 over the shipped history writes
     ''' Previous/TestMode/FilterN.txt, one line per draw of Smart_List--(Test).txt: the score alone
-    ''' in the first three characters, then the draw. The program's own answers over this history
-    ''' are shipped, so the lines match them. No stage output is written.
+    ''' in the first three characters, then the draw. The program's own answers over this history,
+    ''' each filter run alone, are shipped, so the lines match them. No stage output is written.
     ''' </summary>
     <Fact>
     Public Sub TestModeWritesOneScoreLinePerDraw()
-        Dim names = {"Previous/TestMode/Filter4.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Failed/Filter4.txt", "Previous/TestMode/Failed/Filter21.txt", "Filters/lotto_filter1.txt"}
+        Dim names = {"Previous/TestMode/Filter4.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Filter28.txt", "Filters/lotto_filter1.txt",
+                     "Previous/TestMode/Failed/Filter4.txt", "Previous/TestMode/Failed/Filter21.txt", "Previous/TestMode/Failed/Filter28.txt", "Previous/Other/Sorted_Numbers.txt"}
         RunKeeping(names,
                    Sub()
-                       Dim shipped = {File.ReadAllText(Ui.Db(names(0))), File.ReadAllText(Ui.Db(names(1)))}
-                       File.Delete(Ui.Db(names(4)))
+                       Dim shipped = names.Take(3).Select(Function(n) File.ReadAllText(Ui.Db(n))).ToArray()
+                       File.Delete(Ui.Db(names(3)))
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        Try
-                           Prepare(f.ChkFilter4, f.ChkFilter21)
+                           Prepare(f.ChkFilter4, f.ChkFilter21, f.ChkFilter28)
                            f.chkBoxTM.Checked = True
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
                            Assert.Equal("Finished...", f.lblFilterName.Text)
                        Finally
-                           Restore(f, f.ChkFilter4, f.ChkFilter21)
+                           Restore(f, f.ChkFilter4, f.ChkFilter21, f.ChkFilter28)
                        End Try
 
                        Dim draws = File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt"))
-                       For Each i In {0, 1}
+                       For Each i In {0, 1, 2}
                            Dim written = File.ReadAllLines(Ui.Db(names(i)))
                            Assert.Equal(draws.Length, written.Length)
                            For d = 0 To draws.Length - 1
@@ -167,14 +176,52 @@ Public Class FilterRunTests
                            Next
                            Assert.Equal(shipped(i), File.ReadAllText(Ui.Db(names(i))))
                        Next
-                       Assert.False(File.Exists(Ui.Db(names(4))))
+                       Assert.False(File.Exists(Ui.Db(names(3))))
                    End Sub)
     End Sub
 
     ''' <summary>
-    ''' Defaults, then small maxima, then Create, its question answered Yes and the closing restart
-    ''' question No by a timer. The loops start at 1, 3, 11, 20 and 36, so the list holds the
-    ''' ascending sets of 1-4, 3-4, 11-12, 20-21, 36-37 in loop order, each with a bonus of 01 to 25.
+    ''' Check Answers with Filter01 and Filter21, after a test-mode run and with the input name and
+    ''' stage the start leaves: Filter01 reads lotto_filter30.txt too, and Filter21 scores it as before the
+    ''' test-mode run, without writing its test-mode log.
+    ''' </summary>
+    <Fact>
+    Public Sub CheckAnswersAfterTestModeScoresTheWholeHistory()
+        Dim names = {"Answers/Filter21.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Filter4.txt", "Previous/TestMode/Failed/Filter4.txt", "Filters/lotto_filter1.txt"}
+        RunKeeping(names,
+                   Sub()
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Try
+                           Prepare(f.ChkFilter21)
+                           f.chkBoxCA.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           Dim fresh = File.ReadAllText(Ui.Db(names(0)))
+                           Dim testLog = File.ReadAllText(Ui.Db(names(1)))
+
+                           Prepare(f.ChkFilter4)
+                           f.chkBoxCA.Checked = False
+                           f.chkBoxTM.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           For Each box In {f.ChkFilter1, f.ChkFilter21}
+                               box.Enabled = True : box.Checked = True
+                           Next
+                           f.chkBoxCA.Checked = True
+                           FilterFile = "Filter29.txt" : FilterNumber = 1
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+
+                           Assert.Equal("Finished...", f.lblFilterName.Text)
+                           Assert.Equal(fresh, File.ReadAllText(Ui.Db(names(0))))
+                           Assert.Equal(testLog, File.ReadAllText(Ui.Db(names(1))))
+                       Finally
+                           Restore(f, f.ChkFilter1, f.ChkFilter4, f.ChkFilter21)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Defaults, then small ranges, then Create, its question answered Yes and the closing restart
+    ''' question No by a timer. The list holds the ascending sets of 2-4, 3-4, 11-12, 20-21, 36-37
+    ''' in loop order, each with a bonus of 01 to 25.
     ''' </summary>
     <Fact>
     Public Sub CreateMasterDatabaseWritesTheAscendingSetsInRange()
@@ -185,6 +232,8 @@ Public Class FilterRunTests
                        CallHandler(f, "BtnDefaults_Click", f.btnDefaults)
                        f.txtFirstNumberMaxMD.Text = "4" : f.txtSecondNumberMaxMD.Text = "4" : f.txtThirdNumberMaxMD.Text = "12"
                        f.txtForthNumberMaxMD.Text = "21" : f.txtFifthNumberMaxMD.Text = "37"
+                       f.txtFirstNumberMinMD.Text = "2" : f.txtSecondNumberMinMD.Text = "3" : f.txtThirdNumberMinMD.Text = "11"
+                       f.txtForthNumberMinMD.Text = "20" : f.txtFifthNumberMinMD.Text = "36"
                        Dim questions As New List(Of String)
                        Dim answer As New Timer With {.Interval = 100}
                        AddHandler answer.Tick, Sub()
@@ -205,7 +254,7 @@ Public Class FilterRunTests
                        Assert.Equal({"The Question", "Restart"}, questions)
                        Assert.Equal("Master Database Created Successfully...", f.Label5.Text)
 
-                       Dim expected = From a In Enumerable.Range(1, 4) From b In {3, 4} From c In {11, 12} From d In {20, 21} From e In {36, 37}
+                       Dim expected = From a In Enumerable.Range(2, 3) From b In {3, 4} From c In {11, 12} From d In {20, 21} From e In {36, 37}
                                       Where a < b Select String.Format("{0:00} {1:00} {2} {3} {4}", a, b, c, d, e)
                        Dim written = File.ReadAllLines(Ui.Db("Filters/Smart_List.txt"))
                        Assert.Equal(expected, written.Select(Function(l) Mid(l, 1, 14)))
@@ -215,7 +264,8 @@ Public Class FilterRunTests
 
     ''' <summary>
     ''' The input each mode box chooses, the resume name when no box is checked, and the argument
-    ''' when there is neither. Test mode alone sets Test_Mode and starts the stage at 1.
+    ''' when there is neither. Test mode alone sets Test_Mode and starts the stage at 1; a resume
+    ''' goes on from its stage, once.
     ''' </summary>
     <Fact>
     Public Sub GetFilterFileNameChoosesTheInputByModeBox()
@@ -230,9 +280,11 @@ Public Class FilterRunTests
                            Assert.Equal(If(mode.Item1 Is f.chkBoxTM, 1, 5), FilterNumber)
                        Next
                        f.chkBoxTM.Checked = False
-                       f.CmbResume.Text = "lotto_filter7"
-                       Assert.Equal("lotto_filter7.txt", GetFilterFileName("lotto_filter30.txt"))
+                       f.CmbResume.Text = "lotto_filter30"
+                       Assert.Equal("lotto_filter30.txt", GetFilterFileName("lotto_filter1.txt"))
                        Assert.False(Test_Mode)
+                       ' The resumed list is stage 30: the run's first stage is 31, counting its 120 lines.
+                       Assert.Equal({"31", "120", ""}, {CStr(FilterNumber), f.lblDT.Text, f.CmbResume.Text})
                        f.CmbResume.Text = String.Empty
                        Assert.Equal("lotto_filter30.txt", GetFilterFileName("lotto_filter30.txt"))
                    Finally
