@@ -3,10 +3,17 @@ Module GetFilterFile
     ''' <summary>
     ''' The checks run in the order MD, SD, SL, TM, and each checked branch unchecks the other
     ''' boxes, so the first checked box wins. Every branch also clears CmbResume, so a resume name
-    ''' is used only when no box is checked. With nothing selected, the argument is returned
-    ''' unchanged.
+    ''' is used only when no box is checked, and only by the run's first stage. With nothing
+    ''' selected, the argument is returned unchanged.
     ''' </summary>
     Public Function GetFilterFileName(filterFile As String) As String
+
+        ' A run that is not test mode works on the whole history again, as after the start.
+        If Test_Mode = True AndAlso frmSYDEDEX.chkBoxTM.CheckState <> CheckState.Checked Then
+            Test_Mode = False
+            Call New Last15().Last15WithSingles()
+            Call New Last15SecondPass().Last15WithSingles_Second_Pass()
+        End If
 
         If frmSYDEDEX.chkBoxMD.CheckState = CheckState.Checked Then
             Test_Mode = False
@@ -50,6 +57,11 @@ Module GetFilterFile
         If frmSYDEDEX.CmbResume.Text <> String.Empty Then
             Test_Mode = False
             filterFile = frmSYDEDEX.CmbResume.Text & ".txt"
+            ' The run goes on from the saved stage N: its first stage reads this file and writes
+            ' lotto_filter(N+1).txt.
+            FilterNumber = Val(Mid(frmSYDEDEX.CmbResume.Text, 13)) + 1
+            frmSYDEDEX.lblDT.Text = DbCount(filterFile)
+            frmSYDEDEX.CmbResume.Text = String.Empty
             frmSYDEDEX.chkBoxMD.CheckState = CheckState.Unchecked
             frmSYDEDEX.chkBoxSD.CheckState = CheckState.Unchecked
             frmSYDEDEX.chkBoxSL.CheckState = CheckState.Unchecked
