@@ -15,6 +15,7 @@ Public Class Filter01
         'Must be before Function - Used For Next File Number
         '*****************************
         FilterFile = GetFilterFile.GetFilterFileName(FilterFile)
+        If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then FilterFile = "lotto_filter30.txt" : FilterNumber = 1
         '***********************************
         Dim PtnFound As Integer = 0 '   Pattern Found Flag
         Dim PtnNum As Integer '         Pattern Number Found

@@ -130,6 +130,10 @@ Public Class Filter28
         Dim p4 = New Integer(3001) {}
         Dim p5 = New Integer(3001) {}
 
+        ' An earlier test-mode stage leaves only the oldest draw in BothLastA, so the lists are
+        ' built from the whole history, read again here.
+        Call New Last15().Last15WithSingles()
+
         'p1 sorted lowest to highest
         z = 300
         y = 1
