@@ -444,11 +444,8 @@ getcell1:   lnc = 0
             Next
             FileClose(FileNumber)
 
-            ' The WB2 scan starts at value 2 while x starts at 1, so NumCountWordH(x) holds the
-            ' first line for value x+1. In the same way, WB3, WB4 and WB5 store values x+2, x+3
-            ' and x+4 under index x, and DgvAverages shows them in that layout.
             x_count = 2
-            x = 1
+            x = 2
 
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Stats (5 of 14)"
             Application.DoEvents()
@@ -481,7 +478,7 @@ G1:         lnc = 0
             FileClose(FileNumber)
 
             x_count = 3
-            x = 1
+            x = 3
 
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Stats (6 of 14)"
             Application.DoEvents()
@@ -516,7 +513,7 @@ G2:         lnc = 0
             FileClose(FileNumber)
 
             x_count = 4
-            x = 1
+            x = 4
 
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Stats (7 of 14)"
             Application.DoEvents()
@@ -551,7 +548,7 @@ G3:         lnc = 0
             FileClose(FileNumber)
 
             x_count = 5
-            x = 1
+            x = 5
 
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Stats (8 of 14)"
             Application.DoEvents()
@@ -643,7 +640,7 @@ G4:         lnc = 0
                     HCNAddA1(x) = Math.Abs(Val(FirstNumberTotal(x))) + Math.Abs(Val(NumberPrec1(x)))
                     HCNAddT2(x) = Math.Abs(Val(SecondNumberTotal(x))) + Math.Abs(Val(NumCountWordH(x)))
                     ' The A-side sums use the average gap, and the T-side sums use the first-line
-                    ' index from the earlier scans, including their value offsets.
+                    ' index from the earlier scans.
                     HCNAddA2(x) = Math.Abs(Val(SecondNumberTotal(x))) + Math.Abs(Val(NumberPrec2(x)))
                     HCNAddT3(x) = Math.Abs(Val(ThirdNumberTotal(x))) + Math.Abs(Val(NumCountWordI(x)))
                     HCNAddA3(x) = Math.Abs(Val(ThirdNumberTotal(x))) + Math.Abs(Val(NumberPrec3(x)))
