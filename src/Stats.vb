@@ -875,6 +875,8 @@ G4:         lnc = 0
                     WordArrayAE(1) = Mid(WordArrayAD(i), 1, 2)
                     ' The draw date is read from column 19, 10 characters long.
                     PairHold(7) = Mid(WordArrayAD(i), 19, 10)
+                    Dim arrme As String() = New String() {PairHold(7), WordArrayAE(1), WordArrayAE(2), WordArrayAE(3), WordArrayAE(4), WordArrayAE(5), WordArrayAE(6)}
+                    frmSYDEDEX.DgvHistory.Rows.Add(arrme)
                     Application.DoEvents()
                 Loop
             End Using
@@ -922,8 +924,6 @@ G4:         lnc = 0
                 Dim arrme5 As String() = New String() {x, HotColdNumT5(x), HotColdNumA5(x), Hot_Numbers5(x), Cold_Numbers5(x), Hot_Cold_Neutral5(x)}
                 frmSYDEDEX.DgvHotColdWB5.Rows.Add(arrme5)
 
-                Dim arrme As String() = New String() {PairHold(7), WordArrayAE(1), WordArrayAE(2), WordArrayAE(3), WordArrayAE(4), WordArrayAE(5), WordArrayAE(6)}
-                frmSYDEDEX.DgvHistory.Rows.Add(arrme)
                 Application.DoEvents()
                 x = x + 1
             Loop
