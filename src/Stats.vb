@@ -841,13 +841,10 @@ G4:         lnc = 0
             Next i
             FileClose(FileNumber)
 
-            ' NumTwo starts at 2 on the first pass. After that it runs from 1 up to 69, then
+            ' NumTwo starts at 2 on the first pass. After that it runs from 1 up to 70, then
             ' resets to 1 and NumOne advances. The search ends once NumOne passes 70.
-            If NumTwo >= 70 Then
-                GoTo 1001
-            End If
             NumTwo = NumTwo + 1
-            If NumTwo = 70 Then
+            If NumTwo = 71 Then
                 NumTwo = 1
                 NumOne = NumOne + 1
             End If
