@@ -4,6 +4,24 @@
 Public Class StatsTests
 
     ''' <summary>
+    ''' Builds the page afresh over the given history (newest draw first), as the start does once a
+    ''' run: the module totals and pair counts that the statistics add to start empty, as do the grids.
+    ''' </summary>
+    Private Function Build(ParamArray draws As String()) As frmSYDEDEX
+        File.WriteAllLines(Ui.Db("MM_Drawings_Compare.txt"), draws)
+        For Each counts As Array In New Array() {FirstNumberTotal, SecondNumberTotal, ThirdNumberTotal, ForthNumberTotal, FifthNumberTotal, PairFirstTwoCount, PairSecondTwoCount, PairThirdTwoCount, PairForthTwoCount}
+            Array.Clear(counts, 0, counts.Length)
+        Next
+        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+        For Each grid In {f.DgvCounts, f.DgvValue, f.DgvAverages, f.DgvHistory, f.DgvPairs}
+            grid.Rows.Clear()
+        Next
+        TabStats_Updated = False
+        Call New Stats().GetUpdateStats()
+        Return f
+    End Function
+
+    ''' <summary>
     ''' Over a history of four draws, DgvCounts holds each number's count per white-ball position
     ''' and in all, and DgvValue the draws per appearance (4 draws / count, kept as a whole number)
     ''' per position and their sum; a number never drawn (2, 69) has 0 throughout. Worked by hand:
@@ -12,22 +30,9 @@ Public Class StatsTests
     ''' </summary>
     <Fact>
     Public Sub UpdateStatsCountsDrawnNumbersAndGivesZeroToTheOthers()
-        Ui.Run(Sub()
-                   Dim history = Ui.Db("MM_Drawings_Compare.txt")
-                   Dim shipped = File.ReadAllBytes(history)
-                   Try
-                       File.WriteAllLines(history, {"05 10 20 42 51 18 2026-12-11 ", "05 08 28 47 65 03 2026-12-08 ", "05 10 31 54 55 02 2026-12-04 ", "01 05 20 47 70 11 2026-12-01 "})
-                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                       ' The counts are module totals that the statistics add to, once a run.
-                       For Each totals In {FirstNumberTotal, SecondNumberTotal, ThirdNumberTotal, ForthNumberTotal, FifthNumberTotal}
-                           Array.Clear(totals, 0, totals.Length)
-                       Next
-                       f.DgvCounts.Rows.Clear()
-                       f.DgvValue.Rows.Clear()
-                       TabStats_Updated = False
-
-                       Call New Stats().GetUpdateStats()
-
+        Ui.Run(Sub() Keeping({"MM_Drawings_Compare.txt"},
+                   Sub()
+                       Dim f = Build("05 10 20 42 51 18 2026-12-11 ", "05 08 28 47 65 03 2026-12-08 ", "05 10 31 54 55 02 2026-12-04 ", "01 05 20 47 70 11 2026-12-01 ")
                        Assert.Equal(70, f.DgvCounts.Rows.Count)
                        Assert.Equal({"5", "3", "1", "0", "0", "0", "4"}, Row(f.DgvCounts, 4))
                        Assert.Equal({"5", "1", "4", "0", "0", "0", "5"}, Row(f.DgvValue, 4))
@@ -38,13 +43,25 @@ Public Class StatsTests
                            Assert.Equal({CStr(never), "0", "0", "0", "0", "0", "0"}, Row(f.DgvValue, never - 1))
                        Next
                        Assert.True(TabStats_Updated)
-                   Finally
-                       ' A failure part way leaves the history open through the program's FileOpen;
-                       ' the program's line counter closes those files first.
-                       DbCountStats(PBCompareFile)
-                       File.WriteAllBytes(history, shipped)
-                   End Try
-               End Sub)
+                   End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Over three draws: Since Last gives a number's first line per position (10 is WB2 in the
+    ''' newest draw: 1, and nowhere else), History one row a draw, newest first, and Pairs each
+    ''' first number's pair per position, up to 54 70 in WB4-WB5.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateStatsShowsSinceLastHistoryAndPairsOfEachDraw()
+        Ui.Run(Sub() Keeping({"MM_Drawings_Compare.txt"},
+                   Sub()
+                       Dim f = Build("03 10 20 42 51 18 2026-12-11 ", "05 08 28 47 65 03 2026-12-08 ", "09 11 31 54 70 02 2026-12-04 ")
+                       Assert.Equal({"10", Nothing, "1", Nothing, Nothing, Nothing}, Row(f.DgvAverages, 9))
+                       Assert.Equal(3, f.DgvHistory.Rows.Count)
+                       Assert.Equal({"2026-12-11", "03", "10", "20", "42", "51", "18"}, Row(f.DgvHistory, 0))
+                       Assert.Equal({"2026-12-04", "09", "11", "31", "54", "70", "02"}, Row(f.DgvHistory, 2))
+                       Assert.Equal({"9 11", "11 31", "31 54", "54 70"}, Row(f.DgvPairs, 2))
+                   End Sub))
     End Sub
 
 End Class
