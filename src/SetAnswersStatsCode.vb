@@ -33,7 +33,7 @@ Public Class SetAnswersStatsCode
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (1 of 29)"
 
             ' Set 1 is examined for slot 1 only, so stc1(1) is its only counted entry.
-            For Each Answer As Integer In saTMAA1
+            For Each Answer As Integer In saTMAA1.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA1(y)) = Answer Then
                     stc1(y) += 1
                     y1(y) = saTMAA1(y)
@@ -54,11 +54,11 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (2 of 29)"
 
-            ' For Each converts every element of saTMAA2 to Integer, slot 0 included, and compares
-            ' it with Val of slot y. So stc2(y) ends up as the number of elements holding the same
-            ' answer as slot y. Example: if slots 1 to 3 hold 3, 3, 5 and no other element
+            ' For Each converts every answer read into saTMAA2 to Integer, skipping the slots no
+            ' file line filled, and compares it with Val of slot y. So stc2(y) ends up as the
+            ' number of answers equal to the one in slot y. Example: if slots 1 to 3 hold 3, 3, 5 and no other element
             ' matches, then stc2(1)=2, stc2(2)=2 and stc2(3)=1.
-            For Each Answer As Integer In saTMAA2
+            For Each Answer As Integer In saTMAA2.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA2(y)) = Answer Then
                     stc2(y) += 1
                     ' y2(y) keeps the answer itself, which becomes the label in front of " | " in
@@ -78,7 +78,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (3 of 29)"
 
-            For Each Answer As Integer In saTMAA3
+            For Each Answer As Integer In saTMAA3.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA3(y)) = Answer Then
                     stc3(y) += 1
                     y3(y) = saTMAA3(y)
@@ -96,7 +96,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (4 of 29)"
 
-            For Each Answer As Integer In saTMAA4
+            For Each Answer As Integer In saTMAA4.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA4(y)) = Answer Then
                     stc4(y) += 1
                     y4(y) = saTMAA4(y)
@@ -114,7 +114,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (5 of 29)"
 
-            For Each Answer As Integer In saTMAA5
+            For Each Answer As Integer In saTMAA5.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA5(y)) = Answer Then
                     stc5(y) += 1
                     y5(y) = saTMAA5(y)
@@ -132,7 +132,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (6 of 29)"
 
-            For Each Answer As Integer In saTMAA6
+            For Each Answer As Integer In saTMAA6.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA6(y)) = Answer Then
                     stc6(y) += 1
                     y6(y) = saTMAA6(y)
@@ -150,7 +150,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (7 of 29)"
 
-            For Each Answer As Integer In saTMAA7
+            For Each Answer As Integer In saTMAA7.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA7(y)) = Answer Then
                     stc7(y) += 1
                     y7(y) = saTMAA7(y)
@@ -168,7 +168,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (8 of 29)"
 
-            For Each Answer As Integer In saTMAA8
+            For Each Answer As Integer In saTMAA8.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA8(y)) = Answer Then
                     stc8(y) += 1
                     y8(y) = saTMAA8(y)
@@ -186,7 +186,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (9 of 29)"
 
-            For Each Answer As Integer In saTMAA9
+            For Each Answer As Integer In saTMAA9.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA9(y)) = Answer Then
                     stc9(y) += 1
                     y9(y) = saTMAA9(y)
@@ -204,7 +204,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (10 of 29)"
 
-            For Each Answer As Integer In saTMAA10
+            For Each Answer As Integer In saTMAA10.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA10(y)) = Answer Then
                     stc10(y) += 1
                     y10(y) = saTMAA10(y)
@@ -222,7 +222,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (11 of 29)"
 
-            For Each Answer As Integer In saTMAA11
+            For Each Answer As Integer In saTMAA11.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA11(y)) = Answer Then
                     stc11(y) += 1
                     y11(y) = saTMAA11(y)
@@ -240,7 +240,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (12 of 29)"
 
-            For Each Answer As Integer In saTMAA12
+            For Each Answer As Integer In saTMAA12.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA12(y)) = Answer Then
                     stc12(y) += 1
                     y12(y) = saTMAA12(y)
@@ -258,7 +258,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (13 of 29)"
 
-            For Each Answer As Integer In saTMAA13
+            For Each Answer As Integer In saTMAA13.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA13(y)) = Answer Then
                     stc13(y) += 1
                     y13(y) = saTMAA13(y)
@@ -276,7 +276,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (14 of 29)"
 
-            For Each Answer As Integer In saTMAA14
+            For Each Answer As Integer In saTMAA14.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA14(y)) = Answer Then
                     stc14(y) += 1
                     y14(y) = saTMAA14(y)
@@ -294,7 +294,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (15 of 29)"
 
-            For Each Answer As Integer In saTMAA15
+            For Each Answer As Integer In saTMAA15.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA15(y)) = Answer Then
                     stc15(y) += 1
                     y15(y) = saTMAA15(y)
@@ -312,7 +312,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (16 of 29)"
 
-            For Each Answer As Integer In saTMAA16
+            For Each Answer As Integer In saTMAA16.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA16(y)) = Answer Then
                     stc16(y) += 1
                     y16(y) = saTMAA16(y)
@@ -330,7 +330,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (17 of 29)"
 
-            For Each Answer As Integer In saTMAA17
+            For Each Answer As Integer In saTMAA17.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA17(y)) = Answer Then
                     stc17(y) += 1
                     y17(y) = saTMAA17(y)
@@ -348,7 +348,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (18 of 29)"
 
-            For Each Answer As Integer In saTMAA18
+            For Each Answer As Integer In saTMAA18.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA18(y)) = Answer Then
                     stc18(y) += 1
                     y18(y) = saTMAA18(y)
@@ -366,7 +366,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (19 of 29)"
 
-            For Each Answer As Integer In saTMAA19
+            For Each Answer As Integer In saTMAA19.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA19(y)) = Answer Then
                     stc19(y) += 1
                     y19(y) = saTMAA19(y)
@@ -384,7 +384,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (20 of 29)"
 
-            For Each Answer As Integer In saTMAA20
+            For Each Answer As Integer In saTMAA20.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA20(y)) = Answer Then
                     stc20(y) += 1
                     y20(y) = saTMAA20(y)
@@ -402,7 +402,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (21 of 29)"
 
-            For Each Answer As Integer In saTMAA21
+            For Each Answer As Integer In saTMAA21.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA21(y)) = Answer Then
                     stc21(y) += 1
                     y21(y) = saTMAA21(y)
@@ -422,7 +422,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (22 of 29)"
 
-            For Each Answer As Integer In saTMAA22
+            For Each Answer As Integer In saTMAA22.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA22(y)) = Answer Then
                     stc22(y) += 1
                     y22(y) = saTMAA22(y)
@@ -440,7 +440,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (23 of 29)"
 
-            For Each Answer As Integer In saTMAA23
+            For Each Answer As Integer In saTMAA23.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA23(y)) = Answer Then
                     stc23(y) += 1
                     y23(y) = saTMAA23(y)
@@ -458,7 +458,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (24 of 29)"
 
-            For Each Answer As Integer In saTMAA24
+            For Each Answer As Integer In saTMAA24.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA24(y)) = Answer Then
                     stc24(y) += 1
                     y24(y) = saTMAA24(y)
@@ -476,7 +476,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (25 of 29)"
 
-            For Each Answer As Integer In saTMAA25
+            For Each Answer As Integer In saTMAA25.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA25(y)) = Answer Then
                     stc25(y) += 1
                     y25(y) = saTMAA25(y)
@@ -494,7 +494,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (26 of 29)"
 
-            For Each Answer As Integer In saTMAA26
+            For Each Answer As Integer In saTMAA26.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA26(y)) = Answer Then
                     stc26(y) += 1
                     y26(y) = saTMAA26(y)
@@ -512,7 +512,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (27 of 29)"
 
-            For Each Answer As Integer In saTMAA27
+            For Each Answer As Integer In saTMAA27.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA27(y)) = Answer Then
                     stc27(y) += 1
                     y27(y) = saTMAA27(y)
@@ -530,7 +530,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (28 of 29)"
 
-            For Each Answer As Integer In saTMAA28
+            For Each Answer As Integer In saTMAA28.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA28(y)) = Answer Then
                     stc28(y) += 1
                     y28(y) = saTMAA28(y)
@@ -548,7 +548,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (29 of 29)"
 
-            For Each Answer As Integer In saTMAA29
+            For Each Answer As Integer In saTMAA29.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA29(y)) = Answer Then
                     stc29(y) += 1
                     y29(y) = saTMAA29(y)
