@@ -598,133 +598,107 @@ Public Class SetAnswersStatsCode
                 ' The share is the count over the previous-filter total. For example, 37 / 100 =
                 ' 0.37. Math.Abs changes nothing when both numbers are positive.
                 pa2(i) = Math.Abs((stc2(i) / CountTotalPrevious))
-                Call RoundUp(pa2(i), 1)
-                ' Keeps only characters 3 and 4 of the text of pa2(i), so "0.37" becomes "37". The
-                ' percentage text therefore depends on the value reading as 0.xx; for example,
-                ' "0.4" gives "4".
-                pa2(i) = Mid(pa2(i), 3, 2)
+                ' The share is rounded up to a tenth and shown as a whole percentage, so 0.37
+                ' gives 40 and 1 gives 100.
+                pa2(i) = RoundUp(pa2(i), 1) * 100
             End If
             If stc3(i) > 0 Then
                 pa3(i) = Math.Abs((stc3(i) / CountTotalPrevious))
-                Call RoundUp(pa3(i), 1)
-                pa3(i) = Mid(pa3(i), 3, 2)
+                pa3(i) = RoundUp(pa3(i), 1) * 100
             End If
             If stc4(i) > 0 Then
                 pa4(i) = Math.Abs((stc4(i) / CountTotalPrevious))
-                Call RoundUp(pa4(i), 1)
-                pa4(i) = Mid(pa4(i), 3, 2)
+                pa4(i) = RoundUp(pa4(i), 1) * 100
             End If
             If stc5(i) > 0 Then
                 pa5(i) = Math.Abs((stc5(i) / CountTotalPrevious))
-                Call RoundUp(pa5(i), 1)
-                pa5(i) = Mid(pa5(i), 3, 2)
+                pa5(i) = RoundUp(pa5(i), 1) * 100
             End If
             If stc6(i) > 0 Then
                 pa6(i) = Math.Abs((stc6(i) / CountTotalPrevious))
-                Call RoundUp(pa6(i), 1)
-                pa6(i) = Mid(pa6(i), 3, 2)
+                pa6(i) = RoundUp(pa6(i), 1) * 100
             End If
             If stc7(i) > 0 Then
                 pa7(i) = Math.Abs((stc7(i) / CountTotalPrevious))
-                Call RoundUp(pa7(i), 1)
-                pa7(i) = Mid(pa7(i), 3, 2)
+                pa7(i) = RoundUp(pa7(i), 1) * 100
             End If
             If stc8(i) > 0 Then
                 pa8(i) = Math.Abs((stc8(i) / CountTotalPrevious))
-                Call RoundUp(pa8(i), 1)
-                pa8(i) = Mid(pa8(i), 3, 2)
+                pa8(i) = RoundUp(pa8(i), 1) * 100
             End If
             If stc9(i) > 0 Then
                 pa9(i) = Math.Abs((stc9(i) / CountTotalPrevious))
-                Call RoundUp(pa9(i), 1)
-                pa9(i) = Mid(pa9(i), 3, 2)
+                pa9(i) = RoundUp(pa9(i), 1) * 100
             End If
             If stc10(i) > 0 Then
                 pa10(i) = Math.Abs((stc10(i) / CountTotalPrevious))
-                Call RoundUp(pa10(i), 1)
-                pa10(i) = Mid(pa10(i), 3, 2)
+                pa10(i) = RoundUp(pa10(i), 1) * 100
             End If
             If stc11(i) > 0 Then
                 pa11(i) = Math.Abs((stc11(i) / CountTotalPrevious))
-                Call RoundUp(pa11(i), 1)
-                pa11(i) = Mid(pa11(i), 3, 2)
+                pa11(i) = RoundUp(pa11(i), 1) * 100
             End If
             If stc12(i) > 0 Then
                 pa12(i) = Math.Abs((stc12(i) / CountTotalPrevious))
-                Call RoundUp(pa12(i), 1)
-                pa12(i) = Mid(pa12(i), 3, 2)
+                pa12(i) = RoundUp(pa12(i), 1) * 100
             End If
             If stc13(i) > 0 Then
                 pa13(i) = Math.Abs((stc13(i) / CountTotalPrevious))
-                Call RoundUp(pa13(i), 1)
-                pa13(i) = Mid(pa13(i), 3, 2)
+                pa13(i) = RoundUp(pa13(i), 1) * 100
             End If
             If stc14(i) > 0 Then
                 pa14(i) = Math.Abs((stc14(i) / CountTotalPrevious))
-                Call RoundUp(pa14(i), 1)
-                pa14(i) = Mid(pa14(i), 3, 2)
+                pa14(i) = RoundUp(pa14(i), 1) * 100
             End If
             If stc15(i) > 0 Then
                 pa15(i) = Math.Abs((stc15(i) / CountTotalPrevious))
-                Call RoundUp(pa15(i), 1)
-                pa15(i) = Mid(pa15(i), 3, 2)
+                pa15(i) = RoundUp(pa15(i), 1) * 100
             End If
             If stc16(i) > 0 Then
                 pa16(i) = Math.Abs((stc16(i) / CountTotalPrevious))
-                Call RoundUp(pa16(i), 1)
-                pa16(i) = Mid(pa16(i), 3, 2)
+                pa16(i) = RoundUp(pa16(i), 1) * 100
             End If
             If stc17(i) > 0 Then
                 pa17(i) = Math.Abs((stc17(i) / CountTotalPrevious))
-                Call RoundUp(pa17(i), 1)
-                pa17(i) = Mid(pa17(i), 3, 2)
+                pa17(i) = RoundUp(pa17(i), 1) * 100
             End If
             ' Set 18 is skipped between 17 and 19.
             If stc19(i) > 0 Then
                 pa19(i) = Math.Abs((stc19(i) / CountTotalPrevious))
-                Call RoundUp(pa19(i), 1)
-                pa19(i) = Mid(pa19(i), 3, 2)
+                pa19(i) = RoundUp(pa19(i), 1) * 100
             End If
             If stc20(i) > 0 Then
                 pa20(i) = Math.Abs((stc20(i) / CountTotalPrevious))
-                Call RoundUp(pa20(i), 1)
-                pa20(i) = Mid(pa20(i), 3, 2)
+                pa20(i) = RoundUp(pa20(i), 1) * 100
             End If
             If stc21(i) > 0 Then
                 pa21(i) = Math.Abs((stc21(i) / CountTotalPrevious))
-                Call RoundUp(pa21(i), 1)
-                pa21(i) = Mid(pa21(i), 3, 2)
+                pa21(i) = RoundUp(pa21(i), 1) * 100
             End If
             If stc22(i) > 0 Then
                 pa22(i) = Math.Abs((stc22(i) / CountTotalPrevious))
-                Call RoundUp(pa22(i), 1)
-                pa22(i) = Mid(pa22(i), 3, 2)
+                pa22(i) = RoundUp(pa22(i), 1) * 100
             End If
             If stc23(i) > 0 Then
                 pa23(i) = Math.Abs((stc23(i) / CountTotalPrevious))
-                Call RoundUp(pa23(i), 1)
-                pa23(i) = Mid(pa23(i), 3, 2)
+                pa23(i) = RoundUp(pa23(i), 1) * 100
             End If
             If stc24(i) > 0 Then
                 pa24(i) = Math.Abs((stc24(i) / CountTotalPrevious))
-                Call RoundUp(pa24(i), 1)
-                pa24(i) = Mid(pa24(i), 3, 2)
+                pa24(i) = RoundUp(pa24(i), 1) * 100
             End If
             ' Set 25 is skipped between 24 and 26.
             If stc26(i) > 0 Then
                 pa26(i) = Math.Abs((stc26(i) / CountTotalPrevious))
-                Call RoundUp(pa26(i), 1)
-                pa26(i) = Mid(pa26(i), 3, 2)
+                pa26(i) = RoundUp(pa26(i), 1) * 100
             End If
             If stc27(i) > 0 Then
                 pa27(i) = Math.Abs((stc27(i) / CountTotalPrevious))
-                Call RoundUp(pa27(i), 1)
-                pa27(i) = Mid(pa27(i), 3, 2)
+                pa27(i) = RoundUp(pa27(i), 1) * 100
             End If
             If stc28(i) > 0 Then
                 pa28(i) = Math.Abs((stc28(i) / CountTotalPrevious))
-                Call RoundUp(pa28(i), 1)
-                pa28(i) = Mid(pa28(i), 3, 2)
+                pa28(i) = RoundUp(pa28(i), 1) * 100
             End If
             i = i + 1
         Loop Until i > 25
