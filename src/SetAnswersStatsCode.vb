@@ -726,7 +726,7 @@ Public Class SetAnswersStatsCode
             pa18(i) = "99"
             y25(i) = "3"
             pa25(i) = "99"
-            y29(i) = "29"
+            y29(i) = "28"
             pa29(i) = "99"
             With SetAnswersViewStats.dgvViewStats
                 ' There is one value per column in set order 1 to 29, each as "answer | count".
