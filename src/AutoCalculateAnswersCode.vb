@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Sets the paired answer boxes on SetAnswers from the course-number (pa) and answer (y) arrays,
-''' using slots 1 and 2 of each.
+''' using slots 1 and 2 of each: the lower answer goes in the first box, the higher in the b box.
 ''' </summary>
 Public Class AutoCalculateAnswersCode
 
@@ -14,8 +14,8 @@ Public Class AutoCalculateAnswersCode
         SetAnswers.Visible = True
 
         'Calculate Answers
-        'Sort By Course Number ("pa" And "y" Are Paired)
-        'We Want The Answer Name With The Lowest Course Number To Have The Lowest CrsNo
+        'Sort By Answer ("pa" And "y" Are Paired)
+        'We Want The Lowest Answer In The First Box, So Each Range Runs Low To High
         ' AF1
         If pa1(2) = "" Then
             ' The fill-in writes into pa1 and y1 themselves, so the copied second entry stays
@@ -26,11 +26,10 @@ Public Class AutoCalculateAnswersCode
             y1(2) = y1(1)
         End If
 
-        ' Only a first course number that is strictly greater swaps the order. After a fill-in
-        ' both course numbers are equal, so the Else branch runs and both boxes show the same
-        ' answer.
-        If pa1(1) > pa1(2) Then
-            SetAnswers.sAF1.Text = y1(2) 'CrsNo 2 First
+        ' Only a first answer that is strictly greater swaps the order. After a fill-in both
+        ' answers are equal, so the Else branch runs and both boxes show the same answer.
+        If Val(y1(1)) > Val(y1(2)) Then
+            SetAnswers.sAF1.Text = y1(2) 'Answer 2 First
             SetAnswers.sAF1b.Text = y1(1)
         Else
             ' Ties keep the order the answers were entered in: slot 1 goes to the first box and
@@ -45,7 +44,7 @@ Public Class AutoCalculateAnswersCode
             y2(2) = y2(1)
         End If
 
-        If pa2(1) > pa2(2) Then
+        If Val(y2(1)) > Val(y2(2)) Then
             SetAnswers.sAF2.Text = y2(2)
             SetAnswers.sAF2b.Text = y2(1)
         Else
@@ -58,7 +57,7 @@ Public Class AutoCalculateAnswersCode
             pa3(2) = pa3(1)
             y3(2) = y3(1)
         End If
-        If pa3(1) > pa3(2) Then
+        If Val(y3(1)) > Val(y3(2)) Then
             SetAnswers.sAF3.Text = y3(2)
             SetAnswers.sAF3b.Text = y3(1)
         Else
@@ -71,7 +70,7 @@ Public Class AutoCalculateAnswersCode
             pa4(2) = pa4(1)
             y4(2) = y4(1)
         End If
-        If pa4(1) > pa4(2) Then
+        If Val(y4(1)) > Val(y4(2)) Then
             SetAnswers.sAF4.Text = y4(2)
             SetAnswers.sAF4b.Text = y4(1)
         Else
@@ -85,7 +84,7 @@ Public Class AutoCalculateAnswersCode
             y5(2) = y5(1)
         End If
 
-        If pa5(1) > pa5(2) Then
+        If Val(y5(1)) > Val(y5(2)) Then
             SetAnswers.sAF5.Text = y5(2)
             SetAnswers.sAF5b.Text = y5(1)
         Else
@@ -98,7 +97,7 @@ Public Class AutoCalculateAnswersCode
             pa6(2) = pa6(1)
             y6(2) = y6(1)
         End If
-        If pa6(1) > pa6(2) Then
+        If Val(y6(1)) > Val(y6(2)) Then
             SetAnswers.sAF6.Text = y6(2)
             SetAnswers.sAF6b.Text = y6(1)
         Else
@@ -111,7 +110,7 @@ Public Class AutoCalculateAnswersCode
             pa7(2) = pa7(1)
             y7(2) = y7(1)
         End If
-        If pa7(1) > pa7(2) Then
+        If Val(y7(1)) > Val(y7(2)) Then
             SetAnswers.sAF7.Text = y7(2)
             SetAnswers.sAF7b.Text = y7(1)
         Else
@@ -125,7 +124,7 @@ Public Class AutoCalculateAnswersCode
             y8(2) = y8(1)
         End If
 
-        If pa8(1) > pa8(2) Then
+        If Val(y8(1)) > Val(y8(2)) Then
             SetAnswers.sAF8.Text = y8(2)
             SetAnswers.sAF8b.Text = y8(1)
         Else
@@ -138,7 +137,7 @@ Public Class AutoCalculateAnswersCode
             pa9(2) = pa9(1)
             y9(2) = y9(1)
         End If
-        If pa9(1) > pa9(2) Then
+        If Val(y9(1)) > Val(y9(2)) Then
             SetAnswers.sAF9.Text = y9(2)
             SetAnswers.sAF9b.Text = y9(1)
         Else
@@ -152,7 +151,7 @@ Public Class AutoCalculateAnswersCode
             y10(2) = y10(1)
         End If
 
-        If pa10(1) > pa10(2) Then
+        If Val(y10(1)) > Val(y10(2)) Then
             SetAnswers.sAF10.Text = y10(2)
             SetAnswers.sAF10b.Text = y10(1)
         Else
@@ -166,7 +165,7 @@ Public Class AutoCalculateAnswersCode
             y11(2) = y11(1)
         End If
 
-        If pa11(1) > pa11(2) Then
+        If Val(y11(1)) > Val(y11(2)) Then
             SetAnswers.sAF11.Text = y11(2)
             SetAnswers.sAF11b.Text = y11(1)
         Else
@@ -179,7 +178,7 @@ Public Class AutoCalculateAnswersCode
             pa12(2) = pa12(1)
             y12(2) = y12(1)
         End If
-        If pa12(1) > pa12(2) Then
+        If Val(y12(1)) > Val(y12(2)) Then
             SetAnswers.sAF12.Text = y12(2)
             SetAnswers.sAF12b.Text = y12(1)
         Else
@@ -193,7 +192,7 @@ Public Class AutoCalculateAnswersCode
             y13(2) = y13(1)
         End If
 
-        If pa13(1) > pa13(2) Then
+        If Val(y13(1)) > Val(y13(2)) Then
             SetAnswers.sAF13.Text = y13(2)
             SetAnswers.sAF13b.Text = y13(1)
         Else
@@ -211,7 +210,7 @@ Public Class AutoCalculateAnswersCode
             pa14(2) = pa14(1)
         End If
 
-        If pa14(1) > pa14(2) Then
+        If Val(y14(1)) > Val(y14(2)) Then
             SetAnswers.sAF14.Text = y14(2)
             SetAnswers.sAF14b.Text = y14(1)
         Else
@@ -225,7 +224,7 @@ Public Class AutoCalculateAnswersCode
             y15(2) = y15(1)
         End If
 
-        If pa15(1) > pa15(2) Then
+        If Val(y15(1)) > Val(y15(2)) Then
             SetAnswers.sAF15.Text = y15(2)
             SetAnswers.sAF15b.Text = y15(1)
         Else
@@ -239,7 +238,7 @@ Public Class AutoCalculateAnswersCode
             y16(2) = y16(1)
         End If
 
-        If pa16(1) > pa16(2) Then
+        If Val(y16(1)) > Val(y16(2)) Then
             SetAnswers.sAF16.Text = y16(2)
             SetAnswers.sAF16b.Text = y16(1)
         Else
@@ -253,7 +252,7 @@ Public Class AutoCalculateAnswersCode
             y17(2) = y17(1)
         End If
 
-        If pa17(1) > pa17(2) Then
+        If Val(y17(1)) > Val(y17(2)) Then
             SetAnswers.sAF17.Text = y17(2)
             SetAnswers.sAF17b.Text = y17(1)
         Else
@@ -267,7 +266,7 @@ Public Class AutoCalculateAnswersCode
             y18(2) = y18(1)
         End If
 
-        If pa18(1) > pa18(2) Then
+        If Val(y18(1)) > Val(y18(2)) Then
             SetAnswers.sAF18.Text = y18(2)
             SetAnswers.sAF18b.Text = y18(1)
         Else
@@ -281,7 +280,7 @@ Public Class AutoCalculateAnswersCode
             y19(2) = y19(1)
         End If
 
-        If pa19(1) > pa19(2) Then
+        If Val(y19(1)) > Val(y19(2)) Then
             SetAnswers.sAF19.Text = y19(2)
             SetAnswers.sAF19b.Text = y19(1)
         Else
@@ -295,7 +294,7 @@ Public Class AutoCalculateAnswersCode
             y20(2) = y20(1)
         End If
 
-        If pa20(1) > pa20(2) Then
+        If Val(y20(1)) > Val(y20(2)) Then
             SetAnswers.sAF20.Text = y20(2)
             SetAnswers.sAF20b.Text = y20(1)
         Else
@@ -309,7 +308,7 @@ Public Class AutoCalculateAnswersCode
             y21(2) = y21(1)
         End If
 
-        If pa21(1) > pa21(2) Then
+        If Val(y21(1)) > Val(y21(2)) Then
             SetAnswers.sAF21.Text = y21(2)
             SetAnswers.sAF21b.Text = y21(1)
         Else
@@ -323,7 +322,7 @@ Public Class AutoCalculateAnswersCode
             y22(2) = y22(1)
         End If
 
-        If pa22(1) > pa22(2) Then
+        If Val(y22(1)) > Val(y22(2)) Then
             SetAnswers.sAF22.Text = y22(2)
             SetAnswers.sAF22b.Text = y22(1)
         Else
@@ -337,7 +336,7 @@ Public Class AutoCalculateAnswersCode
             y23(2) = y23(1)
         End If
 
-        If pa23(1) > pa23(2) Then
+        If Val(y23(1)) > Val(y23(2)) Then
             SetAnswers.sAF23.Text = y23(2)
             SetAnswers.sAF23b.Text = y23(1)
         Else
@@ -351,7 +350,7 @@ Public Class AutoCalculateAnswersCode
             y24(2) = y24(1)
         End If
 
-        If pa24(1) > pa24(2) Then
+        If Val(y24(1)) > Val(y24(2)) Then
             SetAnswers.sAF24.Text = y24(2)
             SetAnswers.sAF24b.Text = y24(1)
         Else
@@ -365,7 +364,7 @@ Public Class AutoCalculateAnswersCode
             y25(2) = y25(1)
         End If
 
-        If pa25(1) > pa25(2) Then
+        If Val(y25(1)) > Val(y25(2)) Then
             SetAnswers.sAF25.Text = y25(2)
             SetAnswers.sAF25b.Text = y25(1)
         Else
@@ -379,7 +378,7 @@ Public Class AutoCalculateAnswersCode
             y26(2) = y26(1)
         End If
 
-        If pa26(1) > pa26(2) Then
+        If Val(y26(1)) > Val(y26(2)) Then
             SetAnswers.sAF26.Text = y26(2)
             SetAnswers.sAF26b.Text = y26(1)
         Else
@@ -393,7 +392,7 @@ Public Class AutoCalculateAnswersCode
             y27(2) = y27(1)
         End If
 
-        If pa27(1) > pa27(2) Then
+        If Val(y27(1)) > Val(y27(2)) Then
             SetAnswers.sAF27.Text = y27(2)
             SetAnswers.sAF27b.Text = y27(1)
         Else
@@ -407,7 +406,7 @@ Public Class AutoCalculateAnswersCode
             y28(2) = y28(1)
         End If
 
-        If pa28(1) > pa28(2) Then
+        If Val(y28(1)) > Val(y28(2)) Then
             SetAnswers.sAF28.Text = y28(2)
             SetAnswers.sAF28b.Text = y28(1)
         Else
@@ -420,7 +419,7 @@ Public Class AutoCalculateAnswersCode
             pa29(2) = pa29(1)
             y29(2) = y29(1)
         End If
-        If pa29(1) > pa29(2) Then
+        If Val(y29(1)) > Val(y29(2)) Then
             SetAnswers.sAF29.Text = y29(2)
             SetAnswers.sAF29b.Text = y29(1)
         Else
