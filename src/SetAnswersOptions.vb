@@ -50,6 +50,7 @@ Public Class SetAnswersOptions
         'Call from form window for result options
         'Make the results form visible
         With SetAnswersViewResults.dgvSAVR
+            .Rows.Clear()
             'font size config
             .ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 10, FontStyle.Bold)
 
@@ -92,7 +93,6 @@ Public Class SetAnswersOptions
         Using reader As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Answers/SAP.txt") 'open file
             i = 0
             x = 0
-            ' Rows are appended to whatever the grid already holds; nothing here clears it first.
             Do While reader.Peek() >= 0 'Loop for reading file
                 i += 1
                 x += 1
@@ -148,6 +148,7 @@ Public Class SetAnswersOptions
 
         'Call from form window for result options
         With TestModeAnswers.dgvTMA
+            .Rows.Clear()
             'font size config
             .ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 10, FontStyle.Bold)
 
@@ -244,6 +245,7 @@ Public Class SetAnswersOptions
 
         'Call from form window for result options
         With SetAnswersList.dgvSetAL
+            .Rows.Clear()
             'font size config
             .ColumnHeadersDefaultCellStyle.Font = New Font("Arial", 10, FontStyle.Bold)
 
