@@ -526,13 +526,12 @@ Public Class Filter29
                     End If
 
                     y = 0
-                    ' y ends as the number of existing SAP1 to SAP1000 files, so the name reuses
-                    ' SAP{y}.txt rather than a free one. With SAP1 to SAP3 present it picks
-                    ' SAP3.txt. With SAP1 and SAP5 present it picks SAP2.txt. With none it picks
-                    ' SAP1.txt.
+                    ' The name is the first free one of SAP1 to SAP1000. With SAP1 to SAP3 present
+                    ' it picks SAP4.txt. With SAP1 and SAP5 present it picks SAP2.txt. With none it
+                    ' picks SAP1.txt.
                     For x = 1 To 1000
                         Dim SFC As String = Dir(String.Format("{0}/Database/Answers/SAP{1}.txt", My.Application.Info.DirectoryPath, x))
-                        If Len(SFC) = 0 Then SFCn = String.Format("SAP{0}.txt", 1)
+                        If Len(SFC) = 0 Then SFCn = String.Format("SAP{0}.txt", x) : Exit For
                         If Len(SFC) > 0 Then
                             y += 1
                             SFCn = String.Format("SAP{0}.txt", y)
