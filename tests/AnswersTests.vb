@@ -17,8 +17,8 @@ Public Class AnswersTests
     ''' <summary>
     ''' Auto Set Answers writes the shown draw, padded to two digits, as the smart list and checks
     ''' every filter and the smart-list box; Start then runs all 29 filters over that one line and
-    ''' appends one "score draw date jackpot" line per filter to SAP.txt and to the saved list
-    ''' SAP1.txt. Filter 18 scores 1 for three odd and two even white balls.
+    ''' appends one "score draw date jackpot" line per filter to SAP.txt and to the next free saved
+    ''' list: SAP1.txt, then SAP2.txt. Filter 18 scores 1 for three odd and two even white balls.
     ''' </summary>
     <Fact>
     Public Sub AutoSetAnswersRunAppendsTheScoresOfAllFiltersToSAP()
@@ -31,35 +31,38 @@ Public Class AnswersTests
                                  Next
                                  Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                                  f.Show()
-                                 FilterNumber = 1
-                                 f.chkAll.Checked = False
-                                 For n As Integer = 1 To 29
-                                     f.Controls.Find("ChkFilter" & n, True)(0).Enabled = True
-                                 Next
                                  f.lblWb1.Text = "3" : f.lblWb2.Text = "14" : f.lblWb3.Text = "22" : f.lblWb4.Text = "37" : f.lblWb5.Text = "41" : f.lblPb.Text = "9"
                                  f.lblDd.Text = "12/11/2026" : f.Label11.Text = "$123,000,000"
                                  Try
-                                     CallHandler(f, "btnAutoSA_Click")
-                                     Assert.Equal("03 14 22 37 41 09", File.ReadAllText(Ui.Db("Filters/Smart_List_Test.txt")))
-                                     Assert.True(f.ChkFilter1.Checked AndAlso f.ChkFilter29.Checked AndAlso f.chkBoxSL.Checked)
-                                     f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
-                                     Assert.Equal("Finished...", f.lblFilterName.Text)
+                                     For run As Integer = 1 To 2
+                                         FilterNumber = 1
+                                         f.chkAll.Checked = False
+                                         For n As Integer = 1 To 29
+                                             f.Controls.Find("ChkFilter" & n, True)(0).Enabled = True
+                                         Next
+                                         CallHandler(f, "btnAutoSA_Click")
+                                         Assert.Equal("03 14 22 37 41 09", File.ReadAllText(Ui.Db("Filters/Smart_List_Test.txt")))
+                                         Assert.True(f.ChkFilter1.Checked AndAlso f.ChkFilter29.Checked AndAlso f.chkBoxSL.Checked)
+                                         f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                                         Assert.Equal("Finished...", f.lblFilterName.Text)
+                                     Next
                                  Finally
                                      AutoSetA = False
                                      f.chkBoxSL.Checked = False
                                  End Try
                                  Dim added = File.ReadAllLines(sap).Skip(before).ToArray()
-                                 Assert.Equal(29, added.Length)
+                                 Assert.Equal(58, added.Length)
                                  Assert.All(added, Sub(l) Assert.Matches("^\d{3} 03 14 22 37 41 09 12/11/2026 \$123,000,000$", l))
                                  Assert.StartsWith("001 ", added(17))
-                                 ' With no saved list yet, the run's lines also make the first one.
-                                 Assert.Equal(added, File.ReadAllLines(Ui.Db("Answers/SAP1.txt")))
+                                 ' With no saved list yet, each run's lines also make the next one.
+                                 Assert.Equal(added.Take(29), File.ReadAllLines(Ui.Db("Answers/SAP1.txt")))
+                                 Assert.Equal(added.Skip(29), File.ReadAllLines(Ui.Db("Answers/SAP2.txt")))
                              End Sub))
     End Sub
 
     ''' <summary>
-    ''' Choosing a filter in the test-mode answers list shows its file a row a line: the score and
-    ''' the five white balls.
+    ''' Choosing a filter in the test-mode answers list shows its file a row a line, in place of the
+    ''' filter chosen before: the score and the five white balls.
     ''' </summary>
     <Fact>
     Public Sub TestModeAnswersViewShowsScoreAndNumbersOfEachLine()
@@ -67,12 +70,13 @@ Public Class AnswersTests
                    Dim keep = FilterFile
                    Dim grid = EvriDor.My.MyProject.Forms.TestModeAnswers.dgvTMA
                    Try
-                       Dim start = Count(grid)
-                       OpenOptions().cmbTMA.SelectedItem = "Filter21"
+                       Dim o = OpenOptions()
+                       o.cmbTMA.SelectedItem = "Filter6"
+                       o.cmbTMA.SelectedItem = "Filter21"
                        Assert.True(EvriDor.My.MyProject.Forms.TestModeAnswers.Visible)
-                       Assert.Equal(start + 120, Count(grid))
-                       Assert.Equal({"300", "07", "10", "20", "42", "51"}, Row(grid, start))
-                       Assert.Equal({"295", "05", "08", "28", "47", "65"}, Row(grid, start + 1))
+                       Assert.Equal(120, Count(grid))
+                       Assert.Equal({"300", "07", "10", "20", "42", "51"}, Row(grid, 0))
+                       Assert.Equal({"295", "05", "08", "28", "47", "65"}, Row(grid, 1))
                    Finally
                        FilterFile = keep
                        EvriDor.My.MyProject.Forms.TestModeAnswers.Visible = False
@@ -124,10 +128,9 @@ Public Class AnswersTests
 
                                      Dim grid = EvriDor.My.MyProject.Forms.TestModeAnswers.dgvTMA
                                      For Each n As String In written
-                                         Dim start = Count(grid)
                                          OpenOptions().cmbTMA.SelectedItem = n
-                                         Assert.Equal(start + 3, Count(grid))
-                                         Assert.Equal({"07", "10", "20", "42", "51"}, Row(grid, start).Skip(1))
+                                         Assert.Equal(3, Count(grid))
+                                         Assert.Equal({"07", "10", "20", "42", "51"}, Row(grid, 0).Skip(1))
                                      Next
                                  Finally
                                      FilterFile = keep
@@ -144,30 +147,36 @@ Public Class AnswersTests
     End Sub
 
     ''' <summary>
-    ''' Previous answers shows SAP.txt a row a line, numbering the filters 1 to 29 and again from
-    ''' 1; choosing a saved list (SAPn, listed when the window is made) shows that file.
+    ''' Previous answers shows SAP.txt (shipped empty) a row a line, numbering the filters 1 to 29
+    ''' and again from 1, afresh each time; choosing a saved list (SAPn, listed when the window is
+    ''' made) shows that file.
     ''' </summary>
     <Fact>
     Public Sub PreviousAnswersAndSavedListViewsShowTheSAPFiles()
         Ui.Run(Sub() Keeping(SapFiles(),
                              Sub()
+                                 Dim results = EvriDor.My.MyProject.Forms.SetAnswersViewResults
+                                 CallHandler(OpenOptions(), "btnViewPreviousAnswers_Click")
+                                 Assert.Equal(0, Count(results.dgvSAVR))
                                  File.WriteAllLines(Ui.Db("Answers/SAP.txt"), Enumerable.Range(1, 30).Select(Function(n) n.ToString("000") & " 07 10 20 42 51 18 12/11/2026 $123,000,000"))
+                                 File.WriteAllLines(Ui.Db("Answers/SAP6.txt"), {"001 01 02 03 04 05 06 12/01/2026 $1"})
                                  File.WriteAllLines(Ui.Db("Answers/SAP7.txt"), {"012 03 14 22 37 41 09 12/04/2026 $5", "300 05 08 28 47 65 03 12/08/2026 $7"})
                                  Dim keep = FilterFile
                                  Dim o = OpenOptions()
                                  Try
-                                     Dim results = EvriDor.My.MyProject.Forms.SetAnswersViewResults
-                                     results.dgvSAVR.Rows.Clear()
+                                     CallHandler(o, "btnViewPreviousAnswers_Click")
                                      CallHandler(o, "btnViewPreviousAnswers_Click")
                                      Assert.True(results.Visible)
+                                     Assert.Equal(30, Count(results.dgvSAVR))
                                      Assert.Equal({"1", "001", "07", "10", "20", "42", "51", "18", "12/11/2026 $123,000,000"}, Row(results.dgvSAVR, 0))
                                      Assert.Equal({"29", "029"}, Row(results.dgvSAVR, 28).Take(2))
                                      Assert.Equal({"1", "030"}, Row(results.dgvSAVR, 29).Take(2))
 
                                      Dim list = EvriDor.My.MyProject.Forms.SetAnswersList
-                                     list.dgvSetAL.Rows.Clear()
+                                     o.cmbVSA.SelectedItem = "SAP6"
                                      o.cmbVSA.SelectedItem = "SAP7"
                                      Assert.True(list.Visible)
+                                     Assert.Equal(2, Count(list.dgvSetAL))
                                      Assert.Equal({"012", "03", "14", "22", "37", "41"}, Row(list.dgvSetAL, 0))
                                      Assert.Equal({"300", "05", "08", "28", "47", "65"}, Row(list.dgvSetAL, 1))
                                  Finally
@@ -183,9 +192,9 @@ Public Class AnswersTests
     ''' The start's test-mode statistics (LoadTestModeAnswersAll, then SetStatsCode, as FrmPBFS_Load
     ''' runs them when online) over the shipped answers: View All holds every filter's scores a row
     ''' a draw; the set-answer stats hold "answer | how many lines share it" and the averages
-    ''' "answer | share of the 120 draws%" for each set's first answers; Auto Calculate then writes
-    ''' each set's first two answers into its SetAnswers pair, the less common first (2/120 = 0.016
-    ''' gives "01", 3/120 = 0.025 gives "02", so 300 and 295 stay in that order).
+    ''' "answer | share of the 120 draws, rounded up to a tenth, %" for each set's first answers
+    ''' (Filter6's third line scores 0, as 21 lines do); Auto Calculate then writes each set's
+    ''' first two answers into its SetAnswers pair, the lower first, and Filter29's label 28.
     ''' </summary>
     <Fact>
     Public Sub StartStatsFillTheAnswerGridsAndAutoCalculateSetsTheRanges()
@@ -224,11 +233,12 @@ Public Class AnswersTests
                        Assert.Equal(10, Count(stats))
                        Assert.Equal({"1 | 120", "34  | 44"}, Row(stats, 0).Take(2))
                        Assert.Equal({"300 | 2", "295 | 3"}, {Row(stats, 0)(20), Row(stats, 1)(20)})
+                       Assert.Equal({"0   | 21", "1 | "}, {Row(stats, 2)(5), Row(stats, 0)(17)})
 
                        CallHandler(o, "btnSetAnswersPer_Click")
                        Assert.True(EvriDor.My.MyProject.Forms.frmGetAveragesAnswers.Visible)
-                       Assert.Equal({"1 | 99%", "34  | 36%"}, Row(averages, 0).Take(2))
-                       Assert.Equal({"300 | 01%", "295 | 02%"}, {Row(averages, 0)(20), Row(averages, 1)(20)})
+                       Assert.Equal({"1 | 99%", "34  | 40%"}, Row(averages, 0).Take(2))
+                       Assert.Equal({"300 | 10%", "295 | 10%", "0   | 20%"}, {Row(averages, 0)(20), Row(averages, 1)(20), Row(averages, 2)(5)})
 
                        ' Auto Calculate ends on a message box, answered by a timer.
                        Dim answered = False
@@ -245,7 +255,8 @@ Public Class AnswersTests
                        answer.Stop()
                        Assert.True(answered)
                        Assert.Equal({"1", "1"}, {sa.sAF1.Text, sa.sAF1b.Text})
-                       Assert.Equal({"300", "295"}, {sa.sAF21.Text, sa.sAF21b.Text})
+                       Assert.Equal({"295", "300", "28", "28"}, {sa.sAF21.Text, sa.sAF21b.Text, sa.sAF29.Text, sa.sAF29b.Text})
+                       Assert.All(Enumerable.Range(0, 29), Sub(n) Assert.True(Val(boxes(2 * n).Text) <= Val(boxes(2 * n + 1).Text)))
                        Assert.Equal({"34 ", "34 "}, {sa.sAF2.Text, sa.sAF2b.Text})
                        Assert.True(sa.Visible)
                    Finally
