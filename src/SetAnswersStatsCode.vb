@@ -33,7 +33,7 @@ Public Class SetAnswersStatsCode
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (1 of 29)"
 
             ' Set 1 is examined for slot 1 only, so stc1(1) is its only counted entry.
-            For Each Answer As Integer In saTMAA1
+            For Each Answer As Integer In saTMAA1.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA1(y)) = Answer Then
                     stc1(y) += 1
                     y1(y) = saTMAA1(y)
@@ -54,11 +54,11 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (2 of 29)"
 
-            ' For Each converts every element of saTMAA2 to Integer, slot 0 included, and compares
-            ' it with Val of slot y. So stc2(y) ends up as the number of elements holding the same
-            ' answer as slot y. Example: if slots 1 to 3 hold 3, 3, 5 and no other element
+            ' For Each converts every answer read into saTMAA2 to Integer, skipping the slots no
+            ' file line filled, and compares it with Val of slot y. So stc2(y) ends up as the
+            ' number of answers equal to the one in slot y. Example: if slots 1 to 3 hold 3, 3, 5 and no other element
             ' matches, then stc2(1)=2, stc2(2)=2 and stc2(3)=1.
-            For Each Answer As Integer In saTMAA2
+            For Each Answer As Integer In saTMAA2.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA2(y)) = Answer Then
                     stc2(y) += 1
                     ' y2(y) keeps the answer itself, which becomes the label in front of " | " in
@@ -78,7 +78,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (3 of 29)"
 
-            For Each Answer As Integer In saTMAA3
+            For Each Answer As Integer In saTMAA3.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA3(y)) = Answer Then
                     stc3(y) += 1
                     y3(y) = saTMAA3(y)
@@ -96,7 +96,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (4 of 29)"
 
-            For Each Answer As Integer In saTMAA4
+            For Each Answer As Integer In saTMAA4.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA4(y)) = Answer Then
                     stc4(y) += 1
                     y4(y) = saTMAA4(y)
@@ -114,7 +114,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (5 of 29)"
 
-            For Each Answer As Integer In saTMAA5
+            For Each Answer As Integer In saTMAA5.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA5(y)) = Answer Then
                     stc5(y) += 1
                     y5(y) = saTMAA5(y)
@@ -132,7 +132,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (6 of 29)"
 
-            For Each Answer As Integer In saTMAA6
+            For Each Answer As Integer In saTMAA6.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA6(y)) = Answer Then
                     stc6(y) += 1
                     y6(y) = saTMAA6(y)
@@ -150,7 +150,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (7 of 29)"
 
-            For Each Answer As Integer In saTMAA7
+            For Each Answer As Integer In saTMAA7.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA7(y)) = Answer Then
                     stc7(y) += 1
                     y7(y) = saTMAA7(y)
@@ -168,7 +168,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (8 of 29)"
 
-            For Each Answer As Integer In saTMAA8
+            For Each Answer As Integer In saTMAA8.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA8(y)) = Answer Then
                     stc8(y) += 1
                     y8(y) = saTMAA8(y)
@@ -186,7 +186,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (9 of 29)"
 
-            For Each Answer As Integer In saTMAA9
+            For Each Answer As Integer In saTMAA9.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA9(y)) = Answer Then
                     stc9(y) += 1
                     y9(y) = saTMAA9(y)
@@ -204,7 +204,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (10 of 29)"
 
-            For Each Answer As Integer In saTMAA10
+            For Each Answer As Integer In saTMAA10.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA10(y)) = Answer Then
                     stc10(y) += 1
                     y10(y) = saTMAA10(y)
@@ -222,7 +222,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (11 of 29)"
 
-            For Each Answer As Integer In saTMAA11
+            For Each Answer As Integer In saTMAA11.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA11(y)) = Answer Then
                     stc11(y) += 1
                     y11(y) = saTMAA11(y)
@@ -240,7 +240,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (12 of 29)"
 
-            For Each Answer As Integer In saTMAA12
+            For Each Answer As Integer In saTMAA12.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA12(y)) = Answer Then
                     stc12(y) += 1
                     y12(y) = saTMAA12(y)
@@ -258,7 +258,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (13 of 29)"
 
-            For Each Answer As Integer In saTMAA13
+            For Each Answer As Integer In saTMAA13.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA13(y)) = Answer Then
                     stc13(y) += 1
                     y13(y) = saTMAA13(y)
@@ -276,7 +276,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (14 of 29)"
 
-            For Each Answer As Integer In saTMAA14
+            For Each Answer As Integer In saTMAA14.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA14(y)) = Answer Then
                     stc14(y) += 1
                     y14(y) = saTMAA14(y)
@@ -294,7 +294,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (15 of 29)"
 
-            For Each Answer As Integer In saTMAA15
+            For Each Answer As Integer In saTMAA15.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA15(y)) = Answer Then
                     stc15(y) += 1
                     y15(y) = saTMAA15(y)
@@ -312,7 +312,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (16 of 29)"
 
-            For Each Answer As Integer In saTMAA16
+            For Each Answer As Integer In saTMAA16.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA16(y)) = Answer Then
                     stc16(y) += 1
                     y16(y) = saTMAA16(y)
@@ -330,7 +330,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (17 of 29)"
 
-            For Each Answer As Integer In saTMAA17
+            For Each Answer As Integer In saTMAA17.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA17(y)) = Answer Then
                     stc17(y) += 1
                     y17(y) = saTMAA17(y)
@@ -348,7 +348,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (18 of 29)"
 
-            For Each Answer As Integer In saTMAA18
+            For Each Answer As Integer In saTMAA18.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA18(y)) = Answer Then
                     stc18(y) += 1
                     y18(y) = saTMAA18(y)
@@ -366,7 +366,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (19 of 29)"
 
-            For Each Answer As Integer In saTMAA19
+            For Each Answer As Integer In saTMAA19.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA19(y)) = Answer Then
                     stc19(y) += 1
                     y19(y) = saTMAA19(y)
@@ -384,7 +384,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (20 of 29)"
 
-            For Each Answer As Integer In saTMAA20
+            For Each Answer As Integer In saTMAA20.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA20(y)) = Answer Then
                     stc20(y) += 1
                     y20(y) = saTMAA20(y)
@@ -402,7 +402,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (21 of 29)"
 
-            For Each Answer As Integer In saTMAA21
+            For Each Answer As Integer In saTMAA21.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA21(y)) = Answer Then
                     stc21(y) += 1
                     y21(y) = saTMAA21(y)
@@ -422,7 +422,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (22 of 29)"
 
-            For Each Answer As Integer In saTMAA22
+            For Each Answer As Integer In saTMAA22.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA22(y)) = Answer Then
                     stc22(y) += 1
                     y22(y) = saTMAA22(y)
@@ -440,7 +440,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (23 of 29)"
 
-            For Each Answer As Integer In saTMAA23
+            For Each Answer As Integer In saTMAA23.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA23(y)) = Answer Then
                     stc23(y) += 1
                     y23(y) = saTMAA23(y)
@@ -458,7 +458,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (24 of 29)"
 
-            For Each Answer As Integer In saTMAA24
+            For Each Answer As Integer In saTMAA24.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA24(y)) = Answer Then
                     stc24(y) += 1
                     y24(y) = saTMAA24(y)
@@ -476,7 +476,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (25 of 29)"
 
-            For Each Answer As Integer In saTMAA25
+            For Each Answer As Integer In saTMAA25.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA25(y)) = Answer Then
                     stc25(y) += 1
                     y25(y) = saTMAA25(y)
@@ -494,7 +494,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (26 of 29)"
 
-            For Each Answer As Integer In saTMAA26
+            For Each Answer As Integer In saTMAA26.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA26(y)) = Answer Then
                     stc26(y) += 1
                     y26(y) = saTMAA26(y)
@@ -512,7 +512,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (27 of 29)"
 
-            For Each Answer As Integer In saTMAA27
+            For Each Answer As Integer In saTMAA27.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA27(y)) = Answer Then
                     stc27(y) += 1
                     y27(y) = saTMAA27(y)
@@ -530,7 +530,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (28 of 29)"
 
-            For Each Answer As Integer In saTMAA28
+            For Each Answer As Integer In saTMAA28.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA28(y)) = Answer Then
                     stc28(y) += 1
                     y28(y) = saTMAA28(y)
@@ -548,7 +548,7 @@ Public Class SetAnswersStatsCode
         Do
             frmSYDEDEX.Label5.Text = "Please Wait... Calculating Set Answer Stats (29 of 29)"
 
-            For Each Answer As Integer In saTMAA29
+            For Each Answer As Integer In saTMAA29.Where(Function(a) a IsNot Nothing)
                 If Val(saTMAA29(y)) = Answer Then
                     stc29(y) += 1
                     y29(y) = saTMAA29(y)
@@ -598,133 +598,107 @@ Public Class SetAnswersStatsCode
                 ' The share is the count over the previous-filter total. For example, 37 / 100 =
                 ' 0.37. Math.Abs changes nothing when both numbers are positive.
                 pa2(i) = Math.Abs((stc2(i) / CountTotalPrevious))
-                Call RoundUp(pa2(i), 1)
-                ' Keeps only characters 3 and 4 of the text of pa2(i), so "0.37" becomes "37". The
-                ' percentage text therefore depends on the value reading as 0.xx; for example,
-                ' "0.4" gives "4".
-                pa2(i) = Mid(pa2(i), 3, 2)
+                ' The share is rounded up to a tenth and shown as a whole percentage, so 0.37
+                ' gives 40 and 1 gives 100.
+                pa2(i) = RoundUp(pa2(i), 1) * 100
             End If
             If stc3(i) > 0 Then
                 pa3(i) = Math.Abs((stc3(i) / CountTotalPrevious))
-                Call RoundUp(pa3(i), 1)
-                pa3(i) = Mid(pa3(i), 3, 2)
+                pa3(i) = RoundUp(pa3(i), 1) * 100
             End If
             If stc4(i) > 0 Then
                 pa4(i) = Math.Abs((stc4(i) / CountTotalPrevious))
-                Call RoundUp(pa4(i), 1)
-                pa4(i) = Mid(pa4(i), 3, 2)
+                pa4(i) = RoundUp(pa4(i), 1) * 100
             End If
             If stc5(i) > 0 Then
                 pa5(i) = Math.Abs((stc5(i) / CountTotalPrevious))
-                Call RoundUp(pa5(i), 1)
-                pa5(i) = Mid(pa5(i), 3, 2)
+                pa5(i) = RoundUp(pa5(i), 1) * 100
             End If
             If stc6(i) > 0 Then
                 pa6(i) = Math.Abs((stc6(i) / CountTotalPrevious))
-                Call RoundUp(pa6(i), 1)
-                pa6(i) = Mid(pa6(i), 3, 2)
+                pa6(i) = RoundUp(pa6(i), 1) * 100
             End If
             If stc7(i) > 0 Then
                 pa7(i) = Math.Abs((stc7(i) / CountTotalPrevious))
-                Call RoundUp(pa7(i), 1)
-                pa7(i) = Mid(pa7(i), 3, 2)
+                pa7(i) = RoundUp(pa7(i), 1) * 100
             End If
             If stc8(i) > 0 Then
                 pa8(i) = Math.Abs((stc8(i) / CountTotalPrevious))
-                Call RoundUp(pa8(i), 1)
-                pa8(i) = Mid(pa8(i), 3, 2)
+                pa8(i) = RoundUp(pa8(i), 1) * 100
             End If
             If stc9(i) > 0 Then
                 pa9(i) = Math.Abs((stc9(i) / CountTotalPrevious))
-                Call RoundUp(pa9(i), 1)
-                pa9(i) = Mid(pa9(i), 3, 2)
+                pa9(i) = RoundUp(pa9(i), 1) * 100
             End If
             If stc10(i) > 0 Then
                 pa10(i) = Math.Abs((stc10(i) / CountTotalPrevious))
-                Call RoundUp(pa10(i), 1)
-                pa10(i) = Mid(pa10(i), 3, 2)
+                pa10(i) = RoundUp(pa10(i), 1) * 100
             End If
             If stc11(i) > 0 Then
                 pa11(i) = Math.Abs((stc11(i) / CountTotalPrevious))
-                Call RoundUp(pa11(i), 1)
-                pa11(i) = Mid(pa11(i), 3, 2)
+                pa11(i) = RoundUp(pa11(i), 1) * 100
             End If
             If stc12(i) > 0 Then
                 pa12(i) = Math.Abs((stc12(i) / CountTotalPrevious))
-                Call RoundUp(pa12(i), 1)
-                pa12(i) = Mid(pa12(i), 3, 2)
+                pa12(i) = RoundUp(pa12(i), 1) * 100
             End If
             If stc13(i) > 0 Then
                 pa13(i) = Math.Abs((stc13(i) / CountTotalPrevious))
-                Call RoundUp(pa13(i), 1)
-                pa13(i) = Mid(pa13(i), 3, 2)
+                pa13(i) = RoundUp(pa13(i), 1) * 100
             End If
             If stc14(i) > 0 Then
                 pa14(i) = Math.Abs((stc14(i) / CountTotalPrevious))
-                Call RoundUp(pa14(i), 1)
-                pa14(i) = Mid(pa14(i), 3, 2)
+                pa14(i) = RoundUp(pa14(i), 1) * 100
             End If
             If stc15(i) > 0 Then
                 pa15(i) = Math.Abs((stc15(i) / CountTotalPrevious))
-                Call RoundUp(pa15(i), 1)
-                pa15(i) = Mid(pa15(i), 3, 2)
+                pa15(i) = RoundUp(pa15(i), 1) * 100
             End If
             If stc16(i) > 0 Then
                 pa16(i) = Math.Abs((stc16(i) / CountTotalPrevious))
-                Call RoundUp(pa16(i), 1)
-                pa16(i) = Mid(pa16(i), 3, 2)
+                pa16(i) = RoundUp(pa16(i), 1) * 100
             End If
             If stc17(i) > 0 Then
                 pa17(i) = Math.Abs((stc17(i) / CountTotalPrevious))
-                Call RoundUp(pa17(i), 1)
-                pa17(i) = Mid(pa17(i), 3, 2)
+                pa17(i) = RoundUp(pa17(i), 1) * 100
             End If
             ' Set 18 is skipped between 17 and 19.
             If stc19(i) > 0 Then
                 pa19(i) = Math.Abs((stc19(i) / CountTotalPrevious))
-                Call RoundUp(pa19(i), 1)
-                pa19(i) = Mid(pa19(i), 3, 2)
+                pa19(i) = RoundUp(pa19(i), 1) * 100
             End If
             If stc20(i) > 0 Then
                 pa20(i) = Math.Abs((stc20(i) / CountTotalPrevious))
-                Call RoundUp(pa20(i), 1)
-                pa20(i) = Mid(pa20(i), 3, 2)
+                pa20(i) = RoundUp(pa20(i), 1) * 100
             End If
             If stc21(i) > 0 Then
                 pa21(i) = Math.Abs((stc21(i) / CountTotalPrevious))
-                Call RoundUp(pa21(i), 1)
-                pa21(i) = Mid(pa21(i), 3, 2)
+                pa21(i) = RoundUp(pa21(i), 1) * 100
             End If
             If stc22(i) > 0 Then
                 pa22(i) = Math.Abs((stc22(i) / CountTotalPrevious))
-                Call RoundUp(pa22(i), 1)
-                pa22(i) = Mid(pa22(i), 3, 2)
+                pa22(i) = RoundUp(pa22(i), 1) * 100
             End If
             If stc23(i) > 0 Then
                 pa23(i) = Math.Abs((stc23(i) / CountTotalPrevious))
-                Call RoundUp(pa23(i), 1)
-                pa23(i) = Mid(pa23(i), 3, 2)
+                pa23(i) = RoundUp(pa23(i), 1) * 100
             End If
             If stc24(i) > 0 Then
                 pa24(i) = Math.Abs((stc24(i) / CountTotalPrevious))
-                Call RoundUp(pa24(i), 1)
-                pa24(i) = Mid(pa24(i), 3, 2)
+                pa24(i) = RoundUp(pa24(i), 1) * 100
             End If
             ' Set 25 is skipped between 24 and 26.
             If stc26(i) > 0 Then
                 pa26(i) = Math.Abs((stc26(i) / CountTotalPrevious))
-                Call RoundUp(pa26(i), 1)
-                pa26(i) = Mid(pa26(i), 3, 2)
+                pa26(i) = RoundUp(pa26(i), 1) * 100
             End If
             If stc27(i) > 0 Then
                 pa27(i) = Math.Abs((stc27(i) / CountTotalPrevious))
-                Call RoundUp(pa27(i), 1)
-                pa27(i) = Mid(pa27(i), 3, 2)
+                pa27(i) = RoundUp(pa27(i), 1) * 100
             End If
             If stc28(i) > 0 Then
                 pa28(i) = Math.Abs((stc28(i) / CountTotalPrevious))
-                Call RoundUp(pa28(i), 1)
-                pa28(i) = Mid(pa28(i), 3, 2)
+                pa28(i) = RoundUp(pa28(i), 1) * 100
             End If
             i = i + 1
         Loop Until i > 25
@@ -752,7 +726,7 @@ Public Class SetAnswersStatsCode
             pa18(i) = "99"
             y25(i) = "3"
             pa25(i) = "99"
-            y29(i) = "29"
+            y29(i) = "28"
             pa29(i) = "99"
             With SetAnswersViewStats.dgvViewStats
                 ' There is one value per column in set order 1 to 29, each as "answer | count".
