@@ -113,9 +113,9 @@ Partial Public Class frmSYDEDEX
         '* web site to get MM info
         Dim website As String = My.Settings.LotteryUsaAddress & "year"
 
-        '* create a reader and read the entire file
-        Dim Line() As String = New StreamReader(client.OpenRead(website)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
-        Dim Line1() As String = New StreamReader(client.OpenRead(website)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
+        '* read the entire page
+        Dim Line() As String = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
+        Dim Line1() As String = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
 
         ' Index 0 is never filled, because cmm is raised before each store and the first entry
         ' lands at index 1. This lets the same draw counter index every array below.
@@ -167,9 +167,9 @@ Partial Public Class frmSYDEDEX
 
         Dim website2 As String = My.Settings.PortalSevenAddress
 
-        '* create a reader and read the entire file
-        Dim Line2() As String = New StreamReader(client.OpenRead(website2)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
-        Dim Line3() As String = New StreamReader(client.OpenRead(website2)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
+        '* read the entire page
+        Dim Line2() As String = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
+        Dim Line3() As String = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
 
 
         Dim Count3 = 0
@@ -478,8 +478,8 @@ Partial Public Class frmSYDEDEX
         '* web site to get Mega Millions
         Dim website As String = My.Settings.LotteryUsaAddress
 
-        '* create a reader and read the entire file
-        Dim arrLines() As String = New StreamReader(client.OpenRead(website)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
+        '* read the entire page
+        Dim arrLines() As String = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
 
         Dim arrLines2(10000) As String
 
@@ -569,8 +569,8 @@ Partial Public Class frmSYDEDEX
 
         Dim website3 As String = My.Settings.PortalSevenAddress
 
-        '* create a reader and read the entire file
-        Dim arrLines3() As String = New StreamReader(client.OpenRead(website3)).ReadToEnd().Split(System.Convert.ToChar(Constants.vbLf))
+        '* read the entire page
+        Dim arrLines3() As String = client.DownloadString(website3).Split(System.Convert.ToChar(Constants.vbLf))
 
 
         'Megaplier NUmbers

@@ -35,17 +35,27 @@ Public Class WebJobsTests
         Site.WaitForExit()
     End Sub
 
-    ''' <summary>The labels show the site's latest draw, the newest one in stubs/DrawSite/draws.txt.</summary>
+    ''' <summary>
+    ''' The labels show the site's latest draw, the newest one in stubs/DrawSite/draws.txt; pressed
+    ''' twice more, with a newer draw put first there in between, they show that one.
+    ''' </summary>
     <Fact>
     Public Sub UpdatePBNumbersShowsTheLatestDraw()
-        Ui.Run(Sub()
-                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                   f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
-                   Assert.Equal({"7", "10", "20", "42", "51", "18", "2"}, {f.lblWb1.Text, f.lblWb2.Text, f.lblWb3.Text, f.lblWb4.Text, f.lblWb5.Text, f.lblPb.Text, f.lblPp.Text})
-                   Assert.Equal("12/11/2026", f.lblDd.Text)
-                   Assert.Equal("Next Drawing: Tuesday", f.lblNext_Drawing.Text)
-                   Assert.Equal("$123,000,000", f.Label11.Text)
-               End Sub)
+        ' The stand-in reads draws.txt beside it (here, beside the tests) again for every page.
+        Keeping({"../draws.txt"},
+                Sub()
+                    Ui.Run(Sub()
+                               Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                               Dim shown = Function() {f.lblWb1.Text, f.lblWb2.Text, f.lblWb3.Text, f.lblWb4.Text, f.lblWb5.Text, f.lblPb.Text, f.lblPp.Text, f.lblDd.Text, f.lblNext_Drawing.Text, f.Label11.Text}
+                               f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
+                               Assert.Equal({"7", "10", "20", "42", "51", "18", "2", "12/11/2026", "Next Drawing: Tuesday", "$123,000,000"}, shown())
+
+                               f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
+                               File.WriteAllLines(Ui.Db("../draws.txt"), {"2026-12-15 05 14 33 69 70 07 3 $130,000,000 Friday"}.Concat(File.ReadAllLines(Ui.Db("../draws.txt"))))
+                               f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
+                               Assert.Equal({"5", "14", "33", "69", "70", "7", "3", "12/15/2026", "Next Drawing: Friday", "$130,000,000"}, shown())
+                           End Sub)
+                End Sub)
     End Sub
 
     ''' <summary>
