@@ -343,10 +343,12 @@ Partial Public Class frmSYDEDEX
         Label8.Text = "Update Finished..." & vbLf & vbLf & "Successfully!"
         _ddp = 0
         ' DefaultButton2 makes No the default. Restarting makes the Load handler read the rebuilt
-        ' files again.
+        ' files again. Under Mono, Restart starts the new process but can leave this one running
+        ' without a window, so End closes it.
         Dim response As Integer = MsgBox("Restart To Load Updates?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Restart")
         If response = MsgBoxResult.Yes Then ' User chose Yes.
             Application.Restart()
+            End
         End If
 
     End Sub
