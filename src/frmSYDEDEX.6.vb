@@ -91,9 +91,9 @@ Partial Public Class frmSYDEDEX
             ' The result arrays are read from index 1 through x_Count; index 0 is never shown.
             For x = 1 To Val(x_Count)
                 ' AndAlso binds tighter than OrElse, so a row is shown when any one of the five
-                ' white-ball values lies in 1 to 68. For example, 0, 0, 12, 0, 0 is shown, while a
-                ' row whose five values are all 0 or 69 and above is skipped.
-                If WB1_DgV(x) > 0 AndAlso WB1_DgV(x) < 69 OrElse WB2_DgV(x) > 0 AndAlso WB2_DgV(x) < 69 OrElse WB3_DgV(x) > 0 AndAlso WB3_DgV(x) < 69 OrElse WB4_DgV(x) > 0 AndAlso WB4_DgV(x) < 69 OrElse WB5_DgV(x) > 0 AndAlso WB5_DgV(x) < 69 Then
+                ' white-ball values lies in 1 to 70. For example, 0, 0, 12, 0, 0 or 0, 0, 0, 69, 70
+                ' is shown, while a row whose five values are all 0 is skipped.
+                If WB1_DgV(x) > 0 AndAlso WB1_DgV(x) < 71 OrElse WB2_DgV(x) > 0 AndAlso WB2_DgV(x) < 71 OrElse WB3_DgV(x) > 0 AndAlso WB3_DgV(x) < 71 OrElse WB4_DgV(x) > 0 AndAlso WB4_DgV(x) < 71 OrElse WB5_DgV(x) > 0 AndAlso WB5_DgV(x) < 71 Then
                     ' Currency formatting follows the current culture's symbol and decimal places.
                     Dim TrmAr() As String = {WB1_DgV(x), WB2_DgV(x), WB3_DgV(x), WB4_DgV(x), WB5_DgV(x), PB_DgV(x), Format(Win_Total_DG(x), "Currency"), Format(Win_Total_PowerP_DG(x), "Currency")}
                     ViewResults.DgvView_Results.Rows.Add(TrmAr)

@@ -57,9 +57,9 @@ Public Class ResultsTests
     End Sub
 
     ''' <summary>
-    ''' A list is checked, then another in its place; View Results shows the second run's lines
-    ''' that hit a white ball, each with the numbers hit, the Megaball hit and the running total of
-    ''' 3/4-number winnings, and none of the first run's.
+    ''' A list is checked, then another in its place against a draw with 69 and 70; View Results
+    ''' shows the second run's lines that hit a white ball, 69 and 70 too, each with the numbers
+    ''' hit, the Megaball hit and the running total of 3/4-number winnings, and none of the first run's.
     ''' </summary>
     <Fact>
     Public Sub ViewResultsShowsTheLastCheckedLines()
@@ -69,9 +69,9 @@ Public Class ResultsTests
             Ui.Run(Sub()
                        File.WriteAllLines(path, {"07 10 20 42 03 18", "07 10 20 01 02 03", "01 02 03 04 05 06"})
                        CheckList(Draw, "lotto_filter97")
-                       ' Megaball only (not shown: no white hit), two numbers, four numbers.
-                       File.WriteAllLines(path, {"01 02 03 04 05 18", "10 20 01 02 03 04", "20 07 10 42 01 05"})
-                       CheckList(Draw, "lotto_filter97")
+                       ' Megaball only (not shown: no white hit), two numbers, four numbers, 69 and 70 with the Megaball.
+                       File.WriteAllLines(path, {"01 02 03 04 05 18", "10 20 01 02 03 04", "20 07 10 69 01 05", "01 02 03 69 70 18"})
+                       CheckList({"7", "10", "20", "69", "70", "18", "3"}, "lotto_filter97")
                        CallHandler(EvriDor.My.MyProject.Forms.frmSYDEDEX, "BtnView_Results_Click")
                        Dim grid = EvriDor.My.MyProject.Forms.ViewResults.DgvView_Results
                        rows = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(c.Value, "").ToString()).ToArray()).ToArray()
@@ -80,8 +80,9 @@ Public Class ResultsTests
             ' The view form's own Load, on its first showing, drops the Megaplier column and adds
             ' blank rows after the results.
             Assert.Equal({"10", "20", "", "", "", "", String.Format("{0:C}", 0)}, rows(0).Take(7))
-            Assert.Equal({"20", "07", "10", "42", "", "", String.Format("{0:C}", 100)}, rows(1).Take(7))
-            Assert.All(rows.Skip(2), Sub(r) Assert.Equal("", String.Concat(r)))
+            Assert.Equal({"20", "07", "10", "69", "", "", String.Format("{0:C}", 100)}, rows(1).Take(7))
+            Assert.Equal({"", "", "", "69", "70", "18", String.Format("{0:C}", 100)}, rows(2).Take(7))
+            Assert.All(rows.Skip(3), Sub(r) Assert.Equal("", String.Concat(r)))
         Finally
             File.Delete(path)
         End Try
