@@ -170,6 +170,11 @@ Public Class PrintTickets
 
     Private ReadOnly _pbEndLine2 As Integer
 
+    ' The list chosen in this window's box. These hide mdlPublic's FilterFile and FileLength, which
+    ' other jobs change, so printing reads the chosen list whatever ran in between.
+    Private FilterFile As String
+    Private FileLength As Integer
+
 
 #End Region
 

@@ -6,7 +6,8 @@ Public Class PrintTicketsTests
     ''' <summary>
     ''' Prints the form's own document for a chosen list of 31 lines into a preview: six tickets of
     ''' five plays fill page 1 and line 31 goes on to page 2. A page bitmap is in hundredths of an
-    ''' inch, the margin corner at (100, 100), PLAY A to E 124 apart.
+    ''' inch, the margin corner at (100, 100), PLAY A to E 124 apart. The list is the one chosen in
+    ''' the window, whatever other jobs leave in the shared FilterFile and FileLength afterwards.
     ''' </summary>
     <Fact>
     Public Sub PrintPageMarksEachPlayAndGoesOnToMorePages()
@@ -15,6 +16,7 @@ Public Class PrintTicketsTests
                    Dim f = EvriDor.My.MyProject.Forms.PrintTickets
                    f.Show()
                    f.CmbSelectDatabase.SelectedItem = "lotto_filter99"
+                   FilterFile = "lotto_filter30" : FileLength = 4
                    f.CkbQPPMNA.Checked = True
                    f.CkbMD4.Checked = True
                    Dim preview = Function()
