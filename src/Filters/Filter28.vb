@@ -130,9 +130,9 @@ Public Class Filter28
         Dim p4 = New Integer(3001) {}
         Dim p5 = New Integer(3001) {}
 
-        ' An earlier test-mode stage leaves only the oldest draw in BothLastA, so the lists are
-        ' built from the whole history, read again here.
-        Call New Last15().Last15WithSingles()
+        ' An earlier test-mode stage leaves only the oldest draw in BothLastA, so in test mode the
+        ' lists are built from the whole history, read again here (TestModeiCount is still 0).
+        If Test_Mode = True Then Call New Last15().Last15WithSingles()
 
         'p1 sorted lowest to highest
         z = 300
