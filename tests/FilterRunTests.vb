@@ -47,22 +47,30 @@ Public Class FilterRunTests
         Return File.ReadAllLines(Ui.Db("Filters/lotto_filter" & n & ".txt"))
     End Function
 
+    ' What a small-list run of up to three stages reads and writes.
+    Private ReadOnly SmallListFiles As String() = {"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt", "Filters/lotto_filter3.txt"}
+
+    ''' <summary>Writes Lines as the small list and runs the boxes' stages over it.</summary>
+    Private Sub RunSmallList(f As frmSYDEDEX, ParamArray boxes As CheckBox())
+        File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
+        Prepare(boxes)
+        f.chkBoxSD.Checked = True
+        f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+    End Sub
+
     ''' <summary>
     ''' The small list with boxes 26, 3 and 21 checked: stage 1 is Filter03 (keeps all), stage 2
     ''' Filter21 (drops the third line), stage 3 Filter26 (keeps all), each ticked and unchecked.
     ''' </summary>
     <Fact>
     Public Sub SmallListRunsEachCheckedStageInOrder()
-        RunKeeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt", "Filters/lotto_filter3.txt"},
+        RunKeeping(SmallListFiles,
                    Sub()
-                       File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        Dim boxes = {f.ChkFilter26, f.ChkFilter3, f.ChkFilter21}
                        Try
-                           Prepare(boxes)
-                           f.chkBoxSD.Checked = True
                            f.picCheck03.Visible = False : f.picCheck21.Visible = False : f.picCheck26.Visible = False
-                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           RunSmallList(f, boxes)
 
                            Assert.Equal(Lines, Output(1))
                            Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(2))
@@ -86,14 +94,11 @@ Public Class FilterRunTests
     ''' </summary>
     <Fact>
     Public Sub ResumeReadsTheChosenSavedListAndWritesTheNextStage()
-        RunKeeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt", "Filters/lotto_filter2.txt", "Filters/lotto_filter3.txt"},
+        RunKeeping(SmallListFiles,
                    Sub()
-                       File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                        Try
-                           Prepare(f.ChkFilter3, f.ChkFilter21)
-                           f.chkBoxSD.Checked = True
-                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           RunSmallList(f, f.ChkFilter3, f.ChkFilter21)
                            Assert.Equal({Lines(0), Lines(1), Lines(3)}, Output(2))
 
                            f.ChkFilter26.Enabled = True : f.ChkFilter26.Checked = True
