@@ -8,9 +8,11 @@ Module GetFilterFile
     ''' </summary>
     Public Function GetFilterFileName(filterFile As String) As String
 
-        ' A run that is not test mode works on the whole history again, as after the start.
+        ' A run that is not test mode works on the whole history again, as after the start, when
+        ' only test mode has filled Filter28's position lists.
         If Test_Mode = True AndAlso frmSYDEDEX.chkBoxTM.CheckState <> CheckState.Checked Then
             Test_Mode = False
+            ReDim fpo(100000), spo(100000), tpo(100000), frpo(100000), fipo(100000)
             Call New Last15().Last15WithSingles()
             Call New Last15SecondPass().Last15WithSingles_Second_Pass()
         End If

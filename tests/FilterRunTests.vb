@@ -186,28 +186,33 @@ Public Class FilterRunTests
     End Sub
 
     ''' <summary>
-    ''' Check Answers with Filter01 and Filter21, after a test-mode run and with the input name and
-    ''' stage the start leaves: Filter01 reads lotto_filter30.txt too, and Filter21 scores it as before the
-    ''' test-mode run, without writing its test-mode log.
+    ''' Check Answers with Filter01, Filter21 and Filter28, after a test-mode run and with the input
+    ''' name and stage the start leaves: Filter01 reads lotto_filter30.txt too, and Filter21 and
+    ''' Filter28 score it as before the test-mode run, without writing Filter21's test-mode log.
     ''' </summary>
     <Fact>
     Public Sub CheckAnswersAfterTestModeScoresTheWholeHistory()
-        Dim names = {"Answers/Filter21.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Filter4.txt", "Previous/TestMode/Failed/Filter4.txt", "Filters/lotto_filter1.txt"}
+        Dim names = {"Answers/Filter21.txt", "Previous/TestMode/Filter21.txt", "Previous/TestMode/Filter4.txt", "Previous/TestMode/Failed/Filter4.txt", "Filters/lotto_filter1.txt", "Answers/Filter28.txt", "Filters/lotto_filter30.txt"}
         RunKeeping(names,
                    Sub()
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       ' Test mode leaves the oldest draw's numbers (11 22 27 40 54) in Filter28's
+                       ' position lists, where 02 then 07 matches 27; after the start they are empty.
+                       File.WriteAllLines(Ui.Db(names(6)), {"02 07 30 40 50 10", "07 10 20 42 51 18"})
+                       ReDim fpo(100000), spo(100000), tpo(100000), frpo(100000), fipo(100000)
                        Try
-                           Prepare(f.ChkFilter21)
+                           Prepare(f.ChkFilter21, f.ChkFilter28)
                            f.chkBoxCA.Checked = True
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
                            Dim fresh = File.ReadAllText(Ui.Db(names(0)))
+                           Dim fresh28 = File.ReadAllText(Ui.Db(names(5)))
                            Dim testLog = File.ReadAllText(Ui.Db(names(1)))
 
                            Prepare(f.ChkFilter4)
                            f.chkBoxCA.Checked = False
                            f.chkBoxTM.Checked = True
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
-                           For Each box In {f.ChkFilter1, f.ChkFilter21}
+                           For Each box In {f.ChkFilter1, f.ChkFilter21, f.ChkFilter28}
                                box.Enabled = True : box.Checked = True
                            Next
                            f.chkBoxCA.Checked = True
@@ -217,8 +222,9 @@ Public Class FilterRunTests
                            Assert.Equal("Finished...", f.lblFilterName.Text)
                            Assert.Equal(fresh, File.ReadAllText(Ui.Db(names(0))))
                            Assert.Equal(testLog, File.ReadAllText(Ui.Db(names(1))))
+                           Assert.Equal(fresh28, File.ReadAllText(Ui.Db(names(5))))
                        Finally
-                           Restore(f, f.ChkFilter1, f.ChkFilter4, f.ChkFilter21)
+                           Restore(f, f.ChkFilter1, f.ChkFilter4, f.ChkFilter21, f.ChkFilter28)
                        End Try
                    End Sub)
     End Sub
