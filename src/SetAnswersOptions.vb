@@ -295,10 +295,10 @@ Public Class SetAnswersOptions
                     al(i) = "000"
                 End If
 
-                If Val(al(i)) = 1 Then
+                If Len(al(i)) = 1 Then
                     al(i) = "00" & al(i)
                 End If
-                If Val(al(i)) = 2 Then
+                If Len(al(i)) = 2 Then
                     al(i) = "0" & al(i)
                 End If
 

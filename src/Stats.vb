@@ -244,7 +244,7 @@ Public Class Stats
             ' This step is optional. When no filter file is found, every HCNAdd count stays 0 and
             ' DgvSCount shows zeros.
             Dim PreFilterCheckName As String = "lotto_filter0.txt"
-            If File.Exists(PreFilterCheckName) Then
+            If File.Exists(My.Application.Info.DirectoryPath & "/Database/Filters/" & PreFilterCheckName) Then
                 fname = PreFilterCheckName
                 i = 0
                 ' The filter file is read line by line until the end. Only the count arrays are

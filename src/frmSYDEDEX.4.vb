@@ -24,8 +24,10 @@ Partial Public Class frmSYDEDEX
     End Property
 
     Sub BtnUpdatePB_Numbers_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUpdatePB_Numbers.Click
-        ' Kept so that a running filter's status can be restored after the download.
+        ' Kept so that a running filter's status can be restored after the download, and the
+        ' Update tab's text once the numbers are shown.
         Dim PrevStatus As String = Label5.Text
+        Dim PrevUpdateStatus As String = Label8.Text
         picWait.Visible = True
         picUpdateWait.Visible = True
         Label5.Text = "(Connecting)"
@@ -39,6 +41,7 @@ Partial Public Class frmSYDEDEX
         Application.DoEvents()
         Label5.Text = "Select Filters To Run... (Ready)"
         picUpdateWait.Visible = False
+        Label8.Text = PrevUpdateStatus
         tabPBFS.Enabled = True
         ' Only the finished text or the initial title means no filter run is in progress.
         ' Otherwise the run's wait image stays shown and the status saved before the download is

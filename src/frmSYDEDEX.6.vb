@@ -75,7 +75,9 @@ Partial Public Class frmSYDEDEX
         ' Val returns 0 for empty or non-numeric text, so a blank total counts as nothing to view.
         If Val(lblTotalF.Text) > 0 Then
             ' ViewResults is the default form instance, reused on every click, so old rows are
-            ' cleared first to avoid appending them again.
+            ' cleared first to avoid appending them again. It is shown first, so that its Load, on
+            ' the first showing, runs before the grid is set up and filled.
+            ViewResults.Show()
             ViewResults.DgvView_Results.Rows.Clear()
             With ViewResults.DgvView_Results
                 .ColumnCount = 8
@@ -110,7 +112,6 @@ Partial Public Class frmSYDEDEX
                 .RowsDefaultCellStyle.BackColor = Color.White
                 .AlternatingRowsDefaultCellStyle.BackColor = Color.LightGoldenrodYellow
             End With
-            ViewResults.Show()
 
         Else
             MsgBox("Nothing To View..." & vbLf & "Run Filter Results First.")

@@ -174,6 +174,7 @@ Public Class AnswersTests
 
                                      Dim list = EvriDor.My.MyProject.Forms.SetAnswersList
                                      o.cmbVSA.SelectedItem = "SAP6"
+                                     Assert.Equal({"001", "01", "02", "03", "04", "05"}, Row(list.dgvSetAL, 0))
                                      o.cmbVSA.SelectedItem = "SAP7"
                                      Assert.True(list.Visible)
                                      Assert.Equal(2, Count(list.dgvSetAL))

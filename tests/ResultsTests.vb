@@ -72,17 +72,19 @@ Public Class ResultsTests
                        ' Megaball only (not shown: no white hit), two numbers, four numbers, 69 and 70 with the Megaball.
                        File.WriteAllLines(path, {"01 02 03 04 05 18", "10 20 01 02 03 04", "20 07 10 69 01 05", "01 02 03 69 70 18"})
                        CheckList({"7", "10", "20", "69", "70", "18", "3"}, "lotto_filter97")
+                       Dim shown = Function() EvriDor.My.MyProject.Forms.ViewResults.DgvView_Results.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(c.Value, "").ToString()).ToArray()).ToArray()
                        CallHandler(EvriDor.My.MyProject.Forms.frmSYDEDEX, "BtnView_Results_Click")
-                       Dim grid = EvriDor.My.MyProject.Forms.ViewResults.DgvView_Results
-                       rows = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(c.Value, "").ToString()).ToArray()).ToArray()
+                       rows = shown()
+                       ' The first showing of the view shows the same as a later click.
+                       CallHandler(EvriDor.My.MyProject.Forms.frmSYDEDEX, "BtnView_Results_Click")
+                       Assert.Equal(shown(), rows)
                        EvriDor.My.MyProject.Forms.ViewResults.Close()
                    End Sub)
-            ' The view form's own Load, on its first showing, drops the Megaplier column and adds
-            ' blank rows after the results.
+            Assert.Equal(3, rows.Length)
+            Assert.All(rows, Sub(r) Assert.Equal(8, r.Length))
             Assert.Equal({"10", "20", "", "", "", "", String.Format("{0:C}", 0)}, rows(0).Take(7))
             Assert.Equal({"20", "07", "10", "69", "", "", String.Format("{0:C}", 100)}, rows(1).Take(7))
             Assert.Equal({"", "", "", "69", "70", "18", String.Format("{0:C}", 100)}, rows(2).Take(7))
-            Assert.All(rows.Skip(3), Sub(r) Assert.Equal("", String.Concat(r)))
         Finally
             File.Delete(path)
         End Try

@@ -13,7 +13,7 @@ Public Class StatsTests
             Array.Clear(counts, 0, counts.Length)
         Next
         Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-        For Each grid In {f.DgvCounts, f.DgvValue, f.DgvAverages, f.DgvHistory, f.DgvPairs}
+        For Each grid In {f.DgvCounts, f.DgvSCount, f.DgvValue, f.DgvAverages, f.DgvHistory, f.DgvPairs}
             grid.Rows.Clear()
         Next
         TabStats_Updated = False
@@ -61,6 +61,21 @@ Public Class StatsTests
                        Assert.Equal({"2026-12-11", "03", "10", "20", "42", "51", "18"}, Row(f.DgvHistory, 0))
                        Assert.Equal({"2026-12-04", "09", "11", "31", "54", "70", "02"}, Row(f.DgvHistory, 2))
                        Assert.Equal({"9 11", "11 31", "31 54", "54 70"}, Row(f.DgvPairs, 2))
+                   End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Filtered Count counts each number of Database/Filters/lotto_filter0.txt per field, the
+    ''' Megaball in the MB column: 5 is WB1 twice, 18 the Megaball twice.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateStatsCountsTheNumbersOfTheFilteredList()
+        Ui.Run(Sub() Keeping({"MM_Drawings_Compare.txt", "Filters/lotto_filter0.txt"},
+                   Sub()
+                       File.WriteAllLines(Ui.Db("Filters/lotto_filter0.txt"), {"05 10 20 42 51 18", "05 11 20 43 52 18", "06 10 21 42 53 03"})
+                       Dim f = Build("03 10 20 42 51 18 2026-12-11 ")
+                       Assert.Equal({"5", "2", "0", "0", "0", "0", "0"}, Row(f.DgvSCount, 4))
+                       Assert.Equal({"18", "0", "0", "0", "0", "0", "2"}, Row(f.DgvSCount, 17))
                    End Sub))
     End Sub
 

@@ -49,6 +49,7 @@ Public Class WebJobsTests
                                Dim shown = Function() {f.lblWb1.Text, f.lblWb2.Text, f.lblWb3.Text, f.lblWb4.Text, f.lblWb5.Text, f.lblPb.Text, f.lblPp.Text, f.lblDd.Text, f.lblNext_Drawing.Text, f.Label11.Text}
                                f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
                                Assert.Equal({"7", "10", "20", "42", "51", "18", "2", "12/11/2026", "Next Drawing: Tuesday", "$123,000,000"}, shown())
+                               Assert.DoesNotContain("(Retrieving Numbers)", f.Label8.Text)
 
                                f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
                                File.WriteAllLines(Ui.Db("../draws.txt"), {"2026-12-15 05 14 33 69 70 07 3 $130,000,000 Friday"}.Concat(File.ReadAllLines(Ui.Db("../draws.txt"))))
