@@ -8,8 +8,8 @@ Module GetFilterFile
     ''' </summary>
     Public Function GetFilterFileName(filterFile As String) As String
 
-        ' A run that is not test mode works on the whole history again, as after the start, when
-        ' only test mode has filled Filter28's position lists.
+        ' A run that is not test mode works on the whole history again, as after the start: the
+        ' position lists that only test mode fills (read by Filter28) are emptied again.
         If Test_Mode = True AndAlso frmSYDEDEX.chkBoxTM.CheckState <> CheckState.Checked Then
             Test_Mode = False
             ReDim fpo(100000), spo(100000), tpo(100000), frpo(100000), fipo(100000)
