@@ -354,9 +354,11 @@ SkipCD:
 NextFilter_File:
         'Tell program to load next filter file.
         If Next_File = True Then
-            ' With no match, FilterNumber stays the same, so the next run rebuilds the same stage
-            ' number.
             FilterNumber = FilterNumber + 1
+        Else
+            ' With no match, FilterNumber stays the same, so the next stage reads this stage's
+            ' input again: lblDT goes back to that input's line count.
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 DontSaveOrLoad:
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)" : frmSYDEDEX.Label5.Text = "Cleaning..."   'Screen Update

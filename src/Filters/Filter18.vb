@@ -119,8 +119,9 @@ SLSkip18:
                 Dim sr As New System.IO.StreamWriter(Path & FilterFileSave, True) : Dim rs As Integer = ResultsSave : x = 1 : Do While x <= rs : sr.WriteLine(ResultsArray(x)) : With frmSYDEDEX.PBarMain : .Maximum = ResultsSave : .Minimum = 0 : .Value = x : End With : ResultsArray(x) = Nothing : My.Application.DoEvents() : x += 1 : Loop : sr.Close()
             End If
         End If
-        ' The next stage is used only if some line was kept.
-        If Next_File = True Then FilterNumber += 1
+        ' The next stage is used only if some line was kept. Otherwise the next stage reads this
+        ' stage's input again, so lblDT goes back to that input's line count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)" : frmSYDEDEX.Label5.Text = "Cleaning..." : Erase RL1 : Erase ResultsArray : My.Application.DoEvents()
         With frmSYDEDEX

@@ -278,8 +278,9 @@ Public Class Filter19
             ResultsF.Close()
         End If
 
-        ' The stage number advances only if at least one combination matched.
-        If Next_File = True Then FilterNumber += 1
+        ' The stage number advances only if at least one combination matched. Otherwise the next
+        ' stage reads this stage's input again, so lblDT goes back to that input's line count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)" : frmSYDEDEX.Label5.Text = "Cleaning..."
         ' The start handler is called last, after the results file is closed.
         Erase FltrAr : Erase FileArray : Erase ResultsArray : My.Application.DoEvents() : frmSYDEDEX.lblFilterName.Text = "Finished..." : frmSYDEDEX.Label5.Text = "Finished..." : frmSYDEDEX.lblMatch.Text = "..." : frmSYDEDEX.picWait.Visible = False : frmSYDEDEX.CmdStartm_Click_1(Nothing, EventArgs.Empty)

@@ -479,9 +479,11 @@ CLEARx21:
         End If
 
         ' Without a match no file is written, so the number stays and the next filter reads the
-        ' same input.
+        ' same input: lblDT goes back to that input's line count.
         If Next_File = True Then
             FilterNumber += 1
+        Else
+            frmSYDEDEX.lblDT.Text = CStr(FileLength)
         End If
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

@@ -172,8 +172,9 @@ Public Class Filter21
                 sw.Close()
             End If
         End If
-        ' The stage number advances only if at least one line matched.
-        If Next_File = True Then FilterNumber += 1
+        ' The stage number advances only if at least one line matched. Otherwise the next stage
+        ' reads this stage's input again, so lblDT goes back to that input's line count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)" : frmSYDEDEX.Label5.Text = "Cleaning..." : Erase RL1 : Erase ResultsArray : My.Application.DoEvents()
         With frmSYDEDEX
             ' Calling the start handler chains the run into the next filter.

@@ -612,8 +612,9 @@ Public Class Filter22
             End If
         End If
         ' Done after saving, so the next stage reads lotto_filter{FilterNumber-1}.txt, which is
-        ' the file just written.
-        If Next_File = True Then : FilterNumber = FilterNumber + 1 : End If
+        ' the file just written. With no line kept, the next stage reads this stage's input again,
+        ' so lblDT goes back to that input's line count.
+        If Next_File = True Then : FilterNumber = FilterNumber + 1 : Else : frmSYDEDEX.lblDT.Text = FileLength : End If
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase ModCmbn2
