@@ -37,7 +37,7 @@ Public Class Filter16
         Start_Total = 0 'Don't Erase
         SALoad = True
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -53,8 +53,7 @@ Public Class Filter16
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
-        ' This clamp comes after both branches above, so a value below 1 loads neither of them.
-        ' Only the output name below uses the clamped value.
+        ' A value below 1 was counted as stage 1 above; from here on it is stage 1.
         If FilterNumber < 1 Then FilterNumber = 1
 
         My.Application.DoEvents()

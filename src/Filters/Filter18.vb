@@ -18,7 +18,7 @@ Public Class Filter18
         My.Application.DoEvents()
         ' Stage 1 counts the input lines. Later stages read lotto_filter(N-1).txt and take the
         ' surviving count from lblDT.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..." : My.Application.DoEvents()
             DbCount(FilterFile) : FileLength = CountTotal : frmSYDEDEX.lblDT.Text = FileLength
         End If

@@ -29,11 +29,10 @@ Public Class Filter19
         My.Application.DoEvents()
 
         'Select a filter
-        If FilterNumber = 1 Then frmSYDEDEX.Label5.Text = "Loading Database..." : My.Application.DoEvents() : DbCount(FilterFile) : FileLength = CInt(CountTotal) : frmSYDEDEX.lblDT.Text = FileLength
+        If FilterNumber <= 1 Then frmSYDEDEX.Label5.Text = "Loading Database..." : My.Application.DoEvents() : DbCount(FilterFile) : FileLength = CInt(CountTotal) : frmSYDEDEX.lblDT.Text = FileLength
         ' Later stages read the previous stage's output, with its length taken from lblDT.
         If FilterNumber > 1 Then FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt" : FileLength = frmSYDEDEX.lblDT.Text
-        ' A value below 1 runs neither line above, so FilterFile and FileLength keep their earlier
-        ' values.
+        ' A value below 1 was counted as stage 1 above; from here on it is stage 1.
         If FilterNumber < 1 Then FilterNumber = 1
         My.Application.DoEvents()
 

@@ -32,7 +32,7 @@ Public Class Filter20
         SALoad = True
         Application.DoEvents()
 
-        If FilterNumber = 1 Then 'loads db
+        If FilterNumber <= 1 Then 'loads db
 AutoLoadR:
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()

@@ -28,7 +28,7 @@ Public Class Filter21
 
         ' Stage 1 counts the lines of the input file. Later stages read the previous stage's
         ' output and take their count from lblDT.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..." : My.Application.DoEvents()
             DbCount(FilterFile) : FileLength = CountTotal : frmSYDEDEX.lblDT.Text = FileLength
         End If

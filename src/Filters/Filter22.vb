@@ -68,7 +68,7 @@ Public Class Filter22
         My.Application.DoEvents()
         ' Only the first stage counts its input file. Later stages take their length from lblDT,
         ' which earlier stages reduce by one for each rejected line.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
