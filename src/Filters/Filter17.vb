@@ -105,9 +105,9 @@ Sub New()
                 End If
             End If
             ' A band check passes unless four or more of the five numbers fall in that band.
-            Save1(1) = OL <= 4
-            Save1(2) = OH <= 4
-            Save1(3) = iEL1 <= 4
+            Save1(1) = OL <= 3
+            Save1(2) = OH <= 3
+            Save1(3) = iEL1 <= 3
             Save1(4) = c = 1
             Save1(5) = fInUse
             x = 1
