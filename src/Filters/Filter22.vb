@@ -313,31 +313,52 @@ Public Class Filter22
                 ny(6) = Mid(n(6), 2, 1)
                 x = 1
                 Do
-                    If Math.Abs(Val(nx(x)) * Val(ny(1))) = Val(n(x)) Then : ModPwr += 1 : End If
-                    If Math.Abs(Val(nx(x)) * Val(ny(2))) = Val(n(x)) Then : MultPwr += 1 : End If
-                    If Math.Abs(Val(nx(x)) * Val(ny(3))) = Val(n(x)) Then : DivdPwr += 1 : End If
-                    If Math.Abs(Val(nx(x)) * Val(ny(4))) = Val(n(x)) Then : DivsPwr += 1 : End If
-                    If Math.Abs(Val(nx(x)) * Val(ny(5))) = Val(n(x)) Then : RmdPwr += 1 : End If
+                    ' As for the history lines, a product counts when it equals any of the five
+                    ' numbers.
+                    Dim cp1 As Double = Math.Abs(Val(nx(x)) * Val(ny(1)))
+                    If cp1 = Val(n(1)) OrElse cp1 = Val(n(2)) OrElse cp1 = Val(n(3)) OrElse cp1 = Val(n(4)) OrElse cp1 = Val(n(5)) Then : ModPwr += 1 : End If
+                    Dim cp2 As Double = Math.Abs(Val(nx(x)) * Val(ny(2)))
+                    If cp2 = Val(n(1)) OrElse cp2 = Val(n(2)) OrElse cp2 = Val(n(3)) OrElse cp2 = Val(n(4)) OrElse cp2 = Val(n(5)) Then : MultPwr += 1 : End If
+                    Dim cp3 As Double = Math.Abs(Val(nx(x)) * Val(ny(3)))
+                    If cp3 = Val(n(1)) OrElse cp3 = Val(n(2)) OrElse cp3 = Val(n(3)) OrElse cp3 = Val(n(4)) OrElse cp3 = Val(n(5)) Then : DivdPwr += 1 : End If
+                    Dim cp4 As Double = Math.Abs(Val(nx(x)) * Val(ny(4)))
+                    If cp4 = Val(n(1)) OrElse cp4 = Val(n(2)) OrElse cp4 = Val(n(3)) OrElse cp4 = Val(n(4)) OrElse cp4 = Val(n(5)) Then : DivsPwr += 1 : End If
+                    Dim cp5 As Double = Math.Abs(Val(nx(x)) * Val(ny(5)))
+                    If cp5 = Val(n(1)) OrElse cp5 = Val(n(2)) OrElse cp5 = Val(n(3)) OrElse cp5 = Val(n(4)) OrElse cp5 = Val(n(5)) Then : RmdPwr += 1 : End If
 
-                    If Math.Abs(Val(ny(x)) * Val(nx(1))) = Val(n(x)) Then : ModPwr += 1 : End If
-                    If Math.Abs(Val(ny(x)) * Val(nx(2))) = Val(n(x)) Then : MultPwr += 1 : End If
-                    If Math.Abs(Val(ny(x)) * Val(nx(3))) = Val(n(x)) Then : DivdPwr += 1 : End If
-                    If Math.Abs(Val(ny(x)) * Val(nx(4))) = Val(n(x)) Then : DivsPwr += 1 : End If
-                    If Math.Abs(Val(ny(x)) * Val(nx(5))) = Val(n(x)) Then : RmdPwr += 1 : End If
+                    Dim cp6 As Double = Math.Abs(Val(ny(x)) * Val(nx(1)))
+                    If cp6 = Val(n(1)) OrElse cp6 = Val(n(2)) OrElse cp6 = Val(n(3)) OrElse cp6 = Val(n(4)) OrElse cp6 = Val(n(5)) Then : ModPwr += 1 : End If
+                    Dim cp7 As Double = Math.Abs(Val(ny(x)) * Val(nx(2)))
+                    If cp7 = Val(n(1)) OrElse cp7 = Val(n(2)) OrElse cp7 = Val(n(3)) OrElse cp7 = Val(n(4)) OrElse cp7 = Val(n(5)) Then : MultPwr += 1 : End If
+                    Dim cp8 As Double = Math.Abs(Val(ny(x)) * Val(nx(3)))
+                    If cp8 = Val(n(1)) OrElse cp8 = Val(n(2)) OrElse cp8 = Val(n(3)) OrElse cp8 = Val(n(4)) OrElse cp8 = Val(n(5)) Then : DivdPwr += 1 : End If
+                    Dim cp9 As Double = Math.Abs(Val(ny(x)) * Val(nx(4)))
+                    If cp9 = Val(n(1)) OrElse cp9 = Val(n(2)) OrElse cp9 = Val(n(3)) OrElse cp9 = Val(n(4)) OrElse cp9 = Val(n(5)) Then : DivsPwr += 1 : End If
+                    Dim cp10 As Double = Math.Abs(Val(ny(x)) * Val(nx(5)))
+                    If cp10 = Val(n(1)) OrElse cp10 = Val(n(2)) OrElse cp10 = Val(n(3)) OrElse cp10 = Val(n(4)) OrElse cp10 = Val(n(5)) Then : RmdPwr += 1 : End If
 
                     ' Dividing a digit by d gives back the digit only when d is 1, or when the
                     ' dividend is 0 and d is not 0. So these counts mostly track units digits
-                    ' equal to 1.
+                    ' equal to 1. DivsCmbn, which is compared with the history lines below, is
+                    ' counted as there: the quotient against each of the five digits.
                     If Math.Abs(Val(nx(x)) / Val(ny(1))) = Val(nx(x)) Then : ModCmbn += 1 : End If
                     If Math.Abs(Val(nx(x)) / Val(ny(2))) = Val(nx(x)) Then : MultCmbn += 1 : End If
                     If Math.Abs(Val(nx(x)) / Val(ny(3))) = Val(nx(x)) Then : DivdCmbn += 1 : End If
-                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(x)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(1)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(2)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(3)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(4)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(nx(x)) / Val(ny(4))) = Val(nx(5)) Then : DivsCmbn += 1 : End If
                     If Math.Abs(Val(nx(x)) / Val(ny(5))) = Val(nx(x)) Then : RmdCmbn += 1 : End If
 
                     If Math.Abs(Val(ny(x)) / Val(nx(1))) = Val(ny(x)) Then : ModCmbn += 1 : End If
                     If Math.Abs(Val(ny(x)) / Val(nx(2))) = Val(ny(x)) Then : MultCmbn += 1 : End If
                     If Math.Abs(Val(ny(x)) / Val(nx(3))) = Val(ny(x)) Then : DivdCmbn += 1 : End If
-                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(x)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(1)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(2)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(3)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(4)) Then : DivsCmbn += 1 : End If
+                    If Math.Abs(Val(ny(x)) / Val(nx(4))) = Val(ny(5)) Then : DivsCmbn += 1 : End If
                     If Math.Abs(Val(ny(x)) / Val(nx(5))) = Val(ny(x)) Then : RmdCmbn += 1 : End If
 
                     ' These flags, like the other aw and SP flags, only ever go from 0 to 1 within
@@ -348,7 +369,7 @@ Public Class Filter22
                 Loop While x <= 5
                 Dim sp4 As Integer = (Val(ModCmbn) + Val(MultCmbn) + Val(DivdCmbn) + Val(DivsCmbn) + Val(RmdCmbn))
                 Dim sp2 As Integer = (Val(ModPwr) + Val(MultPwr) + Val(DivdPwr) + Val(DivsPwr) + Val(RmdPwr))
-                Dim sp5 As Integer = ModPwr & MultPwr & DivdPwr & DivsPwr & RmdPwr & _
+                Dim sp5 As Long = ModPwr & MultPwr & DivdPwr & DivsPwr & RmdPwr & _
                     ModCmbn & MultCmbn & DivdCmbn & DivsCmbn & RmdCmbn
                 x = 1
                 Do
