@@ -18,11 +18,11 @@ Public Class Filters16To22Tests
     ''' <summary>
     ''' Filter22 (Half or Double) counts a candidate's digit products and quotients by the same
     ''' tests as the history lines it is compared with. For 03 06 18 21 63 (tens digits 0 0 1 2 6,
-    ''' units 3 6 8 1 3): the products with the fifth units digit (3) and the fifth tens digit (6)
-    ''' hit 3, 6, 18, 6 and 18 and 18, so RmdPwr is 6, above its limit of 5; the tens digits divided
-    ''' by the fourth units digit (1) match 7 tens digits and 6 / 2 matches two units digits, so
-    ''' DivsCmbn is 9, above 6. Two checks fail that passed when each count was tested against its
-    ''' own number only.
+    ''' units 3 6 8 1 3): the tens digits times the fifth units digit (3) give 3, 6 and 18, and the
+    ''' units digits times the fifth tens digit (6) give 18, 6 and 18, all numbers of the line, so
+    ''' RmdPwr is 6, above its limit of 5; the tens digits divided by the fourth units digit (1)
+    ''' match 7 tens digits and 6 / 2 matches two units digits, so DivsCmbn is 9, above 6. Both
+    ''' checks passed (40) when each count was tested against its own number only.
     ''' </summary>
     <Fact>
     Public Sub HalfOrDoubleCountsTheCandidateAsTheHistory()
