@@ -42,6 +42,13 @@ Public Class Filter25
         DoEvents()
 
         DbCountPrevious(FilterFilePrevious)
+        ' Each table counts how often each number came at one place in the past draws, which
+        ' BothLastA holds five numbers a draw: Place the first number, PlaceMisc the second,
+        ' PlaceFreq the third, PlaceHS the fourth and PlaceCS the fifth.
+        For y = 1 To CountTotalPrevious * 5 Step 5
+            Place(Val(BothLastA(y))) += 1 : PlaceMisc(Val(BothLastA(y + 1))) += 1 : PlaceFreq(Val(BothLastA(y + 2))) += 1
+            PlaceHS(Val(BothLastA(y + 3))) += 1 : PlaceCS(Val(BothLastA(y + 4))) += 1
+        Next
 
         If FilterNumber > 1 Then
             ' For a later filter step the input is the previous step's output, e.g. FilterNumber 3
