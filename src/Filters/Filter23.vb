@@ -58,8 +58,9 @@ Public Class Filter23
             ' lotto_filter3.txt. The round trip through CDbl and CStr gives back the same integer.
             FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
             ' lblDT holds the number of lines the previous stage kept, because each dropped line
-            ' lowers it. That count becomes the array size here, so it must not be smaller than
-            ' the real line count of the file.
+            ' lowers it (a stage that kept none puts back its input's count, and that input is
+            ' read here again). That count becomes the array size here, so it must not be
+            ' smaller than the real line count of the file.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
 
@@ -746,7 +747,9 @@ Public Class Filter23
         End If
         '########################################################################
         'Finishing lines.
-        If Next_File = True Then FilterNumber += 1
+        ' With no line kept the next stage reads this stage's input again, so lblDT, lowered for
+        ' each dropped line, is put back to the input's line count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase Save, I, J, Sp1, FilterLine, Results

@@ -46,8 +46,8 @@ Public Class Filter24
         My.Application.DoEvents()
         DbCountPrevious(FilterFilePrevious)
 
-        ' Later stages read the output of the stage before them. Their size comes from the
-        ' survivor count in lblDT, not from a fresh count.
+        ' Later stages read the output of the stage before them (or its input again, if it kept
+        ' none). Their size comes from the line count in lblDT, not from a fresh count.
         If FilterNumber > 1 Then
             Dim I As Integer = CInt(CStr(FilterNumber)) - 1
             FilterFile = String.Format("lotto_filter{0}.txt", I)
@@ -375,8 +375,10 @@ Public Class Filter24
 
         End If
 
-        ' The stage number moves ahead only if at least one combination matched.
-        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1
+        ' The stage number moves ahead only if at least one combination matched. Otherwise the
+        ' next stage reads this stage's input again, so lblDT, lowered for each dropped
+        ' combination, is put back to the input's line count.
+        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

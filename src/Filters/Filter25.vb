@@ -190,8 +190,9 @@ Public Class Filter25
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        ' Each rejected line lowers lblDT, so it ends up holding the number kept;
-                        ' a later filter step reads it back as its FileLength.
+                        ' Each rejected line lowers lblDT, so it ends up holding the number kept
+                        ' (put back below if none is); a later filter step reads it back as its
+                        ' FileLength.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -258,8 +259,9 @@ Public Class Filter25
             objWriter.Close()
         End If
         ' The step number moves on only when at least one line matched, so with no matches the
-        ' next step reuses the same file names.
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' next step reuses the same file names and reads this step's input again; lblDT, lowered
+        ' for each rejected line, is put back to the input's line count.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase Data1

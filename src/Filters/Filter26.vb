@@ -57,7 +57,8 @@ Public Class Filter26
             ' lotto_filter2.txt.
             FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
             ' The label was reduced by one for each rejected line in the previous run, so it
-            ' carries that run's survivor count forward as this run's length.
+            ' carries that run's survivor count forward as this run's length (or its input's
+            ' count, put back when it kept none and so is read here again).
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
@@ -396,8 +397,12 @@ DoneDeleteY:
         sw.Close()
 DoneSaving:
         'gets the next file number Next_File = True is when a match is found
+        ' With no match the next filter reads this input again, so lblDT, lowered for each
+        ' rejected line, is put back to the input's line count.
         If Next_File = True Then
             FilterNumber += 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

@@ -350,6 +350,10 @@ Public Class Filter27
 			' The step number advances only when something matched, so the next step reads this
 			' step's output.
 			FilterNumber += 1
+		Else
+			' With no match the next step reads this step's input again, so lblDT, lowered for
+			' each non-match, is put back to the input's line count.
+			frmSYDEDEX.lblDT.Text = FileLength
 		End If
 
 		frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
