@@ -43,7 +43,7 @@ Public Class Filter23
         TestModeiCount_T = 1
         Start_Total = 0
         SALoad = True
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             ' Lets the label repaint before DbCount blocks the thread.
             My.Application.DoEvents()
@@ -64,8 +64,8 @@ Public Class Filter23
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
 
-        ' This clamp runs after both loading branches, so a value below 1 skips them both and only
-        ' changes the output file name.
+        ' This clamp runs after both loading branches; a value below 1 has been counted as stage 1
+        ' above, and here it only changes the output file name.
         If FilterNumber < 1 Then
             FilterNumber = 1
         End If

@@ -32,7 +32,7 @@ Public Class Filter24
 
         My.Application.DoEvents()
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             'Filter Count

@@ -29,7 +29,7 @@ Public Class Filter25
         Start_Total = 0
         SALoad = True
         DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             DoEvents()
             DbCount(FilterFile)

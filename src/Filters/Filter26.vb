@@ -38,7 +38,7 @@ Public Class Filter26
 
         My.Application.DoEvents()
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             'call database count 
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()

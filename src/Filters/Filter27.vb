@@ -24,7 +24,7 @@ Public Class Filter27
 		My.Application.DoEvents()
 
 		'Load Database If First Filter
-		If FilterNumber = 1 Then
+		If FilterNumber <= 1 Then
 			frmSYDEDEX.Label5.Text = "Loading Database..."
 			My.Application.DoEvents()
 			DbCount(FilterFile)
