@@ -222,7 +222,7 @@ Public Class Filter27
 				If Test_Mode = True Then
 					x = 1
 					Do
-						If Save1(1) = False Then
+						If Save1(x) = False Then
 							Dim Save_Name As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Failed/Filter27.txt"
 							Dim sw As New System.IO.StreamWriter(Save_Name, True)
 							sw.Write(Skip_Total & vbCrLf)
