@@ -289,7 +289,7 @@ Public Class Filter24
 
                 x = 1
                 Do Until x = 4
-                    Save1(3) = False
+                    Save1(x) = False
                     x += 1
                 Loop
 
