@@ -32,7 +32,7 @@ Public Class Filter24
 
         My.Application.DoEvents()
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             'Filter Count
@@ -46,8 +46,8 @@ Public Class Filter24
         My.Application.DoEvents()
         DbCountPrevious(FilterFilePrevious)
 
-        ' Later stages read the output of the stage before them. Their size comes from the
-        ' survivor count in lblDT, not from a fresh count.
+        ' Later stages read the output of the stage before them (or its input again, if it kept
+        ' none). Their size comes from the line count in lblDT, not from a fresh count.
         If FilterNumber > 1 Then
             Dim I As Integer = CInt(CStr(FilterNumber)) - 1
             FilterFile = String.Format("lotto_filter{0}.txt", I)
@@ -289,7 +289,7 @@ Public Class Filter24
 
                 x = 1
                 Do Until x = 4
-                    Save1(3) = False
+                    Save1(x) = False
                     x += 1
                 Loop
 
@@ -375,8 +375,10 @@ Public Class Filter24
 
         End If
 
-        ' The stage number moves ahead only if at least one combination matched.
-        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1
+        ' The stage number moves ahead only if at least one combination matched. Otherwise the
+        ' next stage reads this stage's input again, so lblDT, lowered for each dropped
+        ' combination, is put back to the input's line count.
+        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

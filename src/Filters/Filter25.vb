@@ -29,7 +29,7 @@ Public Class Filter25
         Start_Total = 0
         SALoad = True
         DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             DoEvents()
             DbCount(FilterFile)
@@ -42,6 +42,13 @@ Public Class Filter25
         DoEvents()
 
         DbCountPrevious(FilterFilePrevious)
+        ' Each table counts how often each number came at one place in the past draws, which
+        ' BothLastA holds five numbers a draw: Place the first number, PlaceMisc the second,
+        ' PlaceFreq the third, PlaceHS the fourth and PlaceCS the fifth.
+        For y = 1 To CountTotalPrevious * 5 Step 5
+            Place(Val(BothLastA(y))) += 1 : PlaceMisc(Val(BothLastA(y + 1))) += 1 : PlaceFreq(Val(BothLastA(y + 2))) += 1
+            PlaceHS(Val(BothLastA(y + 3))) += 1 : PlaceCS(Val(BothLastA(y + 4))) += 1
+        Next
 
         If FilterNumber > 1 Then
             ' For a later filter step the input is the previous step's output, e.g. FilterNumber 3
@@ -183,8 +190,9 @@ Public Class Filter25
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        ' Each rejected line lowers lblDT, so it ends up holding the number kept;
-                        ' a later filter step reads it back as its FileLength.
+                        ' Each rejected line lowers lblDT, so it ends up holding the number kept
+                        ' (put back below if none is); a later filter step reads it back as its
+                        ' FileLength.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -251,8 +259,9 @@ Public Class Filter25
             objWriter.Close()
         End If
         ' The step number moves on only when at least one line matched, so with no matches the
-        ' next step reuses the same file names.
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' next step reuses the same file names and reads this step's input again; lblDT, lowered
+        ' for each rejected line, is put back to the input's line count.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase Data1

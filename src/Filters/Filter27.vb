@@ -24,7 +24,7 @@ Public Class Filter27
 		My.Application.DoEvents()
 
 		'Load Database If First Filter
-		If FilterNumber = 1 Then
+		If FilterNumber <= 1 Then
 			frmSYDEDEX.Label5.Text = "Loading Database..."
 			My.Application.DoEvents()
 			DbCount(FilterFile)
@@ -222,7 +222,7 @@ Public Class Filter27
 				If Test_Mode = True Then
 					x = 1
 					Do
-						If Save1(1) = False Then
+						If Save1(x) = False Then
 							Dim Save_Name As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Failed/Filter27.txt"
 							Dim sw As New System.IO.StreamWriter(Save_Name, True)
 							sw.Write(Skip_Total & vbCrLf)
@@ -350,6 +350,10 @@ Public Class Filter27
 			' The step number advances only when something matched, so the next step reads this
 			' step's output.
 			FilterNumber += 1
+		Else
+			' With no match the next step reads this step's input again, so lblDT, lowered for
+			' each non-match, is put back to the input's line count.
+			frmSYDEDEX.lblDT.Text = FileLength
 		End If
 
 		frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
