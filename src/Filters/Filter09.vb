@@ -570,7 +570,7 @@ Sub New()
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
                         ' This decrement is what the next stage reads back as FileLength, so lblDT
-                        ' must change only here and at the initial count.
+                        ' must change only here, at the initial count and when no line is kept.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -649,9 +649,12 @@ Sub New()
     End If
 
     ' The stage advances only if at least one combination fell within the answer range. Otherwise
-    ' the next run repeats this stage number.
+    ' the next run repeats this stage number on the same input, so lblDT goes back to its line
+    ' count.
     If Next_File = True Then
         FilterNumber = FilterNumber + 1
+    Else
+        frmSYDEDEX.lblDT.Text = FileLength
     End If
 
     frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

@@ -323,8 +323,9 @@ Public Class Filter10
                 CFW.Close()
             End If
         End If
-        ' With no match the same filter number is kept for the next run.
-        If Next_File Then FilterNumber = FilterNumber + 1
+        ' With no match the same filter number is kept for the next run, which reads this run's
+        ' input again, so lblDT goes back to that input's line count.
+        If Next_File Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         TotalDAArray = Nothing

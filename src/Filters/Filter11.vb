@@ -741,8 +741,12 @@ Namespace Filters
                 objWriter.Close()
             End If
 
+            ' With no line kept, the next stage reads this stage's input again, so lblDT goes back to
+            ' its line count.
             If Next_File = True Then
                 FilterNumber += 1
+            Else
+                frmSYDEDEX.lblDT.Text = CStr(FileLength)
             End If
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
             frmSYDEDEX.Label5.Text = "Cleaning..."

@@ -280,8 +280,8 @@ Public Class Filter12
         End If
 
         ' FilterNumber advances only if at least one line matched, so the next step reads this
-        ' output.
-        If Next_File Then FilterNumber += 1
+        ' output. Otherwise it reads this step's input again, so lblDT goes back to its line count.
+        If Next_File Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase String_S1

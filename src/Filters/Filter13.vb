@@ -417,8 +417,12 @@ Public Class Filter13
 
         End If
 
+        ' With no line kept, the next filter reads this filter's input again, so lblDT goes back to
+        ' its line count.
         If Next_File = True Then
             FilterNumber += 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

@@ -232,8 +232,9 @@ Public Class Filter14
 
             End If
         End If
-        ' FilterNumber advances only when at least one combination matched.
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' FilterNumber advances only when at least one combination matched. Otherwise the next step
+        ' reads this step's input again, so lblDT goes back to its line count.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         buffer = Nothing

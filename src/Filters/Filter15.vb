@@ -720,8 +720,9 @@ Public Class Filter15
         End If
 
         ' The filter number advances only when at least one line matched. This makes the next run
-        ' read this filter's output file.
-        If Next_File Then FilterNumber += 1
+        ' read this filter's output file; otherwise it reads this filter's input again, so lblDT
+        ' goes back to its line count.
+        If Next_File Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         RL = Nothing
