@@ -18,7 +18,7 @@ Sub New()
     End If
 
 
-    If FilterNumber = 1 Then
+    If FilterNumber <= 1 Then
         ' DoEvents lets the label repaint before DbCount blocks while counting.
         frmSYDEDEX.Label5.Text = "Loading Database..."
         Application.DoEvents()

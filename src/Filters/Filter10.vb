@@ -20,7 +20,7 @@ Public Class Filter10
         TestModeiCount_T = 1
         Start_Total = 0
         My.Application.DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)

@@ -39,7 +39,7 @@ Namespace Filters
 
             ' Stage 1 counts the lines in the input file so it can size the arrays and set the
             ' remaining-count label.
-            If FilterNumber = 1 Then
+            If FilterNumber <= 1 Then
                 frmSYDEDEX.Label5.Text = "Loading Database..."
                 My.Application.DoEvents()
                 DbCount(FilterFile)

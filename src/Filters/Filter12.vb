@@ -20,7 +20,7 @@ Public Class Filter12
 
         My.Application.DoEvents()
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)

@@ -30,7 +30,7 @@ Public Class Filter13
         Start_Total = 0
         SALoad = True
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
 
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()
@@ -49,8 +49,7 @@ Public Class Filter13
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
-        ' The clamp runs after the input file and FileLength were chosen, so a value below 1
-        ' changes only the save name and the file deleted.
+        ' A value below 1 was counted above as stage 1, and the clamp makes it save as stage 1.
         If FilterNumber < 1 Then
             FilterNumber = 1
         End If

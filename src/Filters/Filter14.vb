@@ -26,7 +26,7 @@ Public Class Filter14
         SALoad = True
         ' The first filter counts the source lines to size the arrays. Later filters reuse lblDT,
         ' which the previous step reduced by one for each rejected line.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)

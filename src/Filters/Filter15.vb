@@ -30,7 +30,7 @@ Public Class Filter15
 
         ' The first filter counts the lines of its input file. lblDT then carries that count
         ' forward as the number of lines still in play.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
