@@ -75,9 +75,6 @@ Public Class Filter10
         Dim r As Integer = 0
         ' Test mode overrides every file choice made above.
         If Test_Mode Then FilterFile = "Smart_List--(Test).txt"
-        ' From here any runtime error skips only the failing statement and the loop goes on with
-        ' the next line.
-        On Error Resume Next
         Using SR As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
             While SR.Peek >= 0
                 If Test_Mode Then
@@ -121,7 +118,7 @@ Public Class Filter10
                 If Math.Abs(Val(BothLastA(5)) - Val(BothLastA(2))) = Val(Bring_Together(4)) Then MCL(3) = 1
                 ' Caps BothLastA(11) at 10, e.g. 27 becomes 10 and 7 stays 7, before it is added
                 ' to BothLastA(12).
-                Dim X10_ As Integer = If(Val(CInt(BothLastA(11)) > 10), 10, Val(BothLastA(11)))
+                Dim X10_ As Integer = If(Val(BothLastA(11)) > 10, 10, Val(BothLastA(11)))
 
                 If Math.Abs(Val(X10_) + Val(BothLastA(12))) = Val(Bring_Together(1)) Then MCL(4) = 1
 
@@ -130,7 +127,7 @@ Public Class Filter10
                 If Math.Abs(Val(X10_) + Val(BothLastA(12))) = Val(Bring_Together(5)) Then MCL(7) = 1
                 ' Same cap on the line's first number, e.g. 05 stays 5, and then 5 plus a fourth
                 ' number of 34 gives 39.
-                Dim C10_ As Integer = If(Val(CInt(Bring_Together(1)) > 10), 10, Val(Bring_Together(1)))
+                Dim C10_ As Integer = If(Val(Bring_Together(1)) > 10, 10, Val(Bring_Together(1)))
                 If Math.Abs(Val(C10_) + Val(Bring_Together(4))) = Val(Bring_Together(1)) Then MCL(8) = 1
 
                 If Math.Abs(Val(C10_) + Val(Bring_Together(4))) = Val(Bring_Together(2)) Then MCL(9) = 1

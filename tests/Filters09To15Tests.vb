@@ -1,0 +1,51 @@
+''' <summary>
+''' Filters 9 to 15 run as the window runs them, one stage over lines of the tests' own (see
+''' Stages), against the latest draws of the shipped history.
+''' </summary>
+Public Class Filters09To15Tests
+
+    ''' <summary>
+    ''' Check Answers with Filter10 over a list holding a blank line scores every line, the blank
+    ''' one too, and the line after it as on its own (32).
+    ''' </summary>
+    <Fact>
+    Public Sub Filter10ScoresEveryLinePastABlankOne()
+        Ui.Run(Sub()
+                   Dim scores = Stages.Scores(10, "07 10 20 42 51 18", "", "05 08 28 47 65 03")
+                   Assert.Equal(3, scores.Length)
+                   Assert.Equal(32, scores(2))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A small-list run of Filter10 whose upper range box is empty stops with the conversion error,
+    ''' as every other filter does, instead of finishing with an empty stage.
+    ''' </summary>
+    <Fact>
+    Public Sub Filter10StopsOnAnEmptyRangeBox()
+        Ui.Run(Sub()
+                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                   Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
+                   Keeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt"},
+                           Sub()
+                               File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), {"07 10 20 42 51 18"})
+                               f.Show()
+                               Test_Mode = False
+                               FilterNumber = 1
+                               sa.sAF10.Text = "0" : sa.sAF10b.Text = ""
+                               Try
+                                   f.chkBoxSD.Checked = True
+                                   f.ChkFilter10.Enabled = True : f.ChkFilter10.Checked = True
+                                   Assert.Throws(Of InvalidCastException)(Sub() f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty))
+                               Finally
+                                   f.chkBoxSD.Checked = False
+                                   f.ChkFilter10.Checked = False : f.ChkFilter10.Enabled = True
+                                   sa.sAF10b.Text = "32"
+                                   ' The stopped run leaves its last score, which the next filter would add to.
+                                   Skip_Total = 0
+                               End Try
+                           End Sub)
+               End Sub)
+    End Sub
+
+End Class
