@@ -5,6 +5,15 @@
 Public Class Filters09To15Tests
 
     ''' <summary>
+    ''' Filter14 counts the primes of all six numbers and keeps a line with three at most: 02 03 05
+    ''' and a sixth number of 07 make four, so that line scores 0 and drops out of the range 1 to 1.
+    ''' </summary>
+    <Fact>
+    Public Sub Filter14CountsAPrimeSixthNumber()
+        Ui.Run(Sub() Assert.Equal({"04 06 08 10 12 07"}, Stages.Kept(14, 1, 1, "02 03 05 08 10 07", "04 06 08 10 12 07")))
+    End Sub
+
+    ''' <summary>
     ''' Check Answers with Filter10 over a list holding a blank line scores every line, the blank
     ''' one too, and the line after it as on its own (32).
     ''' </summary>

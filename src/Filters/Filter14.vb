@@ -125,13 +125,13 @@ Public Class Filter14
                         PrimeNumberCounter = PrimeNumberCounter + 1
                     End If
                     x = x + 1
-                Loop While x <= 5
+                Loop While x <= 6
                 ' Save1(1) is True when no more than three primes were counted, and only then does
                 ' Skip_Total rise.
                 Save1(1) = PrimeNumberCounter <= 3
                 If Save1(1) = True Then Skip_Total = Skip_Total + 1
 
-                ' After the loop x is 6.
+                ' After the loop x is 7.
                 FilterN(14) = x
                 If Test_Mode = True Then
                     x = 1
