@@ -432,7 +432,7 @@ Sub New()
                 FX(122) = 1
             End If
 
-            If Math.Abs(Val(SecondLastA(5)) - 2) = 2 Then If Val(BallL(5)) = 2 Then FX(128) = 0
+            If Math.Abs(Val(SecondLastA(5)) - 2) = 2 Then If Val(BallL(5)) = 2 Then FX(128) = 1
 
 
             '-------------------- Filters ----------------------------
