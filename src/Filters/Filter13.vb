@@ -104,7 +104,8 @@ Public Class Filter13
         Dim SaveArray(FileLength) As String
         Dim DBi As Integer = 0
 
-        ' This is set after the arrays are sized, so FileLength still comes from the earlier file.
+        ' In test mode GetFilterFileName already chose this list and stage 1, so FileLength is its
+        ' own count.
         If Test_Mode Then
             FilterFile = "Smart_List--(Test).txt"
         End If
