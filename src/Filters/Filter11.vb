@@ -39,7 +39,7 @@ Namespace Filters
 
             ' Stage 1 counts the lines in the input file so it can size the arrays and set the
             ' remaining-count label.
-            If FilterNumber = 1 Then
+            If FilterNumber <= 1 Then
                 frmSYDEDEX.Label5.Text = "Loading Database..."
                 My.Application.DoEvents()
                 DbCount(FilterFile)
@@ -741,8 +741,12 @@ Namespace Filters
                 objWriter.Close()
             End If
 
+            ' With no line kept, the next stage reads this stage's input again, so lblDT goes back to
+            ' its line count.
             If Next_File = True Then
                 FilterNumber += 1
+            Else
+                frmSYDEDEX.lblDT.Text = CStr(FileLength)
             End If
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
             frmSYDEDEX.Label5.Text = "Cleaning..."

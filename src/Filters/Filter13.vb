@@ -30,7 +30,7 @@ Public Class Filter13
         Start_Total = 0
         SALoad = True
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
 
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()
@@ -49,8 +49,7 @@ Public Class Filter13
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
-        ' The clamp runs after the input file and FileLength were chosen, so a value below 1
-        ' changes only the save name and the file deleted.
+        ' A value below 1 was counted above as stage 1, and the clamp makes it save as stage 1.
         If FilterNumber < 1 Then
             FilterNumber = 1
         End If
@@ -105,7 +104,8 @@ Public Class Filter13
         Dim SaveArray(FileLength) As String
         Dim DBi As Integer = 0
 
-        ' This is set after the arrays are sized, so FileLength still comes from the earlier file.
+        ' In test mode GetFilterFileName already chose this list and stage 1, so FileLength is its
+        ' own count.
         If Test_Mode Then
             FilterFile = "Smart_List--(Test).txt"
         End If
@@ -417,8 +417,12 @@ Public Class Filter13
 
         End If
 
+        ' With no line kept, the next filter reads this filter's input again, so lblDT goes back to
+        ' its line count.
         If Next_File = True Then
             FilterNumber += 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

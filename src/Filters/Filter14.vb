@@ -26,7 +26,7 @@ Public Class Filter14
         SALoad = True
         ' The first filter counts the source lines to size the arrays. Later filters reuse lblDT,
         ' which the previous step reduced by one for each rejected line.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -125,13 +125,13 @@ Public Class Filter14
                         PrimeNumberCounter = PrimeNumberCounter + 1
                     End If
                     x = x + 1
-                Loop While x <= 5
+                Loop While x <= 6
                 ' Save1(1) is True when no more than three primes were counted, and only then does
                 ' Skip_Total rise.
                 Save1(1) = PrimeNumberCounter <= 3
                 If Save1(1) = True Then Skip_Total = Skip_Total + 1
 
-                ' After the loop x is 6.
+                ' After the loop x is 7.
                 FilterN(14) = x
                 If Test_Mode = True Then
                     x = 1
@@ -232,8 +232,9 @@ Public Class Filter14
 
             End If
         End If
-        ' FilterNumber advances only when at least one combination matched.
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' FilterNumber advances only when at least one combination matched. Otherwise the next step
+        ' reads this step's input again, so lblDT goes back to its line count.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         buffer = Nothing

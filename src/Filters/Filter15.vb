@@ -30,7 +30,7 @@ Public Class Filter15
 
         ' The first filter counts the lines of its input file. lblDT then carries that count
         ' forward as the number of lines still in play.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -720,8 +720,9 @@ Public Class Filter15
         End If
 
         ' The filter number advances only when at least one line matched. This makes the next run
-        ' read this filter's output file.
-        If Next_File Then FilterNumber += 1
+        ' read this filter's output file; otherwise it reads this filter's input again, so lblDT
+        ' goes back to its line count.
+        If Next_File Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         RL = Nothing
