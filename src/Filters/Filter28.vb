@@ -287,10 +287,10 @@ Public Class Filter28
                     If Val(v(2)) & Val(v(3)) = CStr(p2(x)) & CStr(p4(x)) Then found(21) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p2(x)) & CStr(p4(x)) Then found(22) = 1
                     If Val(v(4)) & Val(v(5)) = CStr(p2(x)) & CStr(p4(x)) Then found(23) = 1
-                    If Val(v(1)) & Val(v(2)) = CStr(p4(x)) & CStr(p5(x)) Then found(24) = 1
-                    If Val(v(2)) & Val(v(3)) = CStr(p4(x)) & CStr(p5(x)) Then found(25) = 1
-                    If Val(v(3)) & Val(v(4)) = CStr(p4(x)) & CStr(p5(x)) Then found(26) = 1
-                    If Val(v(4)) & Val(v(5)) = CStr(p4(x)) & CStr(p5(x)) Then found(27) = 1
+                    If Val(v(1)) & Val(v(2)) = CStr(p3(x)) & CStr(p5(x)) Then found(24) = 1
+                    If Val(v(2)) & Val(v(3)) = CStr(p3(x)) & CStr(p5(x)) Then found(25) = 1
+                    If Val(v(3)) & Val(v(4)) = CStr(p3(x)) & CStr(p5(x)) Then found(26) = 1
+                    If Val(v(4)) & Val(v(5)) = CStr(p3(x)) & CStr(p5(x)) Then found(27) = 1
                     If Val(v(1)) & Val(v(2)) = CStr(p1(x)) & CStr(p4(x)) Then found(28) = 1
                     If Val(v(2)) & Val(v(3)) = CStr(p1(x)) & CStr(p4(x)) Then found(29) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p1(x)) & CStr(p4(x)) Then found(30) = 1
@@ -309,9 +309,9 @@ Public Class Filter28
                     If Val(v(1)) & Val(v(2)) & Val(v(3)) = CStr(p2(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(43) = 1
                     If Val(v(2)) & Val(v(3)) & Val(v(4)) = CStr(p2(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(44) = 1
                     If Val(v(3)) & Val(v(4)) & Val(v(5)) = CStr(p2(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(45) = 1
-                    If Val(v(1)) & Val(v(3)) & Val(v(3)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(46) = 1
-                    If Val(v(2)) & Val(v(4)) & Val(v(4)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(47) = 1
-                    If Val(v(3)) & Val(v(5)) & Val(v(4)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(48) = 1
+                    If Val(v(1)) & Val(v(2)) & Val(v(3)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(46) = 1
+                    If Val(v(2)) & Val(v(3)) & Val(v(4)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(47) = 1
+                    If Val(v(3)) & Val(v(4)) & Val(v(5)) = CStr(p3(x)) & CStr(p4(x)) & CStr(p5(x)) Then found(48) = 1
                     If Val(v(1)) & Val(v(2)) & Val(v(3)) = CStr(p1(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(49) = 1
                     If Val(v(2)) & Val(v(3)) & Val(v(4)) = CStr(p1(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(50) = 1
                     If Val(v(3)) & Val(v(4)) & Val(v(5)) = CStr(p1(x)) & CStr(p3(x)) & CStr(p4(x)) Then found(51) = 1
@@ -342,6 +342,7 @@ Public Class Filter28
                     If Val(v(2)) & Val(v(3)) = CStr(p3(xx)) & CStr(p4(x)) Then found(72) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p3(xx)) & CStr(p4(x)) Then found(73) = 1
                     If Val(v(4)) & Val(v(5)) = CStr(p3(xx)) & CStr(p4(x)) Then found(74) = 1
+                    If Val(v(1)) & Val(v(2)) = CStr(p4(xx)) & CStr(p5(x)) Then found(75) = 1
                     If Val(v(2)) & Val(v(3)) = CStr(p4(xx)) & CStr(p5(x)) Then found(76) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p4(xx)) & CStr(p5(x)) Then found(77) = 1
                     If Val(v(4)) & Val(v(5)) = CStr(p4(xx)) & CStr(p5(x)) Then found(78) = 1
@@ -353,9 +354,10 @@ Public Class Filter28
                     If Val(v(2)) & Val(v(3)) = CStr(p2(xx)) & CStr(p4(x)) Then found(84) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p2(xx)) & CStr(p4(x)) Then found(85) = 1
                     If Val(v(4)) & Val(v(5)) = CStr(p2(xx)) & CStr(p4(x)) Then found(86) = 1
-                    If Val(v(2)) & Val(v(3)) = CStr(p4(xx)) & CStr(p5(x)) Then found(88) = 1
-                    If Val(v(3)) & Val(v(4)) = CStr(p4(xx)) & CStr(p5(x)) Then found(89) = 1
-                    If Val(v(4)) & Val(v(5)) = CStr(p4(xx)) & CStr(p5(x)) Then found(90) = 1
+                    If Val(v(1)) & Val(v(2)) = CStr(p3(xx)) & CStr(p5(x)) Then found(87) = 1
+                    If Val(v(2)) & Val(v(3)) = CStr(p3(xx)) & CStr(p5(x)) Then found(88) = 1
+                    If Val(v(3)) & Val(v(4)) = CStr(p3(xx)) & CStr(p5(x)) Then found(89) = 1
+                    If Val(v(4)) & Val(v(5)) = CStr(p3(xx)) & CStr(p5(x)) Then found(90) = 1
                     If Val(v(1)) & Val(v(2)) = CStr(p1(xx)) & CStr(p4(x)) Then found(91) = 1
                     If Val(v(2)) & Val(v(3)) = CStr(p1(xx)) & CStr(p4(x)) Then found(92) = 1
                     If Val(v(3)) & Val(v(4)) = CStr(p1(xx)) & CStr(p4(x)) Then found(93) = 1
@@ -417,10 +419,10 @@ Public Class Filter28
                     If Val(v(2)) & Val(v(3)) = spo(x) & frpo(x) Then found(147) = 1
                     If Val(v(3)) & Val(v(4)) = spo(x) & frpo(x) Then found(148) = 1
                     If Val(v(4)) & Val(v(5)) = spo(x) & frpo(x) Then found(149) = 1
-                    If Val(v(1)) & Val(v(2)) = frpo(x) & fipo(x) Then found(150) = 1
-                    If Val(v(2)) & Val(v(3)) = frpo(x) & fipo(x) Then found(151) = 1
-                    If Val(v(3)) & Val(v(4)) = frpo(x) & fipo(x) Then found(152) = 1
-                    If Val(v(4)) & Val(v(5)) = frpo(x) & fipo(x) Then found(153) = 1
+                    If Val(v(1)) & Val(v(2)) = tpo(x) & fipo(x) Then found(150) = 1
+                    If Val(v(2)) & Val(v(3)) = tpo(x) & fipo(x) Then found(151) = 1
+                    If Val(v(3)) & Val(v(4)) = tpo(x) & fipo(x) Then found(152) = 1
+                    If Val(v(4)) & Val(v(5)) = tpo(x) & fipo(x) Then found(153) = 1
                     If Val(v(1)) & Val(v(2)) = fpo(x) & frpo(x) Then found(154) = 1
                     If Val(v(2)) & Val(v(3)) = fpo(x) & frpo(x) Then found(155) = 1
                     If Val(v(3)) & Val(v(4)) = fpo(x) & frpo(x) Then found(156) = 1
@@ -439,9 +441,9 @@ Public Class Filter28
                     If Val(v(1)) & Val(v(2)) & Val(v(3)) = spo(x) & tpo(x) & frpo(x) Then found(169) = 1
                     If Val(v(2)) & Val(v(3)) & Val(v(4)) = spo(x) & tpo(x) & frpo(x) Then found(170) = 1
                     If Val(v(3)) & Val(v(4)) & Val(v(5)) = spo(x) & tpo(x) & frpo(x) Then found(171) = 1
-                    If Val(v(1)) & Val(v(3)) & Val(v(3)) = tpo(x) & frpo(x) & fipo(x) Then found(172) = 1
-                    If Val(v(2)) & Val(v(4)) & Val(v(4)) = tpo(x) & frpo(x) & fipo(x) Then found(173) = 1
-                    If Val(v(3)) & Val(v(5)) & Val(v(4)) = tpo(x) & frpo(x) & fipo(x) Then found(174) = 1
+                    If Val(v(1)) & Val(v(2)) & Val(v(3)) = tpo(x) & frpo(x) & fipo(x) Then found(172) = 1
+                    If Val(v(2)) & Val(v(3)) & Val(v(4)) = tpo(x) & frpo(x) & fipo(x) Then found(173) = 1
+                    If Val(v(3)) & Val(v(4)) & Val(v(5)) = tpo(x) & frpo(x) & fipo(x) Then found(174) = 1
                     If Val(v(1)) & Val(v(2)) & Val(v(3)) = fpo(x) & tpo(x) & frpo(x) Then found(175) = 1
                     If Val(v(2)) & Val(v(3)) & Val(v(4)) = fpo(x) & tpo(x) & frpo(x) Then found(176) = 1
                     If Val(v(3)) & Val(v(4)) & Val(v(5)) = fpo(x) & tpo(x) & frpo(x) Then found(177) = 1
@@ -481,10 +483,10 @@ Public Class Filter28
                     If Val(v(2)) & Val(v(3)) = spo(x) & frpo(x) Then found(210) = 1
                     If Val(v(3)) & Val(v(4)) = spo(x) & frpo(x) Then found(211) = 1
                     If Val(v(4)) & Val(v(5)) = spo(x) & frpo(x) Then found(212) = 1
-                    If Val(v(1)) & Val(v(2)) = frpo(x) & fipo(x) Then found(213) = 1
-                    If Val(v(2)) & Val(v(3)) = frpo(x) & fipo(x) Then found(214) = 1
-                    If Val(v(3)) & Val(v(4)) = frpo(x) & fipo(x) Then found(215) = 1
-                    If Val(v(4)) & Val(v(5)) = frpo(x) & fipo(x) Then found(216) = 1
+                    If Val(v(1)) & Val(v(2)) = tpo(x) & fipo(x) Then found(213) = 1
+                    If Val(v(2)) & Val(v(3)) = tpo(x) & fipo(x) Then found(214) = 1
+                    If Val(v(3)) & Val(v(4)) = tpo(x) & fipo(x) Then found(215) = 1
+                    If Val(v(4)) & Val(v(5)) = tpo(x) & fipo(x) Then found(216) = 1
                     If Val(v(1)) & Val(v(2)) = fpo(x) & frpo(x) Then found(217) = 1
                     If Val(v(2)) & Val(v(3)) = fpo(x) & frpo(x) Then found(218) = 1
                     If Val(v(3)) & Val(v(4)) = fpo(x) & frpo(x) Then found(219) = 1
