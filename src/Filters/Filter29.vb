@@ -287,7 +287,7 @@ Public Class Filter29
                 End If
 
                 With frmSYDEDEX.PBarMain
-                    .Maximum = 24450
+                    .Maximum = FileLengthP
                     .Minimum = 0
                     .Value = cRow2_15
 
