@@ -35,7 +35,7 @@ Public Class Filter28
 
         Application.DoEvents()
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()
             ' CountTotal, read after DbCount, becomes FileLength. FileLength sizes the line arrays
@@ -58,8 +58,8 @@ Public Class Filter28
         End If
 
 
-        ' The clamp runs after both loading branches. A value below 1 therefore takes neither
-        ' branch and only changes the output name set below.
+        ' The clamp runs after both loading branches. A value below 1 has been counted as stage 1
+        ' above and only changes the output name set below.
         If FilterNumber < 1 Then
             FilterNumber = 1
         End If
@@ -841,7 +841,8 @@ Public Class Filter28
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
                         ' lblDT counts down once per dropped draw, so after the run it holds the
-                        ' number of kept draws. The next step reads it back as its FileLength.
+                        ' number of kept draws (or, when none is kept, the input's count again, see
+                        ' below). The next step reads it back as its FileLength.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -904,9 +905,12 @@ Public Class Filter28
             sw.Close()
         End If
 
-        'Ready to start the next file.
+        'Ready to start the next file. A stage that keeps no draw leaves the next stage on this
+        ' same input, so lblDT, counted down to 0, is put back to the input's count.
         If Next_File = True Then
             FilterNumber = FilterNumber + 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
 

@@ -35,9 +35,9 @@ Public Class Filter29
         SALoad = True
 
         My.Application.DoEvents()
-        ' Only the first filter counts the input file. Later filters take their length from lblDT
-        ' instead.
-        If FilterNumber = 1 Then
+        ' Only the first filter (or a FilterNumber below 1) counts the input file. Later filters
+        ' take their length from lblDT instead.
+        If FilterNumber <= 1 Then
 
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
@@ -653,9 +653,12 @@ Public Class Filter29
             End If
         End If
 
+        ' A stage that keeps no line leaves the next stage on this same input, so lblDT, counted
+        ' down to 0, is put back to the input's count.
         If Next_File = True Then
             FilterNumber += 1
-
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
