@@ -17,7 +17,7 @@ Public Class Filters28And29Tests
                      "08 30 63 66 69 10", ' 8 30 is p3 p5 (24)
                      "20 30 63 66 69 10", ' 20 30 is the next p4 with p5 (75)
                      "12 30 63 66 69 10", ' 12 30 is the next p3 with p5 (87)
-                     "03 12 30 60 70 10", ' 3 12 is p1 p3 (79), next p2 with p3 (5); 12 30 as above, second and third (88)
+                     "03 12 30 60 70 10", ' 3 12 is p2 p3 (5) and the next p1 with p3 (79); 12 30 as above, second and third (88)
                      "02 04 30 40 50 10"} ' 2 with 4 is the third position's 24, in both position blocks (130 to 150, 193 to 213)
         Dim names = {"Filters/Smart_List--(Test).txt", "Previous/TestMode/Filter28.txt", "Previous/TestMode/Failed/Filter28.txt", "Previous/Other/Sorted_Numbers.txt"}
         Ui.Run(Sub()
