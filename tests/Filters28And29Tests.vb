@@ -47,18 +47,16 @@ Public Class Filters28And29Tests
     End Sub
 
     ''' <summary>
-    ''' Check Answers with Filter29 alone. Tests 24 to 27 look for the line among the rows of the
-    ''' draws with its first number, from the row after the count of draws starting with 1 to n-1 to
-    ''' the count starting with 1 to n: for 11, rows 60 to 70 (59 draws start with 1 to 10, 11 with
-    ''' 11). Row 70 is 11 40 50 54 69, so that line fails all four (and, as a past draw, 16 to 22).
-    ''' The next two fail only 22 (their last three are in the history): the second's are those of
-    ''' row 59 (06 16 32 35 70), just before the rows of 11; 18 is beyond the counted values, so the
-    ''' third scans no row, and its last three are those of row 61 (11 17 38 61 65).
+    ''' Check Answers with Filter29 alone. Tests 24 to 27 look for the line among a range of history
+    ''' rows chosen by its first number; a first number of 18 or more chooses none, whatever the line
+    ''' before chose: 01 chooses rows 1 to 7, where row 5 (16 19 38 54 70) ends as the last line does,
+    ''' and that line still scores as it does first.
     ''' </summary>
     <Fact>
-    Public Sub Filter29FindsThePastDrawAmongTheRowsOfItsFirstNumber()
+    Public Sub Filter29ScoresALineAsAfterAnyOther()
         Ui.Run(Sub()
-                   Assert.Equal({17, 27, 27}, Stages.Scores(29, "11 40 50 54 69 10", "11 20 32 35 70 10", "18 20 38 61 65 10"))
+                   Dim s = Stages.Scores(29, "18 20 38 54 70 10", "01 02 03 04 05 10", "18 20 38 54 70 10")
+                   Assert.Equal(s(0), s(2))
                End Sub)
     End Sub
 

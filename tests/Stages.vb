@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Runs one filter stage as the window runs it, over lines of the tests' own, against the latest
-''' draws of the shipped history (newest first: 09 12 31 54 55 / 02, 05 08 28 47 65 / 03,
-''' 07 10 20 42 51 / 18). Call these on the UI thread; the files a run reads or writes are put back.
+''' draws of the shipped history (newest first: 07 10 20 42 51 / 18, 05 08 28 47 65 / 03,
+''' 09 12 31 54 55 / 02). Call these on the UI thread; the files a run reads or writes are put back.
 ''' </summary>
 Public Module Stages
 

@@ -199,90 +199,90 @@ Public Class Filter29
                 WB4Digit(cRow2_15) = Mid(cRowDigit(cRow2_15), 10, 2)
                 WB5Digit(cRow2_15) = Mid(cRowDigit(cRow2_15), 13, 2)
 
-                ' These running tallies count the drawings whose first number is at most 1
-                ' through 17, one variable per value, despite their names: Match22 counts up to
-                ' 1, Match11 up to 2, Match0 up to 3, then Match1 onward continue.
-                If Val(WB1Digit(cRow2_15)) <= 1 Then
+                ' These tallies count the drawings whose first number is 1 through 17, one
+                ' variable per value, despite their names: Match22 counts 1, Match11 counts 2,
+                ' Match0 counts 3, then Match1 onward continue.
+                If Val(WB1Digit(cRow2_15)) = 1 Then
                     Match22 = Match22 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 2 Then
+                If Val(WB1Digit(cRow2_15)) = 2 Then
                     Match11 = Match11 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 3 Then
+                If Val(WB1Digit(cRow2_15)) = 3 Then
                     Match0 = Match0 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 4 Then
+                If Val(WB1Digit(cRow2_15)) = 4 Then
                     Match1 = Match1 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 5 Then
+                If Val(WB1Digit(cRow2_15)) = 5 Then
                     Match2 = Match2 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 6 Then
+                If Val(WB1Digit(cRow2_15)) = 6 Then
                     Match3 = Match3 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 7 Then
+                If Val(WB1Digit(cRow2_15)) = 7 Then
                     Match4 = Match4 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 8 Then
+                If Val(WB1Digit(cRow2_15)) = 8 Then
                     Match5 = Match5 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 9 Then
+                If Val(WB1Digit(cRow2_15)) = 9 Then
                     Match8 = Match8 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 10 Then
+                If Val(WB1Digit(cRow2_15)) = 10 Then
                     Match9 = Match9 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 11 Then
+                If Val(WB1Digit(cRow2_15)) = 11 Then
                     Match10 = Match10 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 12 Then
+                If Val(WB1Digit(cRow2_15)) = 12 Then
                     Match12 = Match12 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 13 Then
+                If Val(WB1Digit(cRow2_15)) = 13 Then
                     Match13 = Match13 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 14 Then
+                If Val(WB1Digit(cRow2_15)) = 14 Then
                     Match14 = Match14 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 15 Then
+                If Val(WB1Digit(cRow2_15)) = 15 Then
                     Match15 = Match15 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 16 Then
+                If Val(WB1Digit(cRow2_15)) = 16 Then
                     Match16 = Match16 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) <= 17 Then
+                If Val(WB1Digit(cRow2_15)) = 17 Then
                     Match17 = Match17 + 1
                 End If
 
@@ -382,62 +382,62 @@ Public Class Filter29
                     If $"{Val(str(1))}{Val(str(5))}" = $"{Val(WB1(x))}{Val(WB5(x))}" Then count(23) += 1
 
                 Next
-                ' For first number n, the row range runs from the row after the running tally up
-                ' to n-1 to the running tally up to n. For example, tallies of 12 and 30 scan rows
-                ' 13 to 30, and equal tallies scan nothing. A first number outside 1 to 17 scans
-                ' nothing.
+                ' For first number n, the row range runs from the tally of drawings starting with
+                ' n-1 to the tally starting with n. For example, tallies of 12 and 30 scan rows 12
+                ' to 30, and tallies of 40 and 35 scan nothing. A first number outside 1 to 17
+                ' scans nothing, so no range carries over from the line before.
                 Select Case Val(str(1))
                     Case 1
                         iZSArrayAdd_1 = Match22
                         iZSArrayAdd_2 = 1
                     Case 2
                         iZSArrayAdd_1 = Match11
-                        iZSArrayAdd_2 = Match22 + 1
+                        iZSArrayAdd_2 = Match22
                     Case 3
                         iZSArrayAdd_1 = Match0
-                        iZSArrayAdd_2 = Match11 + 1
+                        iZSArrayAdd_2 = Match11
                     Case 4
                         iZSArrayAdd_1 = Match1
-                        iZSArrayAdd_2 = Match0 + 1
+                        iZSArrayAdd_2 = Match0
                     Case 5
                         iZSArrayAdd_1 = Match2
-                        iZSArrayAdd_2 = Match1 + 1
+                        iZSArrayAdd_2 = Match1
                     Case 6
                         iZSArrayAdd_1 = Match3
-                        iZSArrayAdd_2 = Match2 + 1
+                        iZSArrayAdd_2 = Match2
                     Case 7
                         iZSArrayAdd_1 = Match4
-                        iZSArrayAdd_2 = Match3 + 1
+                        iZSArrayAdd_2 = Match3
                     Case 8
                         iZSArrayAdd_1 = Match5
-                        iZSArrayAdd_2 = Match4 + 1
+                        iZSArrayAdd_2 = Match4
                     Case 9
                         iZSArrayAdd_1 = Match8
-                        iZSArrayAdd_2 = Match5 + 1
+                        iZSArrayAdd_2 = Match5
                     Case 10
                         iZSArrayAdd_1 = Match9
-                        iZSArrayAdd_2 = Match8 + 1
+                        iZSArrayAdd_2 = Match8
                     Case 11
                         iZSArrayAdd_1 = Match10
-                        iZSArrayAdd_2 = Match9 + 1
+                        iZSArrayAdd_2 = Match9
                     Case 12
                         iZSArrayAdd_1 = Match12
-                        iZSArrayAdd_2 = Match10 + 1
+                        iZSArrayAdd_2 = Match10
                     Case 13
                         iZSArrayAdd_1 = Match13
-                        iZSArrayAdd_2 = Match12 + 1
+                        iZSArrayAdd_2 = Match12
                     Case 14
                         iZSArrayAdd_1 = Match14
-                        iZSArrayAdd_2 = Match13 + 1
+                        iZSArrayAdd_2 = Match13
                     Case 15
                         iZSArrayAdd_1 = Match15
-                        iZSArrayAdd_2 = Match14 + 1
+                        iZSArrayAdd_2 = Match14
                     Case 16
                         iZSArrayAdd_1 = Match16
-                        iZSArrayAdd_2 = Match15 + 1
+                        iZSArrayAdd_2 = Match15
                     Case 17
                         iZSArrayAdd_1 = Match17
-                        iZSArrayAdd_2 = Match16 + 1
+                        iZSArrayAdd_2 = Match16
                     Case Else
                         iZSArrayAdd_1 = 0
                         iZSArrayAdd_2 = 1
