@@ -226,9 +226,9 @@ Public Class Filter02
                     If Math.Abs(SLA1p2 + 10) = Val(FirstLineArray(x)) Then s(9) = 1
                     If Math.Abs(CInt(Val(BothLastA(2))) \ CInt(Val(BothLastA(1)))) = Val(FirstLineArray(x)) Then s(10) = 1
                     ' The candidate's first number is the divisor, so a first number that reads as
-                    ' 0 raises DivideByZeroException. The same applies to BothLastA(1) in the line
-                    ' above. \ is integer division, so 45 \ 7 gives 6.
-                    If Math.Abs(CInt(Val(BothLastA(5))) \ CInt(Val(FirstLineArray(1)))) = Val(FirstLineArray(x)) Then s(11) = 1
+                    ' 0 (a blank or short line) skips this rule. BothLastA(1) in the line above is
+                    ' the latest draw's first number. \ is integer division, so 45 \ 7 gives 6.
+                    If CInt(Val(FirstLineArray(1))) <> 0 AndAlso Math.Abs(CInt(Val(BothLastA(5))) \ CInt(Val(FirstLineArray(1)))) = Val(FirstLineArray(x)) Then s(11) = 1
                     x += 1
                 Loop
 
