@@ -373,11 +373,10 @@ Public Class Filter02
                             If SLA4p2Bp1 <> 44 Then
                                 If SLA4p2Bp1 <> 55 Then
                                     If SLA4p2Bp1 <> 66 Then
-                                        Dim SecLasp2Bp1 As String = Val(ReversedFirstLineArray(4)) & Val(SecondLastA(4))
+                                        Dim SecLasp2Bp1 As String = SLA4p2Bp1
                                         ' This is a string comparison against numbers with no
-                                        ' leading zero. If the units digit is 0 the pair reads
-                                        ' like "07" and can never equal "7". The Integer copy
-                                        ' above would hold 7 instead.
+                                        ' leading zero, so the pair is taken from the Integer
+                                        ' above: a units digit of 0 gives "7", not "07".
                                         If SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(2)))) _
                                             Or SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(3)))) _
                                             Or SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(4)))) _
