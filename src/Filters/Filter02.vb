@@ -183,7 +183,7 @@ Public Class Filter02
                             If Math.Abs(Val(FirstLastA(3))) * x = Val(FirstLineArray(x)) Then s(2) = 1
                     End Select
 
-                    If (s(1) <> 0 And s(2) <> 0) = 1 Then Exit Do
+                    If s(1) <> 0 And s(2) <> 0 Then Exit Do
                     x += 1
                 Loop
 
