@@ -277,7 +277,7 @@ Public Class Filter02
                             If Val(FirstLineArray(3)) = Val(DP(xc)) Then s(13) += 1
                             If Val(FirstLineArray(4)) = Val(DP(xc)) Then s(13) += 1
                             If Val(FirstLineArray(5)) = Val(DP(xc)) Then s(13) += 1
-                            If s(14) > 5 Then
+                            If s(13) > 5 Then
                                 s(13) = 6
                                 Exit Do
                             End If
