@@ -43,7 +43,7 @@ Public Class Filter01
 
         SALoad = True
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
 
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()
@@ -60,8 +60,8 @@ Public Class Filter01
             FileLength = CLng(frmSYDEDEX.lblDT.Text)
         End If
 
-        ' A value below 1 skips both branches above, so FilterFile and FileLength keep whatever
-        ' they held.
+        ' A value below 1 counts the input as stage 1 does, and FilterFile stays as
+        ' GetFilterFileName returned it.
         If FilterNumber < 1 Then FilterNumber = 1
 
         Next_File = False

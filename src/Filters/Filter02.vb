@@ -32,7 +32,7 @@ Public Class Filter02
         frmSYDEDEX.Label5.Text = "Running Filter..."
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             Call DbCount(FilterFile)
@@ -48,7 +48,7 @@ Public Class Filter02
             ' failed line, rather than counting the file again.
             FileLength = frmSYDEDEX.lblDT.Text
         End If
-        ' A value below 1 skips both branches above and keeps the FileLength it already had.
+        ' A value below 1 counts the input in the first branch, as stage 1 does.
         If FilterNumber < 1 Then FilterNumber = 1
         Next_File = False
         FilterFileSave = String.Format("lotto_filter{0}.txt", FilterNumber)

@@ -9,7 +9,7 @@ Public Class Filter03
         ' wins.
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then FilterFile = "lotto_filter30.txt" : FilterNumber = 1
         My.Application.DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)

@@ -18,7 +18,7 @@ Public Class Filter04
         '=======================================
 
         My.Application.DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             MdlFileLength.DbCount(FilterFile)

@@ -14,7 +14,7 @@ Public Class Filter05
         End If
         TestModeiCount = 1 : TestModeiCount_T = 1 : Start_Total = 0 : SALoad = True
         My.Application.DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.lblDT.Text = FileLength
             My.Application.DoEvents()
             DbCount(FilterFile)

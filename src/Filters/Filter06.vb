@@ -27,7 +27,7 @@ Public Class Filter06
         Application.DoEvents()
 
         'if starting from filter 1
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             Application.DoEvents()
             ' FileLength comes from the full database count. lblDT keeps that count so later

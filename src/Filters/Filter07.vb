@@ -21,7 +21,7 @@ Public Class Filter07
 
         My.Application.DoEvents()
         ' Only the first stage counts the database, and lblDT then holds that total.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(mdlPublic.FilterFile)
@@ -37,7 +37,8 @@ Public Class Filter07
             FileLength = frmSYDEDEX.lblDT.Text
         End If
         ' The clamp comes after the input file is chosen. For a zero or negative FilterNumber, the
-        ' input stays as GetFilterFileName returned and only the output name uses 1.
+        ' input stays as GetFilterFileName returned and is counted as at stage 1, and only the
+        ' output name uses 1.
         If FilterNumber < 1 Then FilterNumber = 1
         My.Application.DoEvents()
         Next_File = False

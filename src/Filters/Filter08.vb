@@ -28,7 +28,7 @@ Public Class Filter08
         Start_Total = 0
 
         My.Application.DoEvents()
-        If filterNumber = 1 Then
+        If filterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
