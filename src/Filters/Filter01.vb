@@ -538,7 +538,9 @@ Public Class Filter01
             Next
             file.Close()
         End If
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' A stage that keeps no line leaves the chain on its input, so lblDT, lowered for each
+        ' line, is put back to the input's count for the next stage.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         '******************************
         '*** Cleaning up ***
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

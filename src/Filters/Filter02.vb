@@ -631,9 +631,9 @@ Public Class Filter02
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        ' lblDT loses one for each line that fails, so after the run it holds the
-                        ' surviving count. A later filter reads that label back as FileLength to
-                        ' size its arrays.
+                        ' lblDT loses one for each line that fails, so after a run that keeps a
+                        ' line it holds the surviving count. A later filter reads that label back
+                        ' as FileLength to size its arrays.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -700,8 +700,9 @@ Public Class Filter02
         End If
         My.Application.DoEvents() 'This statement allows the system to do other tasks. Do not add (avoid) DoEvents() on static lines like PBarMain.
         ' The filter number only advances when at least one line matched. If none matched, the
-        ' next run reuses the same number and reads the same input file.
-        If Next_File = True Then FilterNumber += 1
+        ' next run reuses the same number and reads the same input file, so lblDT is put back to
+        ' that file's count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

@@ -302,8 +302,8 @@ Public Class Filter03
         End If
 
         ' FilterNumber advances only if at least one line matched. Otherwise the same filter
-        ' number is used again.
-        If Next_File Then FilterNumber += 1
+        ' number is used again, on the same input, and lblDT is put back to its count.
+        If Next_File Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

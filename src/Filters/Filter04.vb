@@ -306,7 +306,9 @@ Public Class Filter04
 
 
         'clean function
-        If Next_File = True Then FilterNumber += 1
+        ' With no line kept the next stage reads this stage's input, so lblDT is put back to its
+        ' count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
 

@@ -475,7 +475,8 @@ SkipTo4_5:
             SR.Close()
         End If
         ' Only a run that kept at least one line moves the next filter on to this run's output.
-        If Next_File = True Then FilterNumber = FilterNumber + 1
+        ' Otherwise the next filter reads this run's input, and lblDT is put back to its count.
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = FileLength
         '------------------------ DON'T CHANGE ANYTHING UP ABOVE HERE ------------------------
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

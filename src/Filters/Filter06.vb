@@ -602,7 +602,8 @@ Public Class Filter06
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
                         ' Reducing lblDT by one per rejected line leaves it equal to the number of
-                        ' kept lines. The next filter reads this as its FileLength.
+                        ' kept lines, when any is kept. The next filter reads this as its
+                        ' FileLength.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -703,9 +704,12 @@ Public Class Filter06
 
 
         ' The stage only advances when at least one line was kept, so the next filter reads this
-        ' file instead of an empty one.
+        ' file instead of an empty one. Otherwise it reads this stage's input, and lblDT is put
+        ' back to that input's count.
         If Next_File = True Then
             FilterNumber += 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

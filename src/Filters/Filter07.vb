@@ -533,8 +533,9 @@ SkipTestMode:
                 Fnm += 1
                 frmSYDEDEX.lblMatch.Text = "No Match"
                 frmSYDEDEX.lblFNM.Text = Fnm
-                ' lblDT ends as the number of matches left, and the next stage reads it back as
-                ' its FileLength. So it must fall by one for each non-match only.
+                ' lblDT ends as the number of matches left (or, with none, is put back to the
+                ' input's count at the end), and the next stage reads it back as its FileLength.
+                ' So it must fall by one for each non-match only.
                 frmSYDEDEX.lblDT.Text = (Val(frmSYDEDEX.lblDT.Text) - 1)
 SkipSave:
                 ' The i flags are only ever set to 1 while a line is scored, so all 41 must be
@@ -602,7 +603,9 @@ SkipSave:
             End If
         End If
 
-        If Next_File = True Then FilterNumber += 1
+        ' With no match the next stage reads this stage's input again, so lblDT is put back to its
+        ' count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         'Clear arrays
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

@@ -508,8 +508,12 @@ Public Class Filter08
             End If
         End If
 
+        ' With no line kept the next filter reads this filter's input, so lblDT is put back to
+        ' its count.
         If Next_File Then
             filterNumber = filterNumber + 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
 
