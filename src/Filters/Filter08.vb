@@ -106,7 +106,8 @@ Public Class Filter08
         Dim Results(FileLength) As String
         Dim i As Integer = 0
 
-        ' This replaces the input file after Fout and Results were already sized from FileLength.
+        ' GetFilterFileName has already chosen this list in test mode, with filterNumber 1, so
+        ' Fout and Results were sized from its own count.
         If Test_Mode Then
             FilterFile = "Smart_List--(Test).txt"
         End If
