@@ -32,7 +32,7 @@ Public Class Filter02
         frmSYDEDEX.Label5.Text = "Running Filter..."
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
 
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             Call DbCount(FilterFile)
@@ -48,7 +48,7 @@ Public Class Filter02
             ' failed line, rather than counting the file again.
             FileLength = frmSYDEDEX.lblDT.Text
         End If
-        ' A value below 1 skips both branches above and keeps the FileLength it already had.
+        ' A value below 1 counts the input in the first branch, as stage 1 does.
         If FilterNumber < 1 Then FilterNumber = 1
         Next_File = False
         FilterFileSave = String.Format("lotto_filter{0}.txt", FilterNumber)
@@ -183,7 +183,7 @@ Public Class Filter02
                             If Math.Abs(Val(FirstLastA(3))) * x = Val(FirstLineArray(x)) Then s(2) = 1
                     End Select
 
-                    If (s(1) <> 0 And s(2) <> 0) = 1 Then Exit Do
+                    If s(1) <> 0 And s(2) <> 0 Then Exit Do
                     x += 1
                 Loop
 
@@ -226,9 +226,9 @@ Public Class Filter02
                     If Math.Abs(SLA1p2 + 10) = Val(FirstLineArray(x)) Then s(9) = 1
                     If Math.Abs(CInt(Val(BothLastA(2))) \ CInt(Val(BothLastA(1)))) = Val(FirstLineArray(x)) Then s(10) = 1
                     ' The candidate's first number is the divisor, so a first number that reads as
-                    ' 0 raises DivideByZeroException. The same applies to BothLastA(1) in the line
-                    ' above. \ is integer division, so 45 \ 7 gives 6.
-                    If Math.Abs(CInt(Val(BothLastA(5))) \ CInt(Val(FirstLineArray(1)))) = Val(FirstLineArray(x)) Then s(11) = 1
+                    ' 0 (a blank or short line) skips this rule. BothLastA(1) in the line above is
+                    ' the latest draw's first number. \ is integer division, so 45 \ 7 gives 6.
+                    If CInt(Val(FirstLineArray(1))) <> 0 AndAlso Math.Abs(CInt(Val(BothLastA(5))) \ CInt(Val(FirstLineArray(1)))) = Val(FirstLineArray(x)) Then s(11) = 1
                     x += 1
                 Loop
 
@@ -277,7 +277,7 @@ Public Class Filter02
                             If Val(FirstLineArray(3)) = Val(DP(xc)) Then s(13) += 1
                             If Val(FirstLineArray(4)) = Val(DP(xc)) Then s(13) += 1
                             If Val(FirstLineArray(5)) = Val(DP(xc)) Then s(13) += 1
-                            If s(14) > 5 Then
+                            If s(13) > 5 Then
                                 s(13) = 6
                                 Exit Do
                             End If
@@ -373,11 +373,10 @@ Public Class Filter02
                             If SLA4p2Bp1 <> 44 Then
                                 If SLA4p2Bp1 <> 55 Then
                                     If SLA4p2Bp1 <> 66 Then
-                                        Dim SecLasp2Bp1 As String = Val(ReversedFirstLineArray(4)) & Val(SecondLastA(4))
+                                        Dim SecLasp2Bp1 As String = SLA4p2Bp1
                                         ' This is a string comparison against numbers with no
-                                        ' leading zero. If the units digit is 0 the pair reads
-                                        ' like "07" and can never equal "7". The Integer copy
-                                        ' above would hold 7 instead.
+                                        ' leading zero, so the pair is taken from the Integer
+                                        ' above: a units digit of 0 gives "7", not "07".
                                         If SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(2)))) _
                                             Or SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(3)))) _
                                             Or SecLasp2Bp1 = CStr(CInt(Val(FirstLineArray(4)))) _
@@ -632,9 +631,9 @@ Public Class Filter02
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        ' lblDT loses one for each line that fails, so after the run it holds the
-                        ' surviving count. A later filter reads that label back as FileLength to
-                        ' size its arrays.
+                        ' lblDT loses one for each line that fails, so after a run that keeps a
+                        ' line it holds the surviving count. A later filter reads that label back
+                        ' as FileLength to size its arrays.
                         .lblDT.Text = Val(.lblDT.Text) - 1
                     End With
                 End If
@@ -701,8 +700,9 @@ Public Class Filter02
         End If
         My.Application.DoEvents() 'This statement allows the system to do other tasks. Do not add (avoid) DoEvents() on static lines like PBarMain.
         ' The filter number only advances when at least one line matched. If none matched, the
-        ' next run reuses the same number and reads the same input file.
-        If Next_File = True Then FilterNumber += 1
+        ' next run reuses the same number and reads the same input file, so lblDT is put back to
+        ' that file's count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

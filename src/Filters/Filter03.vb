@@ -9,7 +9,7 @@ Public Class Filter03
         ' wins.
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then FilterFile = "lotto_filter30.txt" : FilterNumber = 1
         My.Application.DoEvents()
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -302,8 +302,8 @@ Public Class Filter03
         End If
 
         ' FilterNumber advances only if at least one line matched. Otherwise the same filter
-        ' number is used again.
-        If Next_File Then FilterNumber += 1
+        ' number is used again, on the same input, and lblDT is put back to its count.
+        If Next_File Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

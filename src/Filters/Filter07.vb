@@ -21,7 +21,7 @@ Public Class Filter07
 
         My.Application.DoEvents()
         ' Only the first stage counts the database, and lblDT then holds that total.
-        If FilterNumber = 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(mdlPublic.FilterFile)
@@ -37,7 +37,8 @@ Public Class Filter07
             FileLength = frmSYDEDEX.lblDT.Text
         End If
         ' The clamp comes after the input file is chosen. For a zero or negative FilterNumber, the
-        ' input stays as GetFilterFileName returned and only the output name uses 1.
+        ' input stays as GetFilterFileName returned and is counted as at stage 1, and only the
+        ' output name uses 1.
         If FilterNumber < 1 Then FilterNumber = 1
         My.Application.DoEvents()
         Next_File = False
@@ -532,8 +533,9 @@ SkipTestMode:
                 Fnm += 1
                 frmSYDEDEX.lblMatch.Text = "No Match"
                 frmSYDEDEX.lblFNM.Text = Fnm
-                ' lblDT ends as the number of matches left, and the next stage reads it back as
-                ' its FileLength. So it must fall by one for each non-match only.
+                ' lblDT ends as the number of matches left (or, with none, is put back to the
+                ' input's count at the end), and the next stage reads it back as its FileLength.
+                ' So it must fall by one for each non-match only.
                 frmSYDEDEX.lblDT.Text = (Val(frmSYDEDEX.lblDT.Text) - 1)
 SkipSave:
                 ' The i flags are only ever set to 1 while a line is scored, so all 41 must be
@@ -601,7 +603,9 @@ SkipSave:
             End If
         End If
 
-        If Next_File = True Then FilterNumber += 1
+        ' With no match the next stage reads this stage's input again, so lblDT is put back to its
+        ' count.
+        If Next_File = True Then FilterNumber += 1 Else frmSYDEDEX.lblDT.Text = FileLength
 
         'Clear arrays
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"

@@ -28,7 +28,7 @@ Public Class Filter08
         Start_Total = 0
 
         My.Application.DoEvents()
-        If filterNumber = 1 Then
+        If filterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -106,7 +106,8 @@ Public Class Filter08
         Dim Results(FileLength) As String
         Dim i As Integer = 0
 
-        ' This replaces the input file after Fout and Results were already sized from FileLength.
+        ' GetFilterFileName has already chosen this list in test mode, with filterNumber 1, so
+        ' Fout and Results were sized from its own count.
         If Test_Mode Then
             FilterFile = "Smart_List--(Test).txt"
         End If
@@ -508,8 +509,12 @@ Public Class Filter08
             End If
         End If
 
+        ' With no line kept the next filter reads this filter's input, so lblDT is put back to
+        ' its count.
         If Next_File Then
             filterNumber = filterNumber + 1
+        Else
+            frmSYDEDEX.lblDT.Text = FileLength
         End If
 
 
