@@ -88,6 +88,30 @@ Public Class FilterRunTests
     End Sub
 
     ''' <summary>
+    ''' A stage that keeps no line leaves the run on its input: with Filter21's range 300 to 0 at
+    ''' stage 2, Filter26 reads lotto_filter1 again, all four lines, and writes them as lotto_filter2.
+    ''' </summary>
+    <Fact>
+    Public Sub StageThatKeepsNoLineLeavesTheNextStageOnItsInput()
+        RunKeeping(SmallListFiles,
+                   Sub()
+                       Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                       Dim boxes = {f.ChkFilter3, f.ChkFilter21, f.ChkFilter26}
+                       Try
+                           File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
+                           Prepare(boxes)
+                           EvriDor.My.MyProject.Forms.SetAnswers.sAF21b.Text = "0"
+                           f.chkBoxSD.Checked = True
+                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           Assert.Equal(Lines, Output(2))
+                           Assert.Equal({"4", "Finished..."}, {f.lblDT.Text, f.lblFilterName.Text})
+                       Finally
+                           Restore(f, boxes)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' After a small-list run through stages 1 (Filter03) and 2 (Filter21), entering the Settings
     ''' page lists lotto_filter1; choosing it and Select clears the mode box, and the run reads it
     ''' and writes its stage (Filter26, keeps all) as lotto_filter2.txt.
