@@ -88,24 +88,24 @@ Public Class FilterRunTests
     End Sub
 
     ''' <summary>
-    ''' A stage that keeps no line leaves the run on its input: with Filter21's range 300 to 0 at
-    ''' stage 2, Filter26 reads lotto_filter1 again, all four lines, and writes them as lotto_filter2.
+    ''' A stage that keeps no line leaves the run on its input: with Filter17's range 9 to 9 (it
+    ''' scores up to 5) at stage 2, Filter26 reads lotto_filter1 again, all four lines, and writes
+    ''' them as lotto_filter2.
     ''' </summary>
     <Fact>
     Public Sub StageThatKeepsNoLineLeavesTheNextStageOnItsInput()
         RunKeeping(SmallListFiles,
                    Sub()
                        Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                       Dim boxes = {f.ChkFilter3, f.ChkFilter21, f.ChkFilter26}
+                       Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
+                       Dim boxes = {f.ChkFilter3, f.ChkFilter17, f.ChkFilter26}
                        Try
-                           File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), Lines)
-                           Prepare(boxes)
-                           EvriDor.My.MyProject.Forms.SetAnswers.sAF21b.Text = "0"
-                           f.chkBoxSD.Checked = True
-                           f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
+                           sa.sAF17.Text = "9" : sa.sAF17b.Text = "9"
+                           RunSmallList(f, boxes)
                            Assert.Equal(Lines, Output(2))
                            Assert.Equal({"4", "Finished..."}, {f.lblDT.Text, f.lblFilterName.Text})
                        Finally
+                           sa.sAF17.Text = "0" : sa.sAF17b.Text = "5"
                            Restore(f, boxes)
                        End Try
                    End Sub)
