@@ -18,6 +18,24 @@ Partial Public Class frmSYDEDEX
         Label8.Text = "Please Wait..." & vbLf & vbLf & "This could take a few minutes to complete."
         My.Application.DoEvents()
 
+        '* web site to get MM info
+        Dim website As String = My.Settings.LotteryUsaAddress & "year"
+        Dim website2 As String = My.Settings.PortalSevenAddress
+        Dim Line(), Line1(), Line2(), Line3() As String
+
+        '* read the entire pages before the files below are deleted: offline, or with a site
+        '* unreachable, the update stops here and the files stay as they were.
+        Try
+            Line = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
+            Line1 = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
+            Line2 = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
+            Line3 = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
+        Catch ex As WebException
+            picUpdateWait.Visible = False
+            Label8.Text = "Update Failed..." & vbLf & vbLf & ex.Message
+            Exit Sub
+        End Try
+
         ' The three files are rebuilt in Append mode further down, so they are deleted first;
         ' otherwise each update would add a second copy of every draw.
         FileDel = System.String.Format("{0}/Database/MM_Drawings_Compare.txt", My.Application.Info.DirectoryPath)
@@ -110,13 +128,6 @@ Partial Public Class frmSYDEDEX
 
         My.Application.DoEvents()
 
-        '* web site to get MM info
-        Dim website As String = My.Settings.LotteryUsaAddress & "year"
-
-        '* read the entire page
-        Dim Line() As String = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
-        Dim Line1() As String = client.DownloadString(website).Split(System.Convert.ToChar(Constants.vbLf))
-
         ' Index 0 is never filled, because cmm is raised before each store and the first entry
         ' lands at index 1. This lets the same draw counter index every array below.
         Dim arrLines() As String = New String(1000000 + 1) {}
@@ -163,13 +174,6 @@ Partial Public Class frmSYDEDEX
             End If
             My.Application.DoEvents()
         Next
-
-
-        Dim website2 As String = My.Settings.PortalSevenAddress
-
-        '* read the entire page
-        Dim Line2() As String = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
-        Dim Line3() As String = client.DownloadString(website2).Split(System.Convert.ToChar(Constants.vbLf))
 
 
         Dim Count3 = 0
@@ -317,12 +321,12 @@ Partial Public Class frmSYDEDEX
             If arrLines3(z1) <> String.Empty Then
                 If Len(arrLines3(z1)) < 5 Then
                     If arrLines3(z1) <> "     " Then
-                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Old(k4)))
+                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
                         PrintLine(3, String.Format("{0} {1} {2} {3} {4} {5}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2)))
                         ' The _Top file leaves out the first draw parsed. The other two files
                         ' include it.
                         If z1 > 1 Then
-                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Old(k4)))
+                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
                         End If
                     End If
                 End If

@@ -60,8 +60,9 @@ Public Class WebJobsTests
     End Sub
 
     ''' <summary>
-    ''' The three history files are rebuilt from the sites' 120 draws, newest first, and the closing
-    ''' question is answered No by a timer. The files are put back as they were afterwards.
+    ''' The three history files are rebuilt from the sites' 120 draws, newest first, each history
+    ''' line with its date and Megaplier, and the closing question is answered No by a timer. The
+    ''' files are put back as they were afterwards.
     ''' </summary>
     <Fact>
     Public Sub UpdateDatabaseRewritesTheHistoryFiles()
@@ -89,11 +90,33 @@ Public Class WebJobsTests
 
                     Dim history = File.ReadAllLines(Ui.Db("MM_Drawings_Compare.txt"))
                     Assert.Equal(120, history.Length)
-                    Assert.StartsWith("07 10 20 42 51 18 2026-12-11", history(0))
-                    Assert.StartsWith("05 08 28 47 65 03 2026-12-08", history(1))
+                    Assert.Equal("07 10 20 42 51 18 2026-12-11 Megaplier: x2", history(0))
+                    Assert.Equal("05 08 28 47 65 03 2026-12-08 Megaplier: x5", history(1))
                     Assert.StartsWith("11 22 27 40 54 23 2025-10-21", history(119))
                     Assert.Equal(history.Skip(1), File.ReadAllLines(Ui.Db("MM_Drawings_Compare_Top.txt")))
                     Assert.Equal(history.Select(Function(l) l.Substring(0, 17)), File.ReadAllLines(Ui.Db("Filters/Smart_List--(Test).txt")))
+                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' With the draw site unreachable (its address on a closed port), Update Database stops with a
+    ''' failure message and its wait picture hidden, and the history files stay as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateDatabaseWithTheSiteUnreachableKeepsTheHistoryFiles()
+        Dim names = {"MM_Drawings_Compare.txt", "MM_Drawings_Compare_Top.txt", "Filters/Smart_List--(Test).txt"}
+        Keeping(names,
+                Sub()
+                    Dim before = names.Select(Function(n) File.ReadAllText(Ui.Db(n))).ToArray()
+                    Global.EvriDor.My.MySettings.Default.Item("LotteryUsaAddress") = "http://127.0.0.1:1/mega-millions/"
+                    Ui.Run(Sub()
+                               Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                               f.Show()
+                               CallHandler(f, "CmdUpdateDB_Click", f.cmdUpdateDB)
+                               Assert.StartsWith("Update Failed...", f.Label8.Text)
+                               Assert.False(f.picUpdateWait.Visible)
+                           End Sub)
+                    Assert.Equal(before, names.Select(Function(n) If(File.Exists(Ui.Db(n)), File.ReadAllText(Ui.Db(n)), Nothing)))
                 End Sub)
     End Sub
 
