@@ -5,7 +5,7 @@ Module MdlStripHtml
     ''' The parameter and the return have no declared type, so both are Object.
     ''' </summary>
     Public Function StripTags(html)
-        Return Regex.Replace(html, "}{:+<.*?>,", "")
+        Return Regex.Replace(html, "<.*?>", "")
     End Function
 
 End Module

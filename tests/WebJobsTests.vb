@@ -120,4 +120,10 @@ Public Class WebJobsTests
                 End Sub)
     End Sub
 
+    ''' <summary>StripTags leaves the text of a page line without its tags.</summary>
+    <Fact>
+    Public Sub StripTagsLeavesTheTextOfAPageLine()
+        Ui.Run(Sub() Assert.Equal("Megaplier: x2", CStr(StripTags("<li class=""c-result__multiplier"">Megaplier: <b>x2</b></li>"))))
+    End Sub
+
 End Class
