@@ -11,7 +11,7 @@ Public Class Stats
     Public Sub GetUpdateStats()
         Dim Count1 As Integer
         If TabStats_Updated = False Then
-            Dim NumTotalDraw(1000) As String
+            Dim NumTotalDraw(10001) As String
             Dim WordArray(7) As String
             Dim WordArrayC(10001) As String
             Dim WordArrayD(10001) As String

@@ -46,6 +46,16 @@ Public Class StatsTests
                    End Sub))
     End Sub
 
+    ''' <summary>A history of more than 1000 draws is counted whole: 5 is WB1 in all 1001.</summary>
+    <Fact>
+    Public Sub UpdateStatsCountsAHistoryOfMoreThan1000Draws()
+        Ui.Run(Sub() Keeping({"MM_Drawings_Compare.txt"},
+                   Sub()
+                       Dim f = Build(Enumerable.Repeat("05 10 20 42 51 18 2026-12-11 ", 1001).ToArray())
+                       Assert.Equal({"5", "1001", "0", "0", "0", "0", "1001"}, Row(f.DgvCounts, 4))
+                   End Sub))
+    End Sub
+
     ''' <summary>
     ''' Over three draws: Since Last gives a number's first line per position (10 is WB2 in the
     ''' newest draw: 1, and nowhere else), History one row a draw, newest first, and Pairs each
