@@ -277,7 +277,7 @@ Public Class Results
                 lblTtl_Winnings = CInt(Val(Winnings1 + TTL_Winnings + Winnings2))
 
                 'DgView. Value 0=3,1=4,2=5,3=6
-                Win_Total_DG(i) = Winnings1
+                Win_Total_DG(i) = lblTtl_Winnings
 
                 'PowerPlay
                 Dim lblWPP As Integer = CInt(Val(lblTtl_PowerPlayPB + lblTtl_PowerPlay - Winnings2))

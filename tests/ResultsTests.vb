@@ -59,7 +59,8 @@ Public Class ResultsTests
     ''' <summary>
     ''' A list is checked, then another in its place against a draw with 69 and 70; View Results
     ''' shows the second run's lines that hit a white ball, 69 and 70 too, each with the numbers
-    ''' hit, the Megaball hit and the running total of 3/4-number winnings, and none of the first run's.
+    ''' hit, the Megaball hit and the running total of all winnings, as the Winnings label sums them
+    ''' (Megaball only $4, four numbers $100, two and the Megaball $4), and none of the first run's.
     ''' </summary>
     <Fact>
     Public Sub ViewResultsShowsTheLastCheckedLines()
@@ -82,9 +83,9 @@ Public Class ResultsTests
                    End Sub)
             Assert.Equal(3, rows.Length)
             Assert.All(rows, Sub(r) Assert.Equal(8, r.Length))
-            Assert.Equal({"10", "20", "", "", "", "", String.Format("{0:C}", 0)}, rows(0).Take(7))
-            Assert.Equal({"20", "07", "10", "69", "", "", String.Format("{0:C}", 100)}, rows(1).Take(7))
-            Assert.Equal({"", "", "", "69", "70", "18", String.Format("{0:C}", 100)}, rows(2).Take(7))
+            Assert.Equal({"10", "20", "", "", "", "", String.Format("{0:C}", 4)}, rows(0).Take(7))
+            Assert.Equal({"20", "07", "10", "69", "", "", String.Format("{0:C}", 104)}, rows(1).Take(7))
+            Assert.Equal({"", "", "", "69", "70", "18", String.Format("{0:C}", 108)}, rows(2).Take(7))
         Finally
             File.Delete(path)
         End Try
