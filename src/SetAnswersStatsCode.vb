@@ -590,8 +590,9 @@ Public Class SetAnswersStatsCode
         i = 1
         ' Only slots 1 to 25 are converted. Higher slots in longer sets such as 21 or 28 are
         ' counted but get no percentage. Sets 1, 18, 25 and 29 are left out here; their pa values
-        ' are fixed in the row loop.
-        Do
+        ' are fixed in the row loop. With no previous draws (a zero total) there is no share, so
+        ' none is converted and the percentages stay blank.
+        Do While i <= 25 AndAlso CountTotalPrevious > 0
 
             ' A zero count skips the division and leaves pa2(i) holding whatever it held before.
             If stc2(i) > 0 Then
@@ -701,7 +702,7 @@ Public Class SetAnswersStatsCode
                 pa28(i) = RoundUp(pa28(i), 1) * 100
             End If
             i = i + 1
-        Loop Until i > 25
+        Loop
 
         ' Lets the form repaint once before the grids are filled.
         Application.DoEvents()

@@ -189,6 +189,34 @@ Public Class AnswersTests
                              End Sub))
     End Sub
 
+    ''' <summary>The statistics add to what the module holds, so a test of them starts from nothing.</summary>
+    Private Shared Sub ClearStats()
+        For Each name As String In {"saTMAA", "stc", "y", "pa"}
+            For n As Integer = 1 To 29
+                Dim values = CType(GetType(EvriDor.mdlPublic).GetField(name & n).GetValue(Nothing), Array)
+                Array.Clear(values, 0, values.Length)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' With no past draws (an empty history) the set-answer averages have no share to give: the
+    ''' answers show a blank percentage, but for the fixed 99% of set 1.
+    ''' </summary>
+    <Fact>
+    Public Sub StartStatsOverAnEmptyHistoryGiveNoPercentage()
+        Ui.Run(Sub() Keeping({"MM_Drawings_Compare.txt"},
+                             Sub()
+                                 ClearStats()
+                                 File.WriteAllText(Ui.Db("MM_Drawings_Compare.txt"), "")
+                                 Dim averages = EvriDor.My.MyProject.Forms.frmGetAveragesAnswers.dgvGetAverageAnswer
+                                 averages.Rows.Clear()
+                                 Call New TestModeAnswersAllCode().LoadTestModeAnswersAll()
+                                 Call New SetAnswersStatsCode().SetStatsCode()
+                                 Assert.Equal({"1 | 99%", "34  | %"}, Row(averages, 0).Take(2))
+                             End Sub))
+    End Sub
+
     ''' <summary>
     ''' The start's test-mode statistics (LoadTestModeAnswersAll, then SetStatsCode, as FrmPBFS_Load
     ''' runs them when online) over the shipped answers: View All holds every filter's scores a row
@@ -200,13 +228,7 @@ Public Class AnswersTests
     <Fact>
     Public Sub StartStatsFillTheAnswerGridsAndAutoCalculateSetsTheRanges()
         Ui.Run(Sub()
-                   ' The statistics add to what the module holds, so they start from nothing.
-                   For Each name As String In {"saTMAA", "stc", "y", "pa"}
-                       For n As Integer = 1 To 29
-                           Dim values = CType(GetType(EvriDor.mdlPublic).GetField(name & n).GetValue(Nothing), Array)
-                           Array.Clear(values, 0, values.Length)
-                       Next
-                   Next
+                   ClearStats()
                    Dim all = EvriDor.My.MyProject.Forms.TestModeAnswersAll.dgvTMAA
                    Dim stats = EvriDor.My.MyProject.Forms.SetAnswersViewStats.dgvViewStats
                    Dim averages = EvriDor.My.MyProject.Forms.frmGetAveragesAnswers.dgvGetAverageAnswer
