@@ -65,14 +65,15 @@ Public Class ArrarySetAnswers
         Array.Sort(y27)
         Array.Sort(y28)
         Array.Sort(y29)
-        On Error Resume Next
+        ' The saving below is not skipped: a folder or file that cannot be written raises to the
+        ' caller.
+        On Error GoTo 0
         'Save New Results.
         Dim newText As String = My.Application.Info.DirectoryPath & "/Database/Previous/Array.txt"
         ' True appends, so each call adds a new block after the earlier ones.
         Dim SW As New StreamWriter(newText, True)
         ' Writes indexes 1 to 20 of stc1 to stc29, one value per line, with a blank line between
-        ' index groups. An index past an array's end raises an error that Resume Next skips, which
-        ' drops that whole group. The y arrays are sorted but never written.
+        ' index groups. The y arrays are sorted but never written.
         For x = 1 To 20
             SW.Write(stc1(x) & " " & vbNewLine & stc2(x) & " " & vbNewLine & stc3(x) & " " & vbNewLine & stc4(x) & " " & vbNewLine & stc5(x) & " " & vbNewLine & stc6(x) & " " & vbNewLine & stc7(x) & " " & vbNewLine & stc8(x) & " " & vbNewLine & stc9(x) & " " & vbNewLine & stc10(x) & " " & vbNewLine & stc11(x) & " " & vbNewLine & stc12(x) & " " & vbNewLine & stc13(x) & " " & vbNewLine & stc14(x) & " " & vbNewLine & stc15(x) & " " & vbNewLine & stc16(x) & " " & vbNewLine & stc17(x) & " " & vbNewLine & stc18(x) & " " & vbNewLine & stc19(x) & " " & vbNewLine & stc20(x) & " " & vbNewLine & stc21(x) & " " & vbNewLine & stc22(x) & " " & vbNewLine & stc23(x) & " " & vbNewLine & stc24(x) & " " & vbNewLine & stc25(x) & " " & vbNewLine & stc26(x) & " " & vbNewLine & stc27(x) & " " & vbNewLine & stc28(x) & " " & vbNewLine & stc29(x) & " " & vbNewLine & vbNewLine)
         Next x

@@ -212,15 +212,15 @@ Partial Public Class frmSYDEDEX
 
     Private Sub btnAutoSA_Click(sender As Object, e As EventArgs) Handles btnAutoSA.Click
         AutoSetA = True
-        ' Pads 1 to 9 to two digits. The label text is compared as a number, so "1" and "01" both
-        ' match. Non-numeric text makes the comparison throw.
+        ' Pads 1 to 9 to two digits. The label text is compared as text, so "01" is left as it is,
+        ' and so is an empty or non-numeric label.
         For x = 1 To 9
-            If lblWb1.Text = x Then lblWb1.Text = "0" & x
-            If lblWb2.Text = x Then lblWb2.Text = "0" & x
-            If lblWb3.Text = x Then lblWb3.Text = "0" & x
-            If lblWb4.Text = x Then lblWb4.Text = "0" & x
-            If lblWb5.Text = x Then lblWb5.Text = "0" & x
-            If lblPb.Text = x Then lblPb.Text = "0" & x
+            If lblWb1.Text = CStr(x) Then lblWb1.Text = "0" & x
+            If lblWb2.Text = CStr(x) Then lblWb2.Text = "0" & x
+            If lblWb3.Text = CStr(x) Then lblWb3.Text = "0" & x
+            If lblWb4.Text = CStr(x) Then lblWb4.Text = "0" & x
+            If lblWb5.Text = CStr(x) Then lblWb5.Text = "0" & x
+            If lblPb.Text = CStr(x) Then lblPb.Text = "0" & x
         Next
         Dim newText As String = My.Application.Info.DirectoryPath & "/Database/Filters/Smart_List_Test.txt"
         ' False overwrites the file. It holds one line of six space-separated numbers, for example

@@ -218,6 +218,31 @@ Public Class AnswersTests
     End Sub
 
     ''' <summary>
+    ''' Auto Set Answers with a number label left empty (no draw read) pads the others and writes
+    ''' the smart list; saving the sorted answer counts to a locked Previous/Array.txt fails with
+    ''' the error, not in silence.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoSetAnswersTakesAnEmptyLabelAndSavingAnswersReportsAFailure()
+        Ui.Run(Sub() Keeping({"Filters/Smart_List_Test.txt", "Previous/Array.txt"},
+                             Sub()
+                                 Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
+                                 f.lblWb1.Text = "" : f.lblWb2.Text = "4" : f.lblWb3.Text = "22" : f.lblWb4.Text = "37" : f.lblWb5.Text = "41" : f.lblPb.Text = "9"
+                                 Try
+                                     CallHandler(f, "btnAutoSA_Click")
+                                     Assert.Equal(" 04 22 37 41 09", File.ReadAllText(Ui.Db("Filters/Smart_List_Test.txt")))
+                                 Finally
+                                     AutoSetA = False
+                                     f.chkBoxSL.Checked = False
+                                     f.chkAll.Checked = False
+                                 End Try
+                                 Using locked As New FileStream(Ui.Db("Previous/Array.txt"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+                                     Assert.ThrowsAny(Of IOException)(Sub() Call New ArrarySetAnswers().ArraySortSetAnswers())
+                                 End Using
+                             End Sub))
+    End Sub
+
+    ''' <summary>
     ''' The start's test-mode statistics (LoadTestModeAnswersAll, then SetStatsCode, as FrmPBFS_Load
     ''' runs them when online) over the shipped answers: View All holds every filter's scores a row
     ''' a draw; the set-answer stats hold "answer | how many lines share it" and the averages
