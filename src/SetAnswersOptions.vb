@@ -188,7 +188,7 @@ Public Class SetAnswersOptions
 
                 ' The score is written with three spaces after it, so the numbers start three
                 ' characters after the first space, whether the score has one, two or three digits.
-                al(i) = Mid(filtlines(i), 1, 3)
+                al(i) = Trim(Mid(filtlines(i), 1, 3))
                 Dim wbStart As Integer = InStr(filtlines(i), " ") + 3
                 wb1(i) = Mid(filtlines(i), wbStart, 2)
                 wb2(i) = Mid(filtlines(i), wbStart + 3, 2)
@@ -202,11 +202,10 @@ Public Class SetAnswersOptions
                     al(i) = "000"
                 End If
 
-                ' Only values 1 and 2 get leading zeros here; all other answers are shown as read.
-                If Val(al(i)) = 1 Then
+                If Len(al(i)) = 1 Then
                     al(i) = "00" & al(i)
                 End If
-                If Val(al(i)) = 2 Then
+                If Len(al(i)) = 2 Then
                     al(i) = "0" & al(i)
                 End If
 

@@ -75,10 +75,11 @@ Partial Public Class frmSYDEDEX
 
     ''' <summary>
     ''' Looks for lotto_filter0.txt through lotto_filter100.txt, 101 names in all. Dir returns an
-    ''' empty string when a file is absent, so a length above zero means the file exists. This
-    ''' handler adds to CmbResume without clearing it first.
+    ''' empty string when a file is absent, so a length above zero means the file exists. CmbResume
+    ''' is cleared first, so a second click does not list a file twice.
     ''' </summary>
     Private Sub TabSetings_Click(sender As Object, e As EventArgs) Handles tabSetings.Click
+        CmbResume.Items.Clear()
         x = 0
         Do Until x > 100
             If Len(Dir(String.Format("{0}/Database/Filters/lotto_filter{1}.txt", My.Application.Info.DirectoryPath, x))) > 0 Then
@@ -105,16 +106,20 @@ Partial Public Class frmSYDEDEX
             cmdStartm.Enabled = True
         End If
         If Elapse_Time.Visible = True Then
-            PBFS_sec += 1
-            ' Only one carry happens per tick. From 0:0:59:59, one tick shows 0:0:60:0 and the
-            ' next shows 0:1:0:1.
+            ' The label stays shown once a run has started, so it counts only while a run is in
+            ' progress (only the finished text or the initial title means none is) and else keeps
+            ' showing the time reached.
+            If Not (lblFilterName.Text = "Finished..." OrElse lblFilterName.Text = "Mega Millions Filter System") Then PBFS_sec += 1
+            ' Each carry runs on into the next in the same tick, so 0:0:59:59 goes on to 0:1:0:0.
             If PBFS_sec = 60 Then
                 PBFS_sec = 0
                 PBFS_min += 1
-            ElseIf PBFS_min = 60 Then
+            End If
+            If PBFS_min = 60 Then
                 PBFS_min = 0
                 PBFS_hr += 1
-            ElseIf PBFS_hr = 24 Then
+            End If
+            If PBFS_hr = 24 Then
                 PBFS_hr = 0
                 PBFS_min = 0
                 PBFS_sec = 0
