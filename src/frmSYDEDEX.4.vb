@@ -37,7 +37,13 @@ Partial Public Class frmSYDEDEX
         Application.DoEvents()
         Label5.Text = "(Retrieving Numbers)"
         Label8.Text = String.Format("Please Wait... (Retrieving Numbers)")
-        GetMegaMillionsNumbers()
+        ' Offline, or with a site unreachable, the Update tab shows the failure in place of its
+        ' earlier text, and the rest of the handler still puts the window back as ready.
+        Try
+            GetMegaMillionsNumbers()
+        Catch ex As System.Net.WebException
+            PrevUpdateStatus = "Update Failed..." & vbLf & vbLf & ex.Message
+        End Try
         Application.DoEvents()
         Label5.Text = "Select Filters To Run... (Ready)"
         picUpdateWait.Visible = False

@@ -99,11 +99,12 @@ Public Class WebJobsTests
     End Sub
 
     ''' <summary>
-    ''' With the draw site unreachable (its address on a closed port), Update Database stops with a
-    ''' failure message and its wait picture hidden, and the history files stay as they were.
+    ''' With the draw site unreachable (its address on a closed port), Update Database and Update
+    ''' Latest Numbers each stop with a failure message and the wait picture hidden, and the history
+    ''' files stay as they were.
     ''' </summary>
     <Fact>
-    Public Sub UpdateDatabaseWithTheSiteUnreachableKeepsTheHistoryFiles()
+    Public Sub UpdatesWithTheSiteUnreachableFailAndKeepTheHistoryFiles()
         Dim names = {"MM_Drawings_Compare.txt", "MM_Drawings_Compare_Top.txt", "Filters/Smart_List--(Test).txt"}
         Keeping(names,
                 Sub()
@@ -113,6 +114,10 @@ Public Class WebJobsTests
                                Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
                                f.Show()
                                CallHandler(f, "CmdUpdateDB_Click", f.cmdUpdateDB)
+                               Assert.StartsWith("Update Failed...", f.Label8.Text)
+                               Assert.False(f.picUpdateWait.Visible)
+                               f.Label8.Text = ""
+                               f.BtnUpdatePB_Numbers_Click(f.btnUpdatePB_Numbers, EventArgs.Empty)
                                Assert.StartsWith("Update Failed...", f.Label8.Text)
                                Assert.False(f.picUpdateWait.Visible)
                            End Sub)
