@@ -33,27 +33,13 @@ Public Class Filters09To15Tests
     <Fact>
     Public Sub Filter10StopsOnAnEmptyRangeBox()
         Ui.Run(Sub()
-                   Dim f = EvriDor.My.MyProject.Forms.frmSYDEDEX
-                   Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
-                   Keeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt"},
-                           Sub()
-                               File.WriteAllLines(Ui.Db("Filters/Smart_List_Small.txt"), {"07 10 20 42 51 18"})
-                               f.Show()
-                               Test_Mode = False
-                               FilterNumber = 1
-                               sa.sAF10.Text = "0" : sa.sAF10b.Text = ""
-                               Try
-                                   f.chkBoxSD.Checked = True
-                                   f.ChkFilter10.Enabled = True : f.ChkFilter10.Checked = True
-                                   Assert.Throws(Of InvalidCastException)(Sub() f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty))
-                               Finally
-                                   f.chkBoxSD.Checked = False
-                                   f.ChkFilter10.Checked = False : f.ChkFilter10.Enabled = True
-                                   sa.sAF10b.Text = "32"
-                                   ' The stopped run leaves its last score, which the next filter would add to.
-                                   Skip_Total = 0
-                               End Try
-                           End Sub)
+                   Try
+                       Assert.Throws(Of InvalidCastException)(Sub() Stages.Kept(10, "0", "", "07 10 20 42 51 18"))
+                   Finally
+                       EvriDor.My.MyProject.Forms.SetAnswers.sAF10b.Text = "32"
+                       ' The stopped run leaves its last score, which the next filter would add to.
+                       Skip_Total = 0
+                   End Try
                End Sub)
     End Sub
 

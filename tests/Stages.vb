@@ -22,16 +22,16 @@ Public Module Stages
     End Function
 
     ''' <summary>
-    ''' A small-list run with ChkFilter{n} alone and its range set to low to high: the lines that it
-    ''' keeps in lotto_filter1.txt.
+    ''' A small-list run with ChkFilter{n} alone and its range boxes set to low and high: the lines
+    ''' that it keeps in lotto_filter1.txt.
     ''' </summary>
-    Public Function Kept(n As Integer, low As Integer, high As Integer, ParamArray lines As String()) As String()
+    Public Function Kept(n As Integer, low As String, high As String, ParamArray lines As String()) As String()
         Dim result As String() = Nothing
         Keeping({"Filters/Smart_List_Small.txt", "Filters/lotto_filter1.txt"},
                 Sub()
                     File.WriteAllLines(Db("Filters/Smart_List_Small.txt"), lines)
                     Dim sa = EvriDor.My.MyProject.Forms.SetAnswers
-                    sa.Controls("sAF" & n).Text = CStr(low) : sa.Controls("sAF" & n & "b").Text = CStr(high)
+                    sa.Controls("sAF" & n).Text = low : sa.Controls("sAF" & n & "b").Text = high
                     Run(n, EvriDor.My.MyProject.Forms.frmSYDEDEX.chkBoxSD)
                     result = File.ReadAllLines(Db("Filters/lotto_filter1.txt"))
                 End Sub)
