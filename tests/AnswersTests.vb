@@ -237,7 +237,7 @@ Public Class AnswersTests
                                      f.chkAll.Checked = False
                                  End Try
                                  Using locked As New FileStream(Ui.Db("Previous/Array.txt"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
-                                     Assert.ThrowsAny(Of IOException)(Sub() Call New ArrarySetAnswers().ArraySortSetAnswers())
+                                     Assert.ThrowsAny(Of IOException)(Sub() Call New ArraySetAnswers().ArraySortSetAnswers())
                                  End Using
                              End Sub))
     End Sub

@@ -1,4 +1,4 @@
-Module MdlReadLinelineNumber
+Module MdlReadLine
 
     ''' <summary>
     ''' lineNumber is 1-based, so 1 returns lines(0). Zero, or a number past the end, throws.

@@ -3,7 +3,7 @@ Imports System.IO
 ''' <summary>
 ''' Sorts each stc and y array ascending in place, then appends the stc values to Array.txt.
 ''' </summary>
-Public Class ArrarySetAnswers
+Public Class ArraySetAnswers
     Public Sub ArraySortSetAnswers()
         ' A sort that raises, as on a Nothing array, is skipped and the remaining sorts still run.
         On Error Resume Next
