@@ -4,7 +4,7 @@ Option Strict On
 ''' new instance before Check_Results is run.
 ''' </summary>
 Public Class Results
-    Private ReadOnly _directoryName As String
+    Private ReadOnly _foundFileName As String
     Private ReadOnly _fileToCheck As String
     ''' <summary>
     ''' Only indices 1 to 6 are used: 1 to 5 hold the white balls and 6 holds the Powerball.
@@ -67,8 +67,8 @@ Public Class Results
         Do
             _fileToCheck = String.Format("{0}/Database/Filters/lotto_filter{1}.txt",
                                          My.Application.Info.DirectoryPath, x)
-            _directoryName = Dir(_fileToCheck, FileAttribute.Normal)
-            If Len(_directoryName) > 0 Then 'For File Detection
+            _foundFileName = Dir(_fileToCheck, FileAttribute.Normal)
+            If Len(_foundFileName) > 0 Then 'For File Detection
                 FilterFile = String.Format("lotto_filter{0}", x)
                 frmSYDEDEX.cmbFilter.Items.Add(FilterFile)
             End If
@@ -148,15 +148,15 @@ Public Class Results
         Next
         i = 0 : x_Count = 0
 
-        Using openFileDialog As New IO.StreamReader(
+        Using reader As New IO.StreamReader(
                 My.Application.Info.DirectoryPath & "/Database/Filters/" &
                 FilterFile)
-            Do While openFileDialog.Peek >= 0
+            Do While reader.Peek >= 0
                 'Do not Update.
                 i += 1
                 x_Count += 1
                 'Do not Update.
-                text(i) = openFileDialog.ReadLine 'Do not Update.
+                text(i) = reader.ReadLine 'Do not Update.
 
                 ' A line is six two-digit fields starting at positions 1, 4, 7, 10, 13 and 16,
                 ' with one separator character between them.
