@@ -3,11 +3,11 @@ Module MdlFactorial
     ''' Inputs of 1 or less return 1. 13! exceeds the Integer range, so 13 and above overflow.
     ''' </summary>
     Public Function Factorial(ByVal num As Integer) As Integer
-        Select Case CInt(num)
+        Select Case num
             Case Is <= 1
                 Return 1
             Case Else
-                Return CInt(Factorial(num - 1) * num)
+                Return Factorial(num - 1) * num
         End Select
     End Function
 End Module

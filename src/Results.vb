@@ -261,26 +261,26 @@ Public Class Results
 
 
                 'Total
-                Winnings1 = CInt(Val(CB3 + CB4))
+                Winnings1 = CB3 + CB4
                 ' In the PowerPlay sum, the 5-match prize is added without the multiplier,
                 ' unlike the 3- and 4-match prizes.
                 Winnings2 = CB5
                 Winnings3 = CCC2
 
                 'PowerPlay
-                lblTtl_PowerPlay = CInt((Winnings1 * _ppTimes) + Val(Winnings2))
+                lblTtl_PowerPlay = (Winnings1 * _ppTimes) + Winnings2
                 ' Integer math: more than 1,073 five-number matches makes the 2,000,000
                 ' product overflow.
-                Dim lblTtl_PowerPlayPB As Integer = CInt((TTL_Winnings * _ppTimes) + Val(Winnings3))
+                Dim lblTtl_PowerPlayPB As Integer = (TTL_Winnings * _ppTimes) + Winnings3
 
                 ' For example, one 3-match (7) plus a Powerball total of 18 gives 25.
-                lblTtl_Winnings = CInt(Val(Winnings1 + TTL_Winnings + Winnings2))
+                lblTtl_Winnings = Winnings1 + TTL_Winnings + Winnings2
 
                 'DgView. Value 0=3,1=4,2=5,3=6
                 Win_Total_DG(i) = lblTtl_Winnings
 
                 'PowerPlay
-                Dim lblWPP As Integer = CInt(Val(lblTtl_PowerPlayPB + lblTtl_PowerPlay - Winnings2))
+                Dim lblWPP As Integer = lblTtl_PowerPlayPB + lblTtl_PowerPlay - Winnings2
                 ' Subtracting Winnings2 leaves a 5-match at 2,000,000 rather than 3,000,000.
                 ' For example, one 5-match with multiplier 2 gives 1,000,000 + 2,000,000 -
                 ' 1,000,000. The values stored at i are totals up to that line.

@@ -591,11 +591,11 @@ G4:         lnc = 0
                 ' This uses the final NumberPrec, so the result is count divided by the rounded
                 ' average gap. Example: 25 appearances and a gap of 20 give 1.25. Any result of
                 ' zero or less is stored as "0".
-                ProbAverage1X(x) = Math.Abs(Val(FirstNumberTotal(x)) / CInt(Val(NumberPrec1(x))))
-                ProbAverage2X(x) = Math.Abs(Val(SecondNumberTotal(x)) / CInt(Val(NumberPrec2(x))))
-                ProbAverage3X(x) = Math.Abs(Val(ThirdNumberTotal(x)) / CInt(Val(NumberPrec3(x))))
-                ProbAverage4X(x) = Math.Abs(Val(ForthNumberTotal(x)) / CInt(Val(NumberPrec4(x))))
-                ProbAverage5X(x) = Math.Abs(Val(FifthNumberTotal(x)) / CInt(Val(NumberPrec5(x))))
+                ProbAverage1X(x) = Math.Abs(Val(FirstNumberTotal(x)) / NumberPrec1(x))
+                ProbAverage2X(x) = Math.Abs(Val(SecondNumberTotal(x)) / NumberPrec2(x))
+                ProbAverage3X(x) = Math.Abs(Val(ThirdNumberTotal(x)) / NumberPrec3(x))
+                ProbAverage4X(x) = Math.Abs(Val(ForthNumberTotal(x)) / NumberPrec4(x))
+                ProbAverage5X(x) = Math.Abs(Val(FifthNumberTotal(x)) / NumberPrec5(x))
                 If Val(ProbAverage1X(x)) <= 0 Then
                     ProbAverage1X(x) = "0"
                 End If
