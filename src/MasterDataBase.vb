@@ -12,7 +12,6 @@ Public Class MasterDataBase
         Dim A1, A2, A3, A4, A5, A6 As String
         Dim Counter As Integer
         Dim CounterMain As Long
-        Dim OutputFix As String
 
 
         If MessageBox.Show("This can take up-to several hours to complete", _
@@ -202,9 +201,7 @@ Public Class MasterDataBase
 
             For x = 1 To ResultsSave
 
-                OutputFix = list(x)
-
-                sw.WriteLine(OutputFix)
+                sw.WriteLine(list(x))
 
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave
