@@ -37,8 +37,7 @@ Public Class SetAnswersOptions
         For x = 1 To 1000
 
             If Len(Dir($"{My.Application.Info.DirectoryPath}/Database/Answers/SAP{x}.txt", FileAttribute.Normal)) > 0 Then
-                Dim fats As String = $"SAP{x}"
-                cmbVSA.Items.Add(fats)
+                cmbVSA.Items.Add($"SAP{x}")
             End If
         Next x
 
