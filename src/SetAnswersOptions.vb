@@ -342,8 +342,8 @@ Public Class SetAnswersOptions
     Private Sub btnAutoCA_Click(sender As Object, e As EventArgs) Handles btnAutoCA.Click
 
         ' A new calculator instance is made on every click.
-        Dim FrmAutoCA As New AutoCalculateAnswersCode
+        Dim calculator As New AutoCalculateAnswersCode
 
-        FrmAutoCA.AutoCalculateAnawers()
+        calculator.AutoCalculateAnawers()
     End Sub
 End Class
