@@ -1162,9 +1162,7 @@ Public Class PrintTickets
 
                 ' The item is stored without ".txt". FilterFile adds it back when the selection is
                 ' used.
-                Dim iFilter As String = String.Format("lotto_filter{0}", _x)
-
-                CmbSelectDatabase.Items.Add(iFilter)
+                CmbSelectDatabase.Items.Add(String.Format("lotto_filter{0}", _x))
 
             End If
 
