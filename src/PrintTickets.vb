@@ -77,9 +77,9 @@ Public Class PrintTickets
     Private ReadOnly _xiV5 As Integer                         ' Balance after Filters have been run
 
     ' ===================================================================
-    Private _pgc As Integer                         '  counts lines per page '
-    Private _pgm As Integer
-    Private _pgx As Integer                         '        Maximum lines per page
+    Private _linesOnPage As Integer                 '  counts lines per page '
+    Private _pageCount As Integer
+    Private _maxLinesPerPage As Integer             '        Maximum lines per page
     Private _y As Integer                           ' Line starts here
     Private _x As Integer                           ' Main counter
     Private _iL1 As Integer                         ' increment in the x direction
@@ -134,7 +134,7 @@ Public Class PrintTickets
     ''' <summary>
     ''' Page numbering starts at 1, not 0.
     ''' </summary>
-    Private _pgp As Integer = 1                            ' current page
+    Private _currentPage As Integer = 1                    ' current page
 
     '___________________________________________________________________________________
 
@@ -1059,7 +1059,7 @@ Public Class PrintTickets
         Dim px As Integer
         Dim text As String
 
-        If _pgp = 1 Then
+        If _currentPage = 1 Then
 
             lines = IO.File.ReadAllLines(String.Format("{0}/Database/Filters/{1}", My.Application.Info.DirectoryPath, FilterFile)).ToList()
             _x = 1
@@ -1077,14 +1077,14 @@ Public Class PrintTickets
 
         End If
 
-        _pgx = 5 * (e.MarginBounds.Height \ _iPp)
-        _pgm = CInt(RoundUp(FileLength / _pgx, 0))
-        _pgc = 0
+        _maxLinesPerPage = 5 * (e.MarginBounds.Height \ _iPp)
+        _pageCount = CInt(RoundUp(FileLength / _maxLinesPerPage, 0))
+        _linesOnPage = 0
         _y = e.MarginBounds.Top
 
-        Do While _x <= FileLength AndAlso _pgc < _pgx
+        Do While _x <= FileLength AndAlso _linesOnPage < _maxLinesPerPage
 
-            If _pgc Mod 5 = 0 Then
+            If _linesOnPage Mod 5 = 0 Then
 
                 ' Once a ticket: start blocks 1 and 2 joined at the left, the end block at the
                 ' right, then the Megaplier and the one multidraw slot chosen.
@@ -1109,7 +1109,7 @@ Public Class PrintTickets
             For i = 0 To 4 : _pbPrintNumbers(CInt(Val(Mid(text, 3 * i + 1, 2)))) = 1 : Next
             _pbPrintNumbersPb(CInt(Val(Mid(text, 16, 2)))) = 1
 
-            px = left + (_pgc Mod 5) * _iQp
+            px = left + (_linesOnPage Mod 5) * _iQp
             For i = 1 To 70
                 If _pbPrintNumbers(i) = 1 Then e.Graphics.FillRectangle(Brushes.Black, px + ((i - 1) Mod 10) * _iL1, _y + ((i - 1) \ 10 + 1) * _iL2, _iL1 - 4, _iL2 - 4)
             Next
@@ -1117,25 +1117,25 @@ Public Class PrintTickets
                 If _pbPrintNumbersPb(i) = 1 Then e.Graphics.FillRectangle(Brushes.Black, px + _xpb + ((i - 1) Mod 10) * _iPb, _y + _ypb + ((i - 1) \ 10) * _iL2, _iL1 - 4, _iL2 - 4)
             Next
 
-            If Choose(_pgc Mod 5 + 1, _pbPrintNumbersQpr1, _pbPrintNumbersQpr2, _pbPrintNumbersQpr3, _pbPrintNumbersQpr4, _pbPrintNumbersQpr5) = 1 Then
+            If Choose(_linesOnPage Mod 5 + 1, _pbPrintNumbersQpr1, _pbPrintNumbersQpr2, _pbPrintNumbersQpr3, _pbPrintNumbersQpr4, _pbPrintNumbersQpr5) = 1 Then
                 e.Graphics.FillRectangle(Brushes.Black, px + _xqpm, _y + _yqpm, _qpmw, _iQpm)
             End If
-            If Choose(_pgc Mod 5 + 1, _pbPrintNumbersQppbr1, _pbPrintNumbersQppbr2, _pbPrintNumbersQppbr3, _pbPrintNumbersQppbr4, _pbPrintNumbersQppbr5) = 1 Then
-                e.Graphics.FillRectangle(Brushes.Black, left + (_pgc Mod 5) * _iQppb + _xqpb, _y + _yqpb, _qpw, _iQpb)
+            If Choose(_linesOnPage Mod 5 + 1, _pbPrintNumbersQppbr1, _pbPrintNumbersQppbr2, _pbPrintNumbersQppbr3, _pbPrintNumbersQppbr4, _pbPrintNumbersQppbr5) = 1 Then
+                e.Graphics.FillRectangle(Brushes.Black, left + (_linesOnPage Mod 5) * _iQppb + _xqpb, _y + _yqpb, _qpw, _iQpb)
             End If
 
             _x += 1
-            _pgc += 1
-            If _pgc Mod 5 = 0 Then _y += _iPp
+            _linesOnPage += 1
+            If _linesOnPage Mod 5 = 0 Then _y += _iPp
 
         Loop
 
         PgbPrintPB.Maximum = FileLength
         PgbPrintPB.Value = _x - 1
-        LblPagesProgressBar.Text = String.Format("Page {0} of {1}", _pgp, _pgm)
+        LblPagesProgressBar.Text = String.Format("Page {0} of {1}", _currentPage, _pageCount)
 
         e.HasMorePages = _x <= FileLength
-        _pgp = If(e.HasMorePages, _pgp + 1, 1)
+        _currentPage = If(e.HasMorePages, _currentPage + 1, 1)
 
     End Sub
 
