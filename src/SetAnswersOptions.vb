@@ -37,8 +37,7 @@ Public Class SetAnswersOptions
         For x = 1 To 1000
 
             If Len(Dir($"{My.Application.Info.DirectoryPath}/Database/Answers/SAP{x}.txt", FileAttribute.Normal)) > 0 Then
-                Dim fats As String = $"SAP{x}"
-                cmbVSA.Items.Add(fats)
+                cmbVSA.Items.Add($"SAP{x}")
             End If
         Next x
 
@@ -343,8 +342,8 @@ Public Class SetAnswersOptions
     Private Sub btnAutoCA_Click(sender As Object, e As EventArgs) Handles btnAutoCA.Click
 
         ' A new calculator instance is made on every click.
-        Dim FrmAutoCA As New AutoCalculateAnswersCode
+        Dim calculator As New AutoCalculateAnswersCode
 
-        FrmAutoCA.AutoCalculateAnawers()
+        calculator.AutoCalculateAnawers()
     End Sub
 End Class
