@@ -9,7 +9,7 @@ Public Class AutoCalculateAnswersCode
     ''' only its own paN and yN arrays and its own sAFn and sAFnb boxes. A change to the rule has to
     ''' be made in all 29 blocks to keep them consistent.
     ''' </summary>
-    Sub AutoCalculateAnawers()
+    Sub AutoCalculateAnswers()
         'Start From Beginning
         SetAnswers.Visible = True
 

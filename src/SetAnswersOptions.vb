@@ -344,6 +344,6 @@ Public Class SetAnswersOptions
         ' A new calculator instance is made on every click.
         Dim calculator As New AutoCalculateAnswersCode
 
-        calculator.AutoCalculateAnawers()
+        calculator.AutoCalculateAnswers()
     End Sub
 End Class
