@@ -204,7 +204,7 @@ Partial Public Class frmSYDEDEX
     ''' Same clearing as picking from CmbResume, but only when a resume name is present; with an
     ''' empty box the mode boxes are left unchanged.
     ''' </summary>
-    Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectResume.Click
+    Private Sub BtnSelectResume_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectResume.Click
         If CmbResume.Text Is Nothing OrElse CmbResume.Text = String.Empty Then
             Exit Sub
         End If

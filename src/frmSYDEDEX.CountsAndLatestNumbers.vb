@@ -63,7 +63,7 @@ Partial Public Class frmSYDEDEX
 
     End Sub
 
-    Sub CmdStartm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub ResetFilterCounts(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
         ' A run is already in progress, so its counters and labels are left untouched.
         If Label5.Text = "Running Filter..." Then

@@ -200,7 +200,7 @@ Partial Public Class frmSYDEDEX
         Loop
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnSetAanswers.Click
+    Private Sub BtnSetAanswers_Click(sender As Object, e As EventArgs) Handles btnSetAanswers.Click
         Dim objf = New SetAnswers()
         SetAnswers.Show()
     End Sub

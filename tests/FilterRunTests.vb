@@ -130,7 +130,7 @@ Public Class FilterRunTests
                            f.CmbResume.Items.Clear()
                            CallHandler(f, "TabSetings_Click", f.tabSetings)
                            f.CmbResume.SelectedItem = "lotto_filter1"
-                           CallHandler(f, "Button12_Click", f.btnSelectResume)
+                           CallHandler(f, "BtnSelectResume_Click", f.btnSelectResume)
                            Assert.False(f.chkBoxSD.Checked)
                            f.CmdStartm_Click_1(f.cmdStartm, EventArgs.Empty)
 
