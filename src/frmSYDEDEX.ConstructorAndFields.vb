@@ -31,8 +31,8 @@ Partial Public Class frmSYDEDEX
     ''' </summary>
     Private ReadOnly _nextDrawingDate As String = 1
 
-    Private _cFmFt As Integer = CType(0, Integer)
-    Private _cFmSfn As Integer = CType(0, Integer)
+    Private _ft As Integer = CType(0, Integer)
+    Private _sfn As Integer = CType(0, Integer)
 
     Private _checkFilterCount As Integer = 1
     Private _dd1 As String = 1

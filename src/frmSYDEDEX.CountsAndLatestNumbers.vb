@@ -6,20 +6,20 @@ Partial Public Class frmSYDEDEX
 
     Public Property Ft() As Integer
         Get
-            Return _cFmFt
+            Return _ft
         End Get
         Set(ByVal Value As Integer)
 
-            _cFmFt = Value
+            _ft = Value
         End Set
     End Property
     Public Property Sfn() As Integer
         Get
-            Return _cFmSfn
+            Return _sfn
         End Get
         Set(ByVal Value As Integer)
 
-            _cFmSfn = Value
+            _sfn = Value
         End Set
     End Property
 

@@ -402,7 +402,7 @@ Partial Public Class frmSYDEDEX
 
         MonthClendar_Drraw_Date.Visible = False
         gViewResults.Visible = False
-        _cFmFt = _dt
+        _ft = _dt
 
         FilterNumber = CInt("1")
         LineCount_TestMode = 0

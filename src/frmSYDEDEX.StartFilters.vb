@@ -127,9 +127,9 @@ Partial Public Class frmSYDEDEX
         ' and by then this box has been unchecked so the chain moves on. If no box is checked, no
         ' branch runs and the method ends after the label setup above.
         If ChkFilter1.CheckState = Windows.Forms.CheckState.Checked Then
-            ' _cFmSfn receives the number of the filter this branch starts, from 1 through 29 in
+            ' _sfn receives the number of the filter this branch starts, from 1 through 29 in
             ' the same order as the boxes.
-            _cFmSfn = 1
+            _sfn = 1
             ' Assigning the number 0 to Text relies on implicit conversion to the string "0",
             ' which compiles only with Option Strict Off. The same label and counter reset opens
             ' every branch, so each filter's displayed counts start at zero.
@@ -194,7 +194,7 @@ Partial Public Class frmSYDEDEX
         ElseIf ChkFilter2.CheckState = Windows.Forms.CheckState.Checked Then
             ' This branch follows the filter 1 branch step for step, except that it does not set
             ' FilterRunNumber and its tab loop also clears _matchKeepOld.
-            _cFmSfn = 2
+            _sfn = 2
             lblFT.Text = 0
             lblFNM.Text = 0
             picCheck02.Visible = True
@@ -233,7 +233,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter3.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 3
+            _sfn = 3
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -268,7 +268,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter4.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 4
+            _sfn = 4
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -302,7 +302,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter5.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 5
+            _sfn = 5
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -337,7 +337,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter6.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 6
+            _sfn = 6
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -372,7 +372,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter7.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 7
+            _sfn = 7
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -404,7 +404,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter8.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 8
+            _sfn = 8
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -439,7 +439,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter9.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 9
+            _sfn = 9
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -473,7 +473,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter10.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 10
+            _sfn = 10
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -508,7 +508,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter11.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 11
+            _sfn = 11
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -542,7 +542,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter12.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 12
+            _sfn = 12
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -577,7 +577,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter13.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 13
+            _sfn = 13
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -611,7 +611,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter14.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 14
+            _sfn = 14
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -646,7 +646,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter15.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 15
+            _sfn = 15
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -682,7 +682,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter16.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 16
+            _sfn = 16
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -716,7 +716,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter17.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 17
+            _sfn = 17
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -751,7 +751,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter18.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 18
+            _sfn = 18
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -785,7 +785,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter19.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 19
+            _sfn = 19
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -820,7 +820,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter20.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 20
+            _sfn = 20
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -854,7 +854,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter21.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 21
+            _sfn = 21
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -888,7 +888,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter22.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 22
+            _sfn = 22
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -922,7 +922,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter23.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 23
+            _sfn = 23
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -957,7 +957,7 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter24.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 24
+            _sfn = 24
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -991,7 +991,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter25.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 25
+            _sfn = 25
             lblFT.Text = 0
             lblFNM.Text = 0
             picCheck25.Visible = True
@@ -1025,7 +1025,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter26.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 26
+            _sfn = 26
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -1059,7 +1059,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter27.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 27
+            _sfn = 27
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -1093,7 +1093,7 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter28.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 28
+            _sfn = 28
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
@@ -1129,7 +1129,7 @@ Partial Public Class frmSYDEDEX
         ElseIf ChkFilter29.CheckState = Windows.Forms.CheckState.Checked Then
             ' The filter 29 branch runs the same resets as the others, then adds the closing steps
             ' after its tab loop instead of exiting straight away.
-            _cFmSfn = 29
+            _sfn = 29
             lblFT.Text = 0
             lblFNM.Text = 0
             Fnm = CInt(0)
