@@ -35,9 +35,9 @@ Partial Public Class frmSYDEDEX
     Private _sfn As Integer = CType(0, Integer)
 
     Private _checkFilterCount As Integer = 1
-    Private _dd1 As String = 1
-    Private _dd2 As String = 1
-    Private _dd3P As String = 1
+    Private _drawMonth As String = 1
+    Private _drawDay As String = 1
+    Private _drawYear As String = 1
     Private _ddp As Integer = CType(0, Integer)
     Private _filterFile As String = 1
     Private _grandTotal As String = 1

@@ -59,22 +59,22 @@ Partial Public Class frmSYDEDEX
         ' "3/7/2024" has slashes at 2 and 4, giving month "3".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 1)
+            _drawMonth = Mid(lblDd.Text, 1, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 2)
+            _drawMonth = Mid(lblDd.Text, 1, 2)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 1)
+            _drawMonth = Mid(lblDd.Text, 1, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 2)
+            _drawMonth = Mid(lblDd.Text, 1, 2)
         End If
 
 
@@ -83,22 +83,22 @@ Partial Public Class frmSYDEDEX
         ' day is Mid(…, 4, 2) = "25".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 3, 1)
+            _drawDay = Mid(lblDd.Text, 3, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 4, 1)
+            _drawDay = Mid(lblDd.Text, 4, 1)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 3, 2)
+            _drawDay = Mid(lblDd.Text, 3, 2)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 4, 2)
+            _drawDay = Mid(lblDd.Text, 4, 2)
         End If
 
 
@@ -108,22 +108,22 @@ Partial Public Class frmSYDEDEX
         ' "12/25/2024".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 5, 4)
+            _drawYear = Mid(lblDd.Text, 5, 4)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 6, 4)
+            _drawYear = Mid(lblDd.Text, 6, 4)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 6, 4)
+            _drawYear = Mid(lblDd.Text, 6, 4)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 7, 4)
+            _drawYear = Mid(lblDd.Text, 7, 4)
         End If
 
         My.Application.DoEvents()
