@@ -91,7 +91,7 @@ Partial Public Class frmSYDEDEX
                 .Columns(7).Name = "Megaplier"
             End With
             ' The result arrays are read from index 1 through x_Count; index 0 is never shown.
-            For x = 1 To Val(x_Count)
+            For x = 1 To x_Count
                 ' AndAlso binds tighter than OrElse, so a row is shown when any one of the five
                 ' white-ball values lies in 1 to 70. For example, 0, 0, 12, 0, 0 or 0, 0, 0, 69, 70
                 ' is shown, while a row whose five values are all 0 is skipped.

@@ -24,24 +24,24 @@ Partial Public Class frmSYDEDEX
 
 #End Region
 
-    Private ReadOnly _dt As Integer = CType(0, Integer)
+    Private ReadOnly _dt As Integer = 0
     ''' <summary>
     ''' Integer 1 becomes the string "1" by implicit conversion, which compiles only with Option
     ''' Strict Off; the other String fields set to 1 rely on this too.
     ''' </summary>
     Private ReadOnly _nextDrawingDate As String = 1
 
-    Private _ft As Integer = CType(0, Integer)
-    Private _sfn As Integer = CType(0, Integer)
+    Private _ft As Integer = 0
+    Private _sfn As Integer = 0
 
     Private _checkFilterCount As Integer = 1
     Private _drawMonth As String = 1
     Private _drawDay As String = 1
     Private _drawYear As String = 1
-    Private _ddp As Integer = CType(0, Integer)
+    Private _ddp As Integer = 0
     Private _filterFile As String = 1
     Private _grandTotal As String = 1
-    Private _matchKeepOld As Integer = CType(0, Integer)
-    Private _noMatchKeepOld As Integer = CType(0, Integer)
+    Private _matchKeepOld As Integer = 0
+    Private _noMatchKeepOld As Integer = 0
 
 End Class

@@ -72,7 +72,7 @@ Partial Public Class frmSYDEDEX
         End If
         Label7.Text = "Calculating Combinations"
         Ft = 0
-        Fnm = CInt(CStr(0))
+        Fnm = 0
         lblFT.Text = CStr(0)
         lblFNM.Text = CStr(0)
         picWait.Visible = True

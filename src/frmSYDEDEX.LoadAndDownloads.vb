@@ -404,7 +404,7 @@ Partial Public Class frmSYDEDEX
         gViewResults.Visible = False
         _ft = _dt
 
-        FilterNumber = CInt("1")
+        FilterNumber = 1
         LineCount_TestMode = 0
         Database_Updated = False
         lblDT.Text = "0"

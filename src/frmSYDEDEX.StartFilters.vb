@@ -135,7 +135,7 @@ Partial Public Class frmSYDEDEX
             ' every branch, so each filter's displayed counts start at zero.
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             ' Nothing in this method hides this tick again, so it remains as the mark that filter
             ' 1 has been handled.
@@ -200,7 +200,7 @@ Partial Public Class frmSYDEDEX
             picCheck02.Visible = True
             ChkFilter2.CheckState = Windows.Forms.CheckState.Unchecked
             ChkFilter2.Enabled = False
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picWait.Visible = True
             ResultsSave = 0
@@ -236,7 +236,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 3
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck03.Visible = True
             ChkFilter3.CheckState = Windows.Forms.CheckState.Unchecked
@@ -271,7 +271,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 4
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck04.Visible = True
             ChkFilter4.CheckState = Windows.Forms.CheckState.Unchecked
@@ -305,7 +305,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 5
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck05.Visible = True
             ChkFilter5.CheckState = Windows.Forms.CheckState.Unchecked
@@ -340,7 +340,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 6
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck06.Visible = True
             ChkFilter6.CheckState = Windows.Forms.CheckState.Unchecked
@@ -375,7 +375,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 7
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck07.Visible = True
             ChkFilter7.CheckState = Windows.Forms.CheckState.Unchecked
@@ -407,7 +407,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 8
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck08.Visible = True
             ChkFilter8.CheckState = Windows.Forms.CheckState.Unchecked
@@ -442,7 +442,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 9
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck09.Visible = True
             ChkFilter9.CheckState = Windows.Forms.CheckState.Unchecked
@@ -476,7 +476,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 10
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck10.Visible = True
             ChkFilter10.CheckState = Windows.Forms.CheckState.Unchecked
@@ -511,7 +511,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 11
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck11.Visible = True
             ChkFilter11.CheckState = Windows.Forms.CheckState.Unchecked
@@ -545,7 +545,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 12
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck12.Visible = True
             ChkFilter12.CheckState = Windows.Forms.CheckState.Unchecked
@@ -580,7 +580,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 13
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck13.Visible = True
             ChkFilter13.CheckState = Windows.Forms.CheckState.Unchecked
@@ -614,7 +614,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 14
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck14.Visible = True
             ChkFilter14.CheckState = Windows.Forms.CheckState.Unchecked
@@ -649,7 +649,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 15
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             ' The tick for filter 15 is PictureBox2, while every other branch shows its own
             ' picCheck control.
@@ -685,7 +685,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 16
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck16.Visible = True
             ChkFilter16.CheckState = Windows.Forms.CheckState.Unchecked
@@ -719,7 +719,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 17
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck17.Visible = True
             ChkFilter17.CheckState = Windows.Forms.CheckState.Unchecked
@@ -754,7 +754,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 18
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck18.Visible = True
             ChkFilter18.CheckState = Windows.Forms.CheckState.Unchecked
@@ -788,7 +788,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 19
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck19.Visible = True
             ChkFilter19.CheckState = Windows.Forms.CheckState.Unchecked
@@ -823,7 +823,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 20
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck20.Visible = True
             ChkFilter20.CheckState = Windows.Forms.CheckState.Unchecked
@@ -857,7 +857,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 21
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck21.Visible = True
             ChkFilter21.CheckState = Windows.Forms.CheckState.Unchecked
@@ -891,7 +891,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 22
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck22.Visible = True
             ChkFilter22.CheckState = Windows.Forms.CheckState.Unchecked
@@ -925,7 +925,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 23
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck23.Visible = True
             ChkFilter23.CheckState = Windows.Forms.CheckState.Unchecked
@@ -960,7 +960,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 24
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck24.Visible = True
             ChkFilter24.CheckState = Windows.Forms.CheckState.Unchecked
@@ -997,7 +997,7 @@ Partial Public Class frmSYDEDEX
             picCheck25.Visible = True
             ChkFilter25.CheckState = Windows.Forms.CheckState.Unchecked
             ChkFilter25.Enabled = False
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picWait.Visible = True
             ResultsSave = 0
@@ -1028,7 +1028,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 26
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck26.Visible = True
             ChkFilter26.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1062,7 +1062,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 27
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck27.Visible = True
             ChkFilter27.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1096,7 +1096,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 28
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck28.Visible = True
             ChkFilter28.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1132,7 +1132,7 @@ Partial Public Class frmSYDEDEX
             _sfn = 29
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck29.Visible = True
             ChkFilter29.CheckState = Windows.Forms.CheckState.Unchecked

@@ -141,9 +141,9 @@ Partial Public Class frmSYDEDEX
             ' Counts since the previous tick, using the values stored at the end of that tick.
             ' Example: lblFNM 1500, last tick 1200, delta 300. Start_Total_FT changes only when
             ' lblFT moved, so otherwise it keeps its earlier delta.
-            Start_Total_FNM = Val(lblFNM.Text) - Val(_noMatchKeepOld)
-            If Not Val(lblFT.Text) = Val(_matchKeepOld) Then
-                Start_Total_FT = Val(lblFT.Text) - Val(_matchKeepOld)
+            Start_Total_FNM = Val(lblFNM.Text) - _noMatchKeepOld
+            If Not Val(lblFT.Text) = _matchKeepOld Then
+                Start_Total_FT = Val(lblFT.Text) - _matchKeepOld
             End If
             Start_Total = MdlFindMax.FindMax(Start_Total_FT, Start_Total_FNM)
         End If
@@ -152,7 +152,7 @@ Partial Public Class frmSYDEDEX
         lblPerSecond.Text = "Calculations Second: (" & Start_Total & ")"
         ' Remaining work divided by the per-second rate. Example: 600 / 300 = 2. With no rate yet
         ' (Start_Total 0) the previous estimate stays.
-        If Start_Total <> 0 Then Calculate_Total = Val(End_Total / Start_Total)
+        If Start_Total <> 0 Then Calculate_Total = End_Total / Start_Total
         Remain_Time = Calculate_Total
         Elapse_Time.Visible = True
         lblRemaining_Time.Visible = True
