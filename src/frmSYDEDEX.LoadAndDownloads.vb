@@ -452,9 +452,9 @@ Partial Public Class frmSYDEDEX
 
             lblInformation.Text = "Please Wait... (Calculating Test Mode Stats)"
 
-            Dim TMAACQX As New TestModeAnswersAllCode
+            Dim TMAAC As New TestModeAnswersAllCode
 
-            TMAACQX.LoadTestModeAnswersAll()
+            TMAAC.LoadTestModeAnswersAll()
             My.Application.DoEvents()
 
             Dim SASC As New SetAnswersStatsCode
