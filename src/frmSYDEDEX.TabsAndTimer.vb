@@ -83,8 +83,7 @@ Partial Public Class frmSYDEDEX
         x = 0
         Do Until x > 100
             If Len(Dir(String.Format("{0}/Database/Filters/lotto_filter{1}.txt", My.Application.Info.DirectoryPath, x))) > 0 Then
-                Dim i = String.Format("lotto_filter{0}", x)
-                CmbResume.Items.Add(i)
+                CmbResume.Items.Add(String.Format("lotto_filter{0}", x))
             End If
             Application.DoEvents()
             x += 1
@@ -227,10 +226,9 @@ Partial Public Class frmSYDEDEX
             If lblWb5.Text = CStr(x) Then lblWb5.Text = "0" & x
             If lblPb.Text = CStr(x) Then lblPb.Text = "0" & x
         Next
-        Dim newText As String = My.Application.Info.DirectoryPath & "/Database/Filters/Smart_List_Test.txt"
         ' False overwrites the file. It holds one line of six space-separated numbers, for example
         ' "03 14 22 37 41 09".
-        Dim SW As New StreamWriter(newText, False)
+        Dim SW As New StreamWriter(My.Application.Info.DirectoryPath & "/Database/Filters/Smart_List_Test.txt", False)
         SW.Write(lblWb1.Text & " " & lblWb2.Text & " " & lblWb3.Text & " " & lblWb4.Text & " " & lblWb5.Text & " " & lblPb.Text)
         SW.Close()
         Application.DoEvents()
