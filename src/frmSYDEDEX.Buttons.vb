@@ -5,7 +5,6 @@ Partial Public Class frmSYDEDEX
 #Region "Buttons On Tab Page BunchFlags"
 
     Private Sub BtnCheck_Results_Close_Click(sender As System.Object, e As System.EventArgs) Handles btnCheck_Results_Close.Click
-        Dim TP As Integer = tabPBFS.TabPages.Count
         ' Returns to the first tab and hides the draw-date calendar.
         tabPBFS.SelectedIndex = 0
         MonthClendar_Drraw_Date.Visible = False
@@ -35,7 +34,6 @@ Partial Public Class frmSYDEDEX
     End Sub
 
     Private Sub BtnCreate_Click(sender As System.Object, e As System.EventArgs) Handles btnCreate.Click
-        Dim TP As Integer = tabPBFS.TabPages.Count
         tabPBFS.SelectedIndex = 0
         Dim mdb As New MasterDataBase
         mdb.CreateMasterDatabase()

@@ -140,7 +140,6 @@ Partial Public Class frmSYDEDEX
 
 
         Dim Ddrawn_Test(100000 + 1) As String
-        Dim Ddrawn_Old(100000 + 1) As String
 
         For i = 0 To Line.Length - 1
 
@@ -179,10 +178,6 @@ Partial Public Class frmSYDEDEX
         Dim Count3 = 0
 
         Dim arrLines3() As String = New String(1000000 + 1) {}
-        Dim Test_arrLines3(17) As String
-        Dim Test_arrLines3_Last(17) As String
-        Dim TEMPC(17) As String
-        Dim TEMPL(17) As String
 
         Dim Ddraw_Test(1000000 + 1) As String
 

@@ -236,7 +236,6 @@ Partial Public Class frmSYDEDEX
         ' Turns on all filters and smart-list mode, then jumps to the second tab (index 1).
         chkAll.Checked = True
         chkBoxSL.Checked = True
-        Dim p = tabPBFS.TabPages.Count
         tabPBFS.SelectedIndex = 1
         Application.DoEvents()
     End Sub
