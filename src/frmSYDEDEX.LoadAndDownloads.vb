@@ -139,7 +139,7 @@ Partial Public Class frmSYDEDEX
         Dim cmm = 0
 
 
-        Dim Ddrawn_Test(100000 + 1) As String
+        Dim megapliers(100000 + 1) As String
 
         For i = 0 To Line.Length - 1
 
@@ -167,7 +167,7 @@ Partial Public Class frmSYDEDEX
                 If Count2 = cmm Then
                     Count2 = Count2 + 1
                     cmm = cmm + 1
-                    Ddrawn_Test(cmm) = Line1(i).Replace("<li class=""c-result__multiplier"">", String.Empty).Replace("</li>", String.Empty).Trim()
+                    megapliers(cmm) = Line1(i).Replace("<li class=""c-result__multiplier"">", String.Empty).Replace("</li>", String.Empty).Trim()
                 End If
 
             End If
@@ -179,7 +179,7 @@ Partial Public Class frmSYDEDEX
 
         Dim arrLines3() As String = New String(1000000 + 1) {}
 
-        Dim Ddraw_Test(1000000 + 1) As String
+        Dim megaBalls(1000000 + 1) As String
 
         ' x is not declared in this method. It is reset so this page's numbers start at index 1.
         x = 0
@@ -215,7 +215,7 @@ Partial Public Class frmSYDEDEX
                 If Count3 = cmm Then
                     Count3 = Count3 + 1
                     cmm = cmm + 1
-                    Ddraw_Test(cmm) = Line3(i).Replace("<TD><button type=""button"" class=""btn btn-danger btn-sm""><b>", String.Empty).Replace("</b></button></TD> " & vbTab, String.Empty).Trim()
+                    megaBalls(cmm) = Line3(i).Replace("<TD><button type=""button"" class=""btn btn-danger btn-sm""><b>", String.Empty).Replace("</b></button></TD> " & vbTab, String.Empty).Trim()
                 End If
             End If
             My.Application.DoEvents()
@@ -261,32 +261,32 @@ Partial Public Class frmSYDEDEX
             End If
 
 
-            If Ddraw_Test(y) = "1" Then
-                Ddraw_Test(y) = "01"
+            If megaBalls(y) = "1" Then
+                megaBalls(y) = "01"
             End If
-            If Ddraw_Test(y) = "2" Then
-                Ddraw_Test(y) = "02"
+            If megaBalls(y) = "2" Then
+                megaBalls(y) = "02"
             End If
-            If Ddraw_Test(y) = "3" Then
-                Ddraw_Test(y) = "03"
+            If megaBalls(y) = "3" Then
+                megaBalls(y) = "03"
             End If
-            If Ddraw_Test(y) = "4" Then
-                Ddraw_Test(y) = "04"
+            If megaBalls(y) = "4" Then
+                megaBalls(y) = "04"
             End If
-            If Ddraw_Test(y) = "5" Then
-                Ddraw_Test(y) = "05"
+            If megaBalls(y) = "5" Then
+                megaBalls(y) = "05"
             End If
-            If Ddraw_Test(y) = "6" Then
-                Ddraw_Test(y) = "06"
+            If megaBalls(y) = "6" Then
+                megaBalls(y) = "06"
             End If
-            If Ddraw_Test(y) = "7" Then
-                Ddraw_Test(y) = "07"
+            If megaBalls(y) = "7" Then
+                megaBalls(y) = "07"
             End If
-            If Ddraw_Test(y) = "8" Then
-                Ddraw_Test(y) = "08"
+            If megaBalls(y) = "8" Then
+                megaBalls(y) = "08"
             End If
-            If Ddraw_Test(y) = "9" Then
-                Ddraw_Test(y) = "09"
+            If megaBalls(y) = "9" Then
+                megaBalls(y) = "09"
             End If
 
             My.Application.DoEvents()
@@ -316,12 +316,12 @@ Partial Public Class frmSYDEDEX
             If arrLines3(z1) <> String.Empty Then
                 If Len(arrLines3(z1)) < 5 Then
                     If arrLines3(z1) <> "     " Then
-                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
-                        PrintLine(3, String.Format("{0} {1} {2} {3} {4} {5}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2)))
+                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2), arrLines2(j3), megapliers(k4)))
+                        PrintLine(3, String.Format("{0} {1} {2} {3} {4} {5}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2)))
                         ' The _Top file leaves out the first draw parsed. The other two files
                         ' include it.
                         If z1 > 1 Then
-                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
+                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2), arrLines2(j3), megapliers(k4)))
                         End If
                     End If
                 End If
