@@ -95,8 +95,8 @@ Partial Public Class frmSYDEDEX
                 ' is shown, while a row whose five values are all 0 is skipped.
                 If WB1_DgV(x) > 0 AndAlso WB1_DgV(x) < 71 OrElse WB2_DgV(x) > 0 AndAlso WB2_DgV(x) < 71 OrElse WB3_DgV(x) > 0 AndAlso WB3_DgV(x) < 71 OrElse WB4_DgV(x) > 0 AndAlso WB4_DgV(x) < 71 OrElse WB5_DgV(x) > 0 AndAlso WB5_DgV(x) < 71 Then
                     ' Currency formatting follows the current culture's symbol and decimal places.
-                    Dim TrmAr() As String = {WB1_DgV(x), WB2_DgV(x), WB3_DgV(x), WB4_DgV(x), WB5_DgV(x), PB_DgV(x), Format(Win_Total_DG(x), "Currency"), Format(Win_Total_PowerP_DG(x), "Currency")}
-                    ViewResults.DgvView_Results.Rows.Add(TrmAr)
+                    Dim rowValues() As String = {WB1_DgV(x), WB2_DgV(x), WB3_DgV(x), WB4_DgV(x), WB5_DgV(x), PB_DgV(x), Format(Win_Total_DG(x), "Currency"), Format(Win_Total_PowerP_DG(x), "Currency")}
+                    ViewResults.DgvView_Results.Rows.Add(rowValues)
                     ' DoEvents keeps the window repainting while a long list fills the grid.
                     My.Application.DoEvents()
                 End If
