@@ -357,7 +357,7 @@ Partial Public Class frmSYDEDEX
 
     End Sub
 
-    Private Sub FrmPBFS_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub FrmSYDEDEX_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Dim _alt As String
         ' This is string concatenation. Alt+U gives "True" & 85 = "True85", which matches Case
         ' True & Asc("U") because a letter's KeyCode equals its uppercase ASCII code. Without Alt
@@ -390,7 +390,7 @@ Partial Public Class frmSYDEDEX
         End Select
     End Sub
 
-    Private Sub FrmPBFS_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
+    Private Sub FrmSYDEDEX_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         ' The tabs stay disabled until all startup work below has finished, so no command can
         ' start partway through loading.
         tabPBFS.Enabled = False

@@ -243,7 +243,7 @@ Public Class AnswersTests
     End Sub
 
     ''' <summary>
-    ''' The start's test-mode statistics (LoadTestModeAnswersAll, then SetStatsCode, as FrmPBFS_Load
+    ''' The start's test-mode statistics (LoadTestModeAnswersAll, then SetStatsCode, as FrmSYDEDEX_Load
     ''' runs them when online) over the shipped answers: View All holds every filter's scores a row
     ''' a draw; the set-answer stats hold "answer | how many lines share it" and the averages
     ''' "answer | share of the 120 draws, rounded up to a tenth, %" for each set's first answers

@@ -1,7 +1,7 @@
 Public Class StartTests
 
     ''' <summary>
-    ''' The program's main form loads through FrmPBFS_Load with the shipped Database folder and no
+    ''' The program's main form loads through FrmSYDEDEX_Load with the shipped Database folder and no
     ''' internet connection, and ends ready with its pages enabled.
     ''' </summary>
     <Fact>
