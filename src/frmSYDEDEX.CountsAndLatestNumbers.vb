@@ -31,12 +31,12 @@ Partial Public Class frmSYDEDEX
         picWait.Visible = True
         picUpdateWait.Visible = True
         Label5.Text = "(Connecting)"
-        Label8.Text = String.Format("Please Wait... (Connecting)")
+        Label8.Text = "Please Wait... (Connecting)"
         ' Lets the form repaint the new status before the download call, which runs on this
         ' thread.
         Application.DoEvents()
         Label5.Text = "(Retrieving Numbers)"
-        Label8.Text = String.Format("Please Wait... (Retrieving Numbers)")
+        Label8.Text = "Please Wait... (Retrieving Numbers)"
         ' Offline, or with a site unreachable, the Update tab shows the failure in place of its
         ' earlier text, and the rest of the handler still puts the window back as ready.
         Try

@@ -408,8 +408,8 @@ Partial Public Class frmSYDEDEX
         lblFilterName.Text = "Mega Millions Filter System"
         lblMatch.Text = "0"
         Label11.Text = "Select Update"
-        Label31.Text = "(v " & My.Application.Info.Version.ToString & ")" & System.String.Empty
-        Label1.Text = "Mega Millions Filter System" & " (v " & My.Application.Info.Version.ToString & ")" & vbCrLf & System.String.Empty
+        Label31.Text = "(v " & My.Application.Info.Version.ToString & ")"
+        Label1.Text = "Mega Millions Filter System" & " (v " & My.Application.Info.Version.ToString & ")" & vbCrLf
         ' The form is shown early so the wait picture and status text are visible while the long
         ' steps run, with DoEvents keeping the window painted.
         Me.Show()
