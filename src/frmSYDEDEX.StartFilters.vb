@@ -127,15 +127,15 @@ Partial Public Class frmSYDEDEX
         ' and by then this box has been unchecked so the chain moves on. If no box is checked, no
         ' branch runs and the method ends after the label setup above.
         If ChkFilter1.CheckState = Windows.Forms.CheckState.Checked Then
-            ' _cFmSfn receives the number of the filter this branch starts, from 1 through 29 in
+            ' _sfn receives the number of the filter this branch starts, from 1 through 29 in
             ' the same order as the boxes.
-            _cFmSfn = 1
+            _sfn = 1
             ' Assigning the number 0 to Text relies on implicit conversion to the string "0",
             ' which compiles only with Option Strict Off. The same label and counter reset opens
             ' every branch, so each filter's displayed counts start at zero.
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             ' Nothing in this method hides this tick again, so it remains as the mark that filter
             ' 1 has been handled.
@@ -194,13 +194,13 @@ Partial Public Class frmSYDEDEX
         ElseIf ChkFilter2.CheckState = Windows.Forms.CheckState.Checked Then
             ' This branch follows the filter 1 branch step for step, except that it does not set
             ' FilterRunNumber and its tab loop also clears _matchKeepOld.
-            _cFmSfn = 2
+            _sfn = 2
             lblFT.Text = 0
             lblFNM.Text = 0
             picCheck02.Visible = True
             ChkFilter2.CheckState = Windows.Forms.CheckState.Unchecked
             ChkFilter2.Enabled = False
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picWait.Visible = True
             ResultsSave = 0
@@ -233,10 +233,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter3.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 3
+            _sfn = 3
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck03.Visible = True
             ChkFilter3.CheckState = Windows.Forms.CheckState.Unchecked
@@ -268,10 +268,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter4.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 4
+            _sfn = 4
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck04.Visible = True
             ChkFilter4.CheckState = Windows.Forms.CheckState.Unchecked
@@ -302,10 +302,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter5.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 5
+            _sfn = 5
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck05.Visible = True
             ChkFilter5.CheckState = Windows.Forms.CheckState.Unchecked
@@ -337,10 +337,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter6.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 6
+            _sfn = 6
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck06.Visible = True
             ChkFilter6.CheckState = Windows.Forms.CheckState.Unchecked
@@ -372,10 +372,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter7.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 7
+            _sfn = 7
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck07.Visible = True
             ChkFilter7.CheckState = Windows.Forms.CheckState.Unchecked
@@ -404,10 +404,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter8.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 8
+            _sfn = 8
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck08.Visible = True
             ChkFilter8.CheckState = Windows.Forms.CheckState.Unchecked
@@ -439,10 +439,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter9.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 9
+            _sfn = 9
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck09.Visible = True
             ChkFilter9.CheckState = Windows.Forms.CheckState.Unchecked
@@ -473,10 +473,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter10.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 10
+            _sfn = 10
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck10.Visible = True
             ChkFilter10.CheckState = Windows.Forms.CheckState.Unchecked
@@ -508,10 +508,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter11.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 11
+            _sfn = 11
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck11.Visible = True
             ChkFilter11.CheckState = Windows.Forms.CheckState.Unchecked
@@ -542,10 +542,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter12.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 12
+            _sfn = 12
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck12.Visible = True
             ChkFilter12.CheckState = Windows.Forms.CheckState.Unchecked
@@ -577,10 +577,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter13.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 13
+            _sfn = 13
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck13.Visible = True
             ChkFilter13.CheckState = Windows.Forms.CheckState.Unchecked
@@ -611,10 +611,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter14.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 14
+            _sfn = 14
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck14.Visible = True
             ChkFilter14.CheckState = Windows.Forms.CheckState.Unchecked
@@ -646,10 +646,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter15.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 15
+            _sfn = 15
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             ' The tick for filter 15 is PictureBox2, while every other branch shows its own
             ' picCheck control.
@@ -682,10 +682,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter16.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 16
+            _sfn = 16
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck16.Visible = True
             ChkFilter16.CheckState = Windows.Forms.CheckState.Unchecked
@@ -716,10 +716,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter17.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 17
+            _sfn = 17
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck17.Visible = True
             ChkFilter17.CheckState = Windows.Forms.CheckState.Unchecked
@@ -751,10 +751,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter18.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 18
+            _sfn = 18
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck18.Visible = True
             ChkFilter18.CheckState = Windows.Forms.CheckState.Unchecked
@@ -785,10 +785,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter19.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 19
+            _sfn = 19
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck19.Visible = True
             ChkFilter19.CheckState = Windows.Forms.CheckState.Unchecked
@@ -820,10 +820,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter20.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 20
+            _sfn = 20
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck20.Visible = True
             ChkFilter20.CheckState = Windows.Forms.CheckState.Unchecked
@@ -854,10 +854,10 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter21.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 21
+            _sfn = 21
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck21.Visible = True
             ChkFilter21.CheckState = Windows.Forms.CheckState.Unchecked
@@ -888,10 +888,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter22.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 22
+            _sfn = 22
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck22.Visible = True
             ChkFilter22.CheckState = Windows.Forms.CheckState.Unchecked
@@ -922,10 +922,10 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter23.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 23
+            _sfn = 23
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck23.Visible = True
             ChkFilter23.CheckState = Windows.Forms.CheckState.Unchecked
@@ -957,10 +957,10 @@ Partial Public Class frmSYDEDEX
             Exit Sub
 
         ElseIf ChkFilter24.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 24
+            _sfn = 24
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck24.Visible = True
             ChkFilter24.CheckState = Windows.Forms.CheckState.Unchecked
@@ -991,13 +991,13 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter25.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 25
+            _sfn = 25
             lblFT.Text = 0
             lblFNM.Text = 0
             picCheck25.Visible = True
             ChkFilter25.CheckState = Windows.Forms.CheckState.Unchecked
             ChkFilter25.Enabled = False
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picWait.Visible = True
             ResultsSave = 0
@@ -1025,10 +1025,10 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter26.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 26
+            _sfn = 26
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck26.Visible = True
             ChkFilter26.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1059,10 +1059,10 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter27.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 27
+            _sfn = 27
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck27.Visible = True
             ChkFilter27.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1093,10 +1093,10 @@ Partial Public Class frmSYDEDEX
             Next
             Exit Sub
         ElseIf ChkFilter28.CheckState = Windows.Forms.CheckState.Checked Then
-            _cFmSfn = 28
+            _sfn = 28
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck28.Visible = True
             ChkFilter28.CheckState = Windows.Forms.CheckState.Unchecked
@@ -1129,10 +1129,10 @@ Partial Public Class frmSYDEDEX
         ElseIf ChkFilter29.CheckState = Windows.Forms.CheckState.Checked Then
             ' The filter 29 branch runs the same resets as the others, then adds the closing steps
             ' after its tab loop instead of exiting straight away.
-            _cFmSfn = 29
+            _sfn = 29
             lblFT.Text = 0
             lblFNM.Text = 0
-            Fnm = CInt(0)
+            Fnm = 0
             Ft = 0
             picCheck29.Visible = True
             ChkFilter29.CheckState = Windows.Forms.CheckState.Unchecked

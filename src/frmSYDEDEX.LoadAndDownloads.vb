@@ -59,22 +59,22 @@ Partial Public Class frmSYDEDEX
         ' "3/7/2024" has slashes at 2 and 4, giving month "3".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 1)
+            _drawMonth = Mid(lblDd.Text, 1, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 2)
+            _drawMonth = Mid(lblDd.Text, 1, 2)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 1)
+            _drawMonth = Mid(lblDd.Text, 1, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd1 = Mid(lblDd.Text, 1, 2)
+            _drawMonth = Mid(lblDd.Text, 1, 2)
         End If
 
 
@@ -83,22 +83,22 @@ Partial Public Class frmSYDEDEX
         ' day is Mid(…, 4, 2) = "25".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 3, 1)
+            _drawDay = Mid(lblDd.Text, 3, 1)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 4, 1)
+            _drawDay = Mid(lblDd.Text, 4, 1)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 3, 2)
+            _drawDay = Mid(lblDd.Text, 3, 2)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd2 = Mid(lblDd.Text, 4, 2)
+            _drawDay = Mid(lblDd.Text, 4, 2)
         End If
 
 
@@ -108,22 +108,22 @@ Partial Public Class frmSYDEDEX
         ' "12/25/2024".
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 4, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 5, 4)
+            _drawYear = Mid(lblDd.Text, 5, 4)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 6, 4)
+            _drawYear = Mid(lblDd.Text, 6, 4)
         End If
 
         If Mid(lblDd.Text, 2, 1) = "/" And
            Mid(lblDd.Text, 5, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 6, 4)
+            _drawYear = Mid(lblDd.Text, 6, 4)
         End If
 
         If Mid(lblDd.Text, 3, 1) = "/" And
            Mid(lblDd.Text, 6, 1) = "/" Then
-            _dd3P = Mid(lblDd.Text, 7, 4)
+            _drawYear = Mid(lblDd.Text, 7, 4)
         End If
 
         My.Application.DoEvents()
@@ -139,8 +139,7 @@ Partial Public Class frmSYDEDEX
         Dim cmm = 0
 
 
-        Dim Ddrawn_Test(100000 + 1) As String
-        Dim Ddrawn_Old(100000 + 1) As String
+        Dim megapliers(100000 + 1) As String
 
         For i = 0 To Line.Length - 1
 
@@ -168,7 +167,7 @@ Partial Public Class frmSYDEDEX
                 If Count2 = cmm Then
                     Count2 = Count2 + 1
                     cmm = cmm + 1
-                    Ddrawn_Test(cmm) = Line1(i).Replace("<li class=""c-result__multiplier"">", String.Empty).Replace("</li>", String.Empty).Trim()
+                    megapliers(cmm) = Line1(i).Replace("<li class=""c-result__multiplier"">", String.Empty).Replace("</li>", String.Empty).Trim()
                 End If
 
             End If
@@ -179,12 +178,8 @@ Partial Public Class frmSYDEDEX
         Dim Count3 = 0
 
         Dim arrLines3() As String = New String(1000000 + 1) {}
-        Dim Test_arrLines3(17) As String
-        Dim Test_arrLines3_Last(17) As String
-        Dim TEMPC(17) As String
-        Dim TEMPL(17) As String
 
-        Dim Ddraw_Test(1000000 + 1) As String
+        Dim megaBalls(1000000 + 1) As String
 
         ' x is not declared in this method. It is reset so this page's numbers start at index 1.
         x = 0
@@ -220,7 +215,7 @@ Partial Public Class frmSYDEDEX
                 If Count3 = cmm Then
                     Count3 = Count3 + 1
                     cmm = cmm + 1
-                    Ddraw_Test(cmm) = Line3(i).Replace("<TD><button type=""button"" class=""btn btn-danger btn-sm""><b>", String.Empty).Replace("</b></button></TD> " & vbTab, String.Empty).Trim()
+                    megaBalls(cmm) = Line3(i).Replace("<TD><button type=""button"" class=""btn btn-danger btn-sm""><b>", String.Empty).Replace("</b></button></TD> " & vbTab, String.Empty).Trim()
                 End If
             End If
             My.Application.DoEvents()
@@ -266,32 +261,32 @@ Partial Public Class frmSYDEDEX
             End If
 
 
-            If Ddraw_Test(y) = "1" Then
-                Ddraw_Test(y) = "01"
+            If megaBalls(y) = "1" Then
+                megaBalls(y) = "01"
             End If
-            If Ddraw_Test(y) = "2" Then
-                Ddraw_Test(y) = "02"
+            If megaBalls(y) = "2" Then
+                megaBalls(y) = "02"
             End If
-            If Ddraw_Test(y) = "3" Then
-                Ddraw_Test(y) = "03"
+            If megaBalls(y) = "3" Then
+                megaBalls(y) = "03"
             End If
-            If Ddraw_Test(y) = "4" Then
-                Ddraw_Test(y) = "04"
+            If megaBalls(y) = "4" Then
+                megaBalls(y) = "04"
             End If
-            If Ddraw_Test(y) = "5" Then
-                Ddraw_Test(y) = "05"
+            If megaBalls(y) = "5" Then
+                megaBalls(y) = "05"
             End If
-            If Ddraw_Test(y) = "6" Then
-                Ddraw_Test(y) = "06"
+            If megaBalls(y) = "6" Then
+                megaBalls(y) = "06"
             End If
-            If Ddraw_Test(y) = "7" Then
-                Ddraw_Test(y) = "07"
+            If megaBalls(y) = "7" Then
+                megaBalls(y) = "07"
             End If
-            If Ddraw_Test(y) = "8" Then
-                Ddraw_Test(y) = "08"
+            If megaBalls(y) = "8" Then
+                megaBalls(y) = "08"
             End If
-            If Ddraw_Test(y) = "9" Then
-                Ddraw_Test(y) = "09"
+            If megaBalls(y) = "9" Then
+                megaBalls(y) = "09"
             End If
 
             My.Application.DoEvents()
@@ -321,12 +316,12 @@ Partial Public Class frmSYDEDEX
             If arrLines3(z1) <> String.Empty Then
                 If Len(arrLines3(z1)) < 5 Then
                     If arrLines3(z1) <> "     " Then
-                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
-                        PrintLine(3, String.Format("{0} {1} {2} {3} {4} {5}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2)))
+                        PrintLine(1, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2), arrLines2(j3), megapliers(k4)))
+                        PrintLine(3, String.Format("{0} {1} {2} {3} {4} {5}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2)))
                         ' The _Top file leaves out the first draw parsed. The other two files
                         ' include it.
                         If z1 > 1 Then
-                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), Ddraw_Test(h2), arrLines2(j3), Ddrawn_Test(k4)))
+                            PrintLine(2, String.Format("{0} {1} {2} {3} {4} {5} {6} {7}", arrLines3(z1), arrLines3(z2), arrLines3(z3), arrLines3(z4), arrLines3(g1), megaBalls(h2), arrLines2(j3), megapliers(k4)))
                         End If
                     End If
                 End If
@@ -362,7 +357,7 @@ Partial Public Class frmSYDEDEX
 
     End Sub
 
-    Private Sub FrmPBFS_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub FrmSYDEDEX_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Dim _alt As String
         ' This is string concatenation. Alt+U gives "True" & 85 = "True85", which matches Case
         ' True & Asc("U") because a letter's KeyCode equals its uppercase ASCII code. Without Alt
@@ -395,16 +390,16 @@ Partial Public Class frmSYDEDEX
         End Select
     End Sub
 
-    Private Sub FrmPBFS_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
+    Private Sub FrmSYDEDEX_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         ' The tabs stay disabled until all startup work below has finished, so no command can
         ' start partway through loading.
         tabPBFS.Enabled = False
 
         MonthClendar_Drraw_Date.Visible = False
         gViewResults.Visible = False
-        _cFmFt = _dt
+        _ft = _dt
 
-        FilterNumber = CInt("1")
+        FilterNumber = 1
         LineCount_TestMode = 0
         Database_Updated = False
         lblDT.Text = "0"
@@ -413,8 +408,8 @@ Partial Public Class frmSYDEDEX
         lblFilterName.Text = "Mega Millions Filter System"
         lblMatch.Text = "0"
         Label11.Text = "Select Update"
-        Label31.Text = "(v " & My.Application.Info.Version.ToString & ")" & System.String.Empty
-        Label1.Text = "Mega Millions Filter System" & " (v " & My.Application.Info.Version.ToString & ")" & vbCrLf & System.String.Empty
+        Label31.Text = "(v " & My.Application.Info.Version.ToString & ")"
+        Label1.Text = "Mega Millions Filter System" & " (v " & My.Application.Info.Version.ToString & ")" & vbCrLf
         ' The form is shown early so the wait picture and status text are visible while the long
         ' steps run, with DoEvents keeping the window painted.
         Me.Show()
@@ -452,9 +447,9 @@ Partial Public Class frmSYDEDEX
 
             lblInformation.Text = "Please Wait... (Calculating Test Mode Stats)"
 
-            Dim TMAACQX As New TestModeAnswersAllCode
+            Dim TMAAC As New TestModeAnswersAllCode
 
-            TMAACQX.LoadTestModeAnswersAll()
+            TMAAC.LoadTestModeAnswersAll()
             My.Application.DoEvents()
 
             Dim SASC As New SetAnswersStatsCode

@@ -5,7 +5,6 @@ Partial Public Class frmSYDEDEX
 #Region "Buttons On Tab Page BunchFlags"
 
     Private Sub BtnCheck_Results_Close_Click(sender As System.Object, e As System.EventArgs) Handles btnCheck_Results_Close.Click
-        Dim TP As Integer = tabPBFS.TabPages.Count
         ' Returns to the first tab and hides the draw-date calendar.
         tabPBFS.SelectedIndex = 0
         MonthClendar_Drraw_Date.Visible = False
@@ -35,7 +34,6 @@ Partial Public Class frmSYDEDEX
     End Sub
 
     Private Sub BtnCreate_Click(sender As System.Object, e As System.EventArgs) Handles btnCreate.Click
-        Dim TP As Integer = tabPBFS.TabPages.Count
         tabPBFS.SelectedIndex = 0
         Dim mdb As New MasterDataBase
         mdb.CreateMasterDatabase()
@@ -91,14 +89,14 @@ Partial Public Class frmSYDEDEX
                 .Columns(7).Name = "Megaplier"
             End With
             ' The result arrays are read from index 1 through x_Count; index 0 is never shown.
-            For x = 1 To Val(x_Count)
+            For x = 1 To x_Count
                 ' AndAlso binds tighter than OrElse, so a row is shown when any one of the five
                 ' white-ball values lies in 1 to 70. For example, 0, 0, 12, 0, 0 or 0, 0, 0, 69, 70
                 ' is shown, while a row whose five values are all 0 is skipped.
                 If WB1_DgV(x) > 0 AndAlso WB1_DgV(x) < 71 OrElse WB2_DgV(x) > 0 AndAlso WB2_DgV(x) < 71 OrElse WB3_DgV(x) > 0 AndAlso WB3_DgV(x) < 71 OrElse WB4_DgV(x) > 0 AndAlso WB4_DgV(x) < 71 OrElse WB5_DgV(x) > 0 AndAlso WB5_DgV(x) < 71 Then
                     ' Currency formatting follows the current culture's symbol and decimal places.
-                    Dim TrmAr() As String = {WB1_DgV(x), WB2_DgV(x), WB3_DgV(x), WB4_DgV(x), WB5_DgV(x), PB_DgV(x), Format(Win_Total_DG(x), "Currency"), Format(Win_Total_PowerP_DG(x), "Currency")}
-                    ViewResults.DgvView_Results.Rows.Add(TrmAr)
+                    Dim rowValues() As String = {WB1_DgV(x), WB2_DgV(x), WB3_DgV(x), WB4_DgV(x), WB5_DgV(x), PB_DgV(x), Format(Win_Total_DG(x), "Currency"), Format(Win_Total_PowerP_DG(x), "Currency")}
+                    ViewResults.DgvView_Results.Rows.Add(rowValues)
                     ' DoEvents keeps the window repainting while a long list fills the grid.
                     My.Application.DoEvents()
                 End If
@@ -204,7 +202,7 @@ Partial Public Class frmSYDEDEX
     ''' Same clearing as picking from CmbResume, but only when a resume name is present; with an
     ''' empty box the mode boxes are left unchanged.
     ''' </summary>
-    Private Sub Button12_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectResume.Click
+    Private Sub BtnSelectResume_Click(sender As System.Object, e As System.EventArgs) Handles btnSelectResume.Click
         If CmbResume.Text Is Nothing OrElse CmbResume.Text = String.Empty Then
             Exit Sub
         End If

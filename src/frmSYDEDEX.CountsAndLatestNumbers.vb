@@ -6,20 +6,20 @@ Partial Public Class frmSYDEDEX
 
     Public Property Ft() As Integer
         Get
-            Return _cFmFt
+            Return _ft
         End Get
         Set(ByVal Value As Integer)
 
-            _cFmFt = Value
+            _ft = Value
         End Set
     End Property
     Public Property Sfn() As Integer
         Get
-            Return _cFmSfn
+            Return _sfn
         End Get
         Set(ByVal Value As Integer)
 
-            _cFmSfn = Value
+            _sfn = Value
         End Set
     End Property
 
@@ -31,12 +31,12 @@ Partial Public Class frmSYDEDEX
         picWait.Visible = True
         picUpdateWait.Visible = True
         Label5.Text = "(Connecting)"
-        Label8.Text = String.Format("Please Wait... (Connecting)")
+        Label8.Text = "Please Wait... (Connecting)"
         ' Lets the form repaint the new status before the download call, which runs on this
         ' thread.
         Application.DoEvents()
         Label5.Text = "(Retrieving Numbers)"
-        Label8.Text = String.Format("Please Wait... (Retrieving Numbers)")
+        Label8.Text = "Please Wait... (Retrieving Numbers)"
         ' Offline, or with a site unreachable, the Update tab shows the failure in place of its
         ' earlier text, and the rest of the handler still puts the window back as ready.
         Try
@@ -63,7 +63,7 @@ Partial Public Class frmSYDEDEX
 
     End Sub
 
-    Sub CmdStartm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub ResetFilterCounts(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
         ' A run is already in progress, so its counters and labels are left untouched.
         If Label5.Text = "Running Filter..." Then
@@ -72,7 +72,7 @@ Partial Public Class frmSYDEDEX
         End If
         Label7.Text = "Calculating Combinations"
         Ft = 0
-        Fnm = CInt(CStr(0))
+        Fnm = 0
         lblFT.Text = CStr(0)
         lblFNM.Text = CStr(0)
         picWait.Visible = True

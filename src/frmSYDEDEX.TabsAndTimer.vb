@@ -83,8 +83,7 @@ Partial Public Class frmSYDEDEX
         x = 0
         Do Until x > 100
             If Len(Dir(String.Format("{0}/Database/Filters/lotto_filter{1}.txt", My.Application.Info.DirectoryPath, x))) > 0 Then
-                Dim i = String.Format("lotto_filter{0}", x)
-                CmbResume.Items.Add(i)
+                CmbResume.Items.Add(String.Format("lotto_filter{0}", x))
             End If
             Application.DoEvents()
             x += 1
@@ -141,9 +140,9 @@ Partial Public Class frmSYDEDEX
             ' Counts since the previous tick, using the values stored at the end of that tick.
             ' Example: lblFNM 1500, last tick 1200, delta 300. Start_Total_FT changes only when
             ' lblFT moved, so otherwise it keeps its earlier delta.
-            Start_Total_FNM = Val(lblFNM.Text) - Val(_noMatchKeepOld)
-            If Not Val(lblFT.Text) = Val(_matchKeepOld) Then
-                Start_Total_FT = Val(lblFT.Text) - Val(_matchKeepOld)
+            Start_Total_FNM = Val(lblFNM.Text) - _noMatchKeepOld
+            If Not Val(lblFT.Text) = _matchKeepOld Then
+                Start_Total_FT = Val(lblFT.Text) - _matchKeepOld
             End If
             Start_Total = MdlFindMax.FindMax(Start_Total_FT, Start_Total_FNM)
         End If
@@ -152,7 +151,7 @@ Partial Public Class frmSYDEDEX
         lblPerSecond.Text = "Calculations Second: (" & Start_Total & ")"
         ' Remaining work divided by the per-second rate. Example: 600 / 300 = 2. With no rate yet
         ' (Start_Total 0) the previous estimate stays.
-        If Start_Total <> 0 Then Calculate_Total = Val(End_Total / Start_Total)
+        If Start_Total <> 0 Then Calculate_Total = End_Total / Start_Total
         Remain_Time = Calculate_Total
         Elapse_Time.Visible = True
         lblRemaining_Time.Visible = True
@@ -200,7 +199,7 @@ Partial Public Class frmSYDEDEX
         Loop
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnSetAanswers.Click
+    Private Sub BtnSetAanswers_Click(sender As Object, e As EventArgs) Handles btnSetAanswers.Click
         Dim objf = New SetAnswers()
         SetAnswers.Show()
     End Sub
@@ -227,10 +226,9 @@ Partial Public Class frmSYDEDEX
             If lblWb5.Text = CStr(x) Then lblWb5.Text = "0" & x
             If lblPb.Text = CStr(x) Then lblPb.Text = "0" & x
         Next
-        Dim newText As String = My.Application.Info.DirectoryPath & "/Database/Filters/Smart_List_Test.txt"
         ' False overwrites the file. It holds one line of six space-separated numbers, for example
         ' "03 14 22 37 41 09".
-        Dim SW As New StreamWriter(newText, False)
+        Dim SW As New StreamWriter(My.Application.Info.DirectoryPath & "/Database/Filters/Smart_List_Test.txt", False)
         SW.Write(lblWb1.Text & " " & lblWb2.Text & " " & lblWb3.Text & " " & lblWb4.Text & " " & lblWb5.Text & " " & lblPb.Text)
         SW.Close()
         Application.DoEvents()
@@ -238,7 +236,6 @@ Partial Public Class frmSYDEDEX
         ' Turns on all filters and smart-list mode, then jumps to the second tab (index 1).
         chkAll.Checked = True
         chkBoxSL.Checked = True
-        Dim p = tabPBFS.TabPages.Count
         tabPBFS.SelectedIndex = 1
         Application.DoEvents()
     End Sub
