@@ -78,7 +78,7 @@ Public Class Filter22
         If FilterNumber > 1 Then
             ' Reads the previous stage's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             FileLength = frmSYDEDEX.lblDT.Text
         End If
         ' This correction happens after the input file and length were chosen, so only the output

@@ -55,8 +55,8 @@ Public Class Filter23
         End If
         If FilterNumber > 1 Then
             ' Later stages read the previous stage's output, e.g. FilterNumber 4 reads
-            ' lotto_filter3.txt. The round trip through CDbl and CStr gives back the same integer.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            ' lotto_filter3.txt.
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             ' lblDT holds the number of lines the previous stage kept, because each dropped line
             ' lowers it (a stage that kept none puts back its input's count, and that input is
             ' read here again). That count becomes the array size here, so it must not be

@@ -49,8 +49,7 @@ Public Class Filter24
         ' Later stages read the output of the stage before them (or its input again, if it kept
         ' none). Their size comes from the line count in lblDT, not from a fresh count.
         If FilterNumber > 1 Then
-            Dim I As Integer = CInt(CStr(FilterNumber)) - 1
-            FilterFile = String.Format("lotto_filter{0}.txt", I)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
 

@@ -53,7 +53,7 @@ Public Class Filter25
         If FilterNumber > 1 Then
             ' For a later filter step the input is the previous step's output, e.g. FilterNumber 3
             ' reads lotto_filter2.txt.
-            FilterFile = string.Format("lotto_filter{0}.txt", (CInt(CStr(FilterNumber)) - 1))
+            FilterFile = string.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
         If FilterNumber < 1 Then FilterNumber = 1

@@ -55,7 +55,7 @@ Public Class Filter26
         If FilterNumber > 1 Then
             ' This reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             ' The label was reduced by one for each rejected line in the previous run, so it
             ' carries that run's survivor count forward as this run's length (or its input's
             ' count, put back when it kept none and so is read here again).

@@ -40,7 +40,7 @@ Public Class Filter27
 		If FilterNumber > 1 Then
 			' Reads the previous step's output. For example, FilterNumber 4 reads
 			' lotto_filter3.txt.
-			FilterFile = "lotto_filter" & CInt(CStr(FilterNumber)) - 1 & ".txt"
+			FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt"
 			'DT Has Already Been Set To Last Count
 			FileLength = CInt(frmSYDEDEX.lblDT.Text)
 		End If

@@ -51,7 +51,7 @@ Public Class Filter28
         If FilterNumber > 1 Then
             ' Later steps read the file written by the step before, which is named with one less
             ' than FilterNumber. Example: step 4 reads lotto_filter3.txt.
-            FilterFile = "lotto_filter" & CInt(FilterNumber - 1) & ".txt"
+            FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt"
             ' The previous step left its kept-draw count in lblDT, which matches the number of
             ' lines in its output file. CInt throws if the label text is not numeric.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)

@@ -59,7 +59,7 @@ Public Class Filter29
         If FilterNumber > 1 Then
             ' Later filters read the previous filter's output. For example, FilterNumber 5 reads
             ' lotto_filter4.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", (CInt(CStr(CDbl(FilterNumber))) - 1))
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CLng(frmSYDEDEX.lblDT.Text)
         End If
 
