@@ -101,19 +101,19 @@ Public Class Filter22
         ' The test mode and answer logs are opened in append mode once per candidate, so they are
         ' cleared here to hold only this run.
         If Test_Mode = True Then
-            FileDel = CStr(My.Application.Info.DirectoryPath) + "/Database/Previous/TestMode/Filter22.txt"
+            FileDel = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter22.txt"
             If File.Exists(FileDel) = True Then
                 File.Delete(FileDel)
             End If
         End If
         If Test_Mode = True Then
-            FileDel = CStr(My.Application.Info.DirectoryPath) + "/Database/Previous/TestMode/Failed/Filter22.txt"
+            FileDel = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Failed/Filter22.txt"
             If File.Exists(FileDel) = True Then
                 File.Delete(FileDel)
             End If
         End If
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
-            FileDel = CStr(My.Application.Info.DirectoryPath) + "/Database/Answers/Filter22.txt"
+            FileDel = My.Application.Info.DirectoryPath + "/Database/Answers/Filter22.txt"
             If File.Exists(FileDel) = True Then
                 File.Delete(FileDel)
             End If
@@ -133,7 +133,7 @@ Public Class Filter22
 
         ' One past draw per line, scored the same way as the candidates so the two sets of counts
         ' can be compared.
-        Using sr8 As StreamReader = New StreamReader(CStr(My.Application.Info.DirectoryPath) + "/Database/MM_Drawings_Compare.txt")
+        Using sr8 As StreamReader = New StreamReader(My.Application.Info.DirectoryPath + "/Database/MM_Drawings_Compare.txt")
             While sr8.Peek >= 0
                 LN = LN + 1
                 LastRes(LN) = sr8.ReadLine()
@@ -273,7 +273,7 @@ Public Class Filter22
 
         ' Each line is one candidate of six numbers in the same two-column layout as the draws,
         ' with the sixth number at column 16.
-        Using sr As StreamReader = New StreamReader(CStr(My.Application.Info.DirectoryPath) + "/Database/Filters/" + FilterFile)
+        Using sr As StreamReader = New StreamReader(My.Application.Info.DirectoryPath + "/Database/Filters/" + FilterFile)
 
             While sr.Peek >= 0
                 If Test_Mode = True Then
@@ -491,7 +491,7 @@ Public Class Filter22
                 Loop Until x > 42
                 ' Appends one score per candidate, in input order.
                 If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
-                    Dim StkC1 As String = CStr(My.Application.Info.DirectoryPath) + "/Database/Answers/Filter22.txt"
+                    Dim StkC1 As String = My.Application.Info.DirectoryPath + "/Database/Answers/Filter22.txt"
                     Dim sw1 As StreamWriter
                     sw1 = New StreamWriter(StkC1, True)
                     sw1.Write(CStr(Skip_Total) + " " + vbNewLine)
@@ -504,7 +504,7 @@ Public Class Filter22
                     Do
                         ' Logs the index of each failed condition next to the score.
                         If Save1(x) = False Then
-                            Dim StkC1 As String = CStr(My.Application.Info.DirectoryPath) + "/Database/Previous/TestMode/Failed/Filter22.txt"
+                            Dim StkC1 As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Failed/Filter22.txt"
                             Dim sw1 As StreamWriter
                             sw1 = New StreamWriter(StkC1, True)
                             Using sw1
@@ -515,7 +515,7 @@ Public Class Filter22
                         x += 1
                     Loop Until x > 42
 
-                    Dim StkC2 As String = CStr(My.Application.Info.DirectoryPath) + "/Database/Previous/TestMode/Filter22.txt"
+                    Dim StkC2 As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter22.txt"
                     Dim sw2 As StreamWriter
                     sw2 = New StreamWriter(StkC2, True)
                     sw2.Write(CStr(Skip_Total) + "   " + n(1) + " " + n(2) + " " + n(3) + " " + n(4) + " " + n(5) + vbNewLine)
@@ -550,7 +550,7 @@ Public Class Filter22
                         .lblFNM.Text = Fnm
                         ' Keeps lblDT equal to the number of lines that are still kept, because
                         ' the next stage uses this label to size its arrays.
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
                 ' Every counter and flag must be cleared here, or its value would add into the

@@ -702,7 +702,7 @@ Public Class Filter23
                     Fnm += 1 : frmSYDEDEX.lblMatch.Text = "No Match" : frmSYDEDEX.lblFNM.Text = Fnm
                     ' Keeps lblDT equal to the number of lines kept so far. The next stage reads
                     ' it as its FileLength.
-                    frmSYDEDEX.lblDT.Text = Val(CInt(frmSYDEDEX.lblDT.Text) - 1)
+                    frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
                 End If
                 ' Clears more slots than the 24 in use. Save and Save1 must be zero and False
                 ' before the next line, because checks only ever set them.

@@ -377,7 +377,7 @@ Public Class Filter24
         ' The stage number moves ahead only if at least one combination matched. Otherwise the
         ' next stage reads this stage's input again, so lblDT, lowered for each dropped
         ' combination, is put back to the input's line count.
-        If Next_File = True Then FilterNumber = CInt(FilterNumber) + 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
+        If Next_File = True Then FilterNumber = FilterNumber + 1 Else frmSYDEDEX.lblDT.Text = CStr(FileLength)
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."

@@ -69,7 +69,7 @@ Public Class Filter28
 
         ' The output name uses the current number. Example: FilterNumber 3 writes
         ' lotto_filter3.txt.
-        FilterFileSave = "lotto_filter" & CInt(FilterNumber) & ".txt"
+        FilterFileSave = "lotto_filter" & FilterNumber & ".txt"
 
         FileDel = String.Format("{0}/Database/Filters/{1}", My.Application.Info.DirectoryPath, FilterFileSave)
         If frmSYDEDEX.chkBoxSL.CheckState <> CheckState.Checked Then 'Do not delete file if smart list is in use!
@@ -206,7 +206,7 @@ Public Class Filter28
         Application.DoEvents()
 
         'Reset Start_Total
-        Start_Total = CInt(0)
+        Start_Total = 0
 
         'Open file loop
         i = 0
@@ -524,11 +524,11 @@ Public Class Filter28
                     If Val(v(1)) & Val(v(2)) & Val(v(3)) & Val(v(4)) & Val(v(5)) = fpo(x) & spo(x) & tpo(x) & frpo(x) & fipo(x) Then found(231) = 1
 
                     'Test to see if the numbers are skips
-                    If Val(v(1)) = CInt(p1(x)) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
-                    If Val(v(2)) = CInt(p2(x)) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
-                    If Val(v(3)) = CInt(p3(x)) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
-                    If Val(v(4)) = CInt(p4(x)) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
-                    If Val(v(5)) = CInt(p5(x)) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
+                    If Val(v(1)) = p1(x) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
+                    If Val(v(2)) = p2(x) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
+                    If Val(v(3)) = p3(x) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
+                    If Val(v(4)) = p4(x) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
+                    If Val(v(5)) = p5(x) Then Matched_Numbers_Total = Matched_Numbers_Total + 1
 
                 Next
 
@@ -848,8 +848,8 @@ Public Class Filter28
                 End If
 
                 'Reset the filters
-                Skip_Total = CInt(0)
-                Skip_Total_TM = CInt(0)
+                Skip_Total = 0
+                Skip_Total_TM = 0
                 Matched_Numbers_Total = 0
                 ' Flags are only ever set to 1 within a draw. Clearing them here keeps one draw's
                 ' matches from carrying into the next.

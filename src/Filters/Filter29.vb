@@ -589,7 +589,7 @@ Public Class Filter29
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
 
                     End With
                 End If
