@@ -8,7 +8,7 @@ Namespace Filters
 Public Class Filter29
     Sub New()
         Const Fnumber As Integer = 29
-        Const File_Read_Only As String = "Compare with Previous Drawings"
+        Const FilterName As String = "Compare with Previous Drawings"
         FilterFile = GetFilterFileName(FilterFile)
 
         ' Smart list and check-answers mode each replace the input file and force the run to act
@@ -107,7 +107,7 @@ Public Class Filter29
             End If
         End If
 
-        frmSYDEDEX.lblFilterName.Text = "(" & File_Read_Only & ")"
+        frmSYDEDEX.lblFilterName.Text = "(" & FilterName & ")"
 
         frmSYDEDEX.Label5.Text = "Running Filter..."
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
@@ -169,17 +169,17 @@ Public Class Filter29
         Dim WB5Digit(25551) As String
         Dim iZSArrayAdd_1 As Integer = 0
         Dim iZSArrayAdd_2 As Integer = 0
-        Dim Match22 As Integer = 0
-        Dim Match11 As Integer = 0
-        Dim Match0 As Integer = 0
         Dim Match1 As Integer = 0
         Dim Match2 As Integer = 0
         Dim Match3 As Integer = 0
         Dim Match4 As Integer = 0
         Dim Match5 As Integer = 0
+        Dim Match6 As Integer = 0
+        Dim Match7 As Integer = 0
         Dim Match8 As Integer = 0
         Dim Match9 As Integer = 0
         Dim Match10 As Integer = 0
+        Dim Match11 As Integer = 0
         Dim Match12 As Integer = 0
         Dim Match13 As Integer = 0
         Dim Match14 As Integer = 0
@@ -200,60 +200,59 @@ Public Class Filter29
                 WB5Digit(cRow2_15) = Mid(cRowDigit(cRow2_15), 13, 2)
 
                 ' These tallies count the drawings whose first number is 1 through 17, one
-                ' variable per value, despite their names: Match22 counts 1, Match11 counts 2,
-                ' Match0 counts 3, then Match1 onward continue.
+                ' variable per value: MatchN counts the drawings whose first number is N.
                 If Val(WB1Digit(cRow2_15)) = 1 Then
-                    Match22 = Match22 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 2 Then
-                    Match11 = Match11 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 3 Then
-                    Match0 = Match0 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 4 Then
                     Match1 = Match1 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 5 Then
+                If Val(WB1Digit(cRow2_15)) = 2 Then
                     Match2 = Match2 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 6 Then
+                If Val(WB1Digit(cRow2_15)) = 3 Then
                     Match3 = Match3 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 7 Then
+                If Val(WB1Digit(cRow2_15)) = 4 Then
                     Match4 = Match4 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 8 Then
+                If Val(WB1Digit(cRow2_15)) = 5 Then
                     Match5 = Match5 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 9 Then
+                If Val(WB1Digit(cRow2_15)) = 6 Then
+                    Match6 = Match6 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 7 Then
+                    Match7 = Match7 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 8 Then
                     Match8 = Match8 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 10 Then
+                If Val(WB1Digit(cRow2_15)) = 9 Then
                     Match9 = Match9 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 11 Then
+                If Val(WB1Digit(cRow2_15)) = 10 Then
                     Match10 = Match10 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 11 Then
+                    Match11 = Match11 + 1
                 End If
 
 
@@ -388,41 +387,41 @@ Public Class Filter29
                 ' scans nothing, so no range carries over from the line before.
                 Select Case Val(str(1))
                     Case 1
-                        iZSArrayAdd_1 = Match22
+                        iZSArrayAdd_1 = Match1
                         iZSArrayAdd_2 = 1
                     Case 2
-                        iZSArrayAdd_1 = Match11
-                        iZSArrayAdd_2 = Match22
-                    Case 3
-                        iZSArrayAdd_1 = Match0
-                        iZSArrayAdd_2 = Match11
-                    Case 4
-                        iZSArrayAdd_1 = Match1
-                        iZSArrayAdd_2 = Match0
-                    Case 5
                         iZSArrayAdd_1 = Match2
                         iZSArrayAdd_2 = Match1
-                    Case 6
+                    Case 3
                         iZSArrayAdd_1 = Match3
                         iZSArrayAdd_2 = Match2
-                    Case 7
+                    Case 4
                         iZSArrayAdd_1 = Match4
                         iZSArrayAdd_2 = Match3
-                    Case 8
+                    Case 5
                         iZSArrayAdd_1 = Match5
                         iZSArrayAdd_2 = Match4
-                    Case 9
-                        iZSArrayAdd_1 = Match8
+                    Case 6
+                        iZSArrayAdd_1 = Match6
                         iZSArrayAdd_2 = Match5
-                    Case 10
+                    Case 7
+                        iZSArrayAdd_1 = Match7
+                        iZSArrayAdd_2 = Match6
+                    Case 8
+                        iZSArrayAdd_1 = Match8
+                        iZSArrayAdd_2 = Match7
+                    Case 9
                         iZSArrayAdd_1 = Match9
                         iZSArrayAdd_2 = Match8
-                    Case 11
+                    Case 10
                         iZSArrayAdd_1 = Match10
                         iZSArrayAdd_2 = Match9
+                    Case 11
+                        iZSArrayAdd_1 = Match11
+                        iZSArrayAdd_2 = Match10
                     Case 12
                         iZSArrayAdd_1 = Match12
-                        iZSArrayAdd_2 = Match10
+                        iZSArrayAdd_2 = Match11
                     Case 13
                         iZSArrayAdd_1 = Match13
                         iZSArrayAdd_2 = Match12
