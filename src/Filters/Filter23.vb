@@ -731,8 +731,7 @@ Public Class Filter23
 
                 ' Appends to a file that was deleted at the start in normal runs.
                 Dim Files As New StreamWriter(Path & FilterFileSave, True)
-                Dim LimitR As Integer = ResultsSave
-                For x = 1 To LimitR
+                For x = 1 To ResultsSave
                     Files.WriteLine(Results(x))
                     frmSYDEDEX.PBarMain.Maximum = ResultsSave
                     frmSYDEDEX.PBarMain.Minimum = 0

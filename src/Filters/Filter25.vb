@@ -240,8 +240,7 @@ Public Class Filter25
             End With
             ' True opens in append mode, adding to any existing file.
             Dim objWriter As New IO.StreamWriter(string.Format("{0}{1}", Path, FilterFileSave), True)
-            Dim SaveAmount As Integer = ResultsSave
-            For x = 1 To SaveAmount
+            For x = 1 To ResultsSave
                 objWriter.WriteLine(Data2(x))
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave

@@ -358,10 +358,9 @@ Public Class Filter29
                     Next
 
                 Next
-                Dim iFileLength1 As Integer = FileLengthP
 
                 'Parses the whole text file and checks all entries
-                For x = 1 To iFileLength1
+                For x = 1 To FileLengthP
                     ' Values are joined as text after Val drops leading zeros, with no separator,
                     ' so 1 and 23 give "123", the same as 12 and 3. Any later test built this way
                     ' shares that property.
