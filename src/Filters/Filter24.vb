@@ -20,9 +20,9 @@ Public Class Filter24
             FilterNumber = 1
         End If
 
-        Dim X01 As Integer = 0
-        Dim X03 As Integer = 0
-        Dim X02 As Integer = 0
+        Dim NumberHit As Integer = 0
+        Dim TensHit As Integer = 0
+        Dim UnitsHit As Integer = 0
 
         TestModeiCount = 1
         TestModeiCount_T = 1
@@ -154,7 +154,7 @@ Public Class Filter24
                     ' Case values.
                     Select Case Val(B(x))
                         Case 01, 02, 03, 05, 08, 09, 13, 14, 21, 22, 23, 33, 34, 35, 36, 41, 42, 43, 44, 47, 51, 55, 56, 57, 59, 62, 64, 67, 68, 69
-                            X01 = 1
+                            NumberHit = 1
                     End Select
                     x += 1
                 Loop
@@ -165,7 +165,7 @@ Public Class Filter24
                 Do While x <= 5
                     Select Case Val(D(x))
                         Case 1, 2, 3, 5, 7, 8
-                            X02 = 1
+                            UnitsHit = 1
                     End Select
                     x += 1
                 Loop
@@ -175,16 +175,16 @@ Public Class Filter24
                 Do While x <= 5
                     Select Case Val(C(x))
                         Case 01, 02, 03, 05, 08
-                            X03 = 1
+                            TensHit = 1
                     End Select
                     x += 1
                 Loop
 
                 ' Save1 follows rule order: 1 is the whole number, 2 is the tens digit and 3 is
-                ' the units digit. X03 and X02 are crossed over to keep that order.
-                Save1(1) = If(X01 = 1, True, False)
-                Save1(2) = If(X03 = 1, True, False)
-                Save1(3) = If(X02 = 1, True, False)
+                ' the units digit.
+                Save1(1) = If(NumberHit = 1, True, False)
+                Save1(2) = If(TensHit = 1, True, False)
+                Save1(3) = If(UnitsHit = 1, True, False)
 
                 ' The score runs from 0 to 3. For example, "15 20 31 40 46" scores 2: no number is
                 ' in the list, but 1 is a Fibonacci tens digit and 5 is a Fibonacci units digit.
@@ -295,9 +295,9 @@ Public Class Filter24
                 ' The flags are only ever set to 1 and Skip_Total only grows, so all of them must
                 ' be cleared before the next line. If not, one hit would carry over to every later
                 ' combination.
-                X01 = 0
-                X02 = 0
-                X03 = 0
+                NumberHit = 0
+                UnitsHit = 0
+                TensHit = 0
 
                 Skip_Total = 0
                 Skip_Total_TM = 0
