@@ -73,9 +73,9 @@ Public Class Filter25
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
         DoEvents()
 
-        Dim Num5(7) As String
-        Dim Num4(7) As String
-        Dim Num3(7) As String
+        Dim Ball(7) As String
+        Dim Tens(7) As String
+        Dim Units(7) As String
         ' Lines are stored from index 1, so FileLength must be at least the number of lines in the
         ' input file or the read overflows these arrays.
         Dim Data1(FileLength) As String
@@ -88,35 +88,35 @@ Public Class Filter25
                 Data1(FileLoop) = fline1.ReadLine()
                 ' Each line is fixed width: six two-digit numbers at columns 1, 4, 7, 10, 13 and
                 ' 16, e.g. "03 14 22 35 41 09".
-                Num5(6) = Mid(Data1(FileLoop), 16, 2)
-                Num5(5) = Mid(Data1(FileLoop), 13, 2)
-                Num5(4) = Mid(Data1(FileLoop), 10, 2)
-                Num5(3) = Mid(Data1(FileLoop), 7, 2)
-                Num5(2) = Mid(Data1(FileLoop), 4, 2)
-                Num5(1) = Mid(Data1(FileLoop), 1, 2)
-                Num4(1) = Mid(Num5(1), 1, 1)
-                Num4(2) = Mid(Num5(2), 1, 1)
-                Num4(3) = Mid(Num5(3), 1, 1)
-                Num4(4) = Mid(Num5(4), 1, 1)
-                Num4(5) = Mid(Num5(5), 1, 1)
-                Num4(6) = Mid(Num5(6), 1, 1)
-                Num3(1) = Mid(Num5(1), 2, 1)
-                Num3(2) = Mid(Num5(2), 2, 1)
-                Num3(3) = Mid(Num5(3), 2, 1)
-                Num3(4) = Mid(Num5(4), 2, 1)
-                Num3(5) = Mid(Num5(5), 2, 1)
-                Num3(6) = Mid(Num5(6), 2, 1)
+                Ball(6) = Mid(Data1(FileLoop), 16, 2)
+                Ball(5) = Mid(Data1(FileLoop), 13, 2)
+                Ball(4) = Mid(Data1(FileLoop), 10, 2)
+                Ball(3) = Mid(Data1(FileLoop), 7, 2)
+                Ball(2) = Mid(Data1(FileLoop), 4, 2)
+                Ball(1) = Mid(Data1(FileLoop), 1, 2)
+                Tens(1) = Mid(Ball(1), 1, 1)
+                Tens(2) = Mid(Ball(2), 1, 1)
+                Tens(3) = Mid(Ball(3), 1, 1)
+                Tens(4) = Mid(Ball(4), 1, 1)
+                Tens(5) = Mid(Ball(5), 1, 1)
+                Tens(6) = Mid(Ball(6), 1, 1)
+                Units(1) = Mid(Ball(1), 2, 1)
+                Units(2) = Mid(Ball(2), 2, 1)
+                Units(3) = Mid(Ball(3), 2, 1)
+                Units(4) = Mid(Ball(4), 2, 1)
+                Units(5) = Mid(Ball(5), 2, 1)
+                Units(6) = Mid(Ball(6), 2, 1)
                 DoEvents()
                 ' Only the first five numbers are scored; the sixth is saved with the line but
                 ' never counted.
                 For x = 1 To 5
-                    Select Case Val(Num5(x))
+                    Select Case Val(Ball(x))
                         Case 6, 19, 31, 32, 33, 36, 37, 39, 47, 55, 61
                             Save = Save + 1
                     End Select
                 Next
                 For x = 1 To 5
-                    Select Case Val(Num5(x))
+                    Select Case Val(Ball(x))
                         Case 1, 4, 5, 13, 25, 27, 29, 41, 43, 49, 52, 53, 57
                             Equals4 = Equals4 + 1
                     End Select
@@ -125,34 +125,34 @@ Public Class Filter25
                 ' or less counts toward iSave1, 3 or more toward iSave2.
                 For x = 1 To 70
                     If CInt(Place(x)) <= 2 Then
-                        If Val(Num5(1)) = x Then iSave1 = iSave1 + 1
+                        If Val(Ball(1)) = x Then iSave1 = iSave1 + 1
                     End If
                     If CInt(Place(x)) >= 3 Then
-                        If Val(Num5(1)) = x Then iSave2 = iSave2 + 1
+                        If Val(Ball(1)) = x Then iSave2 = iSave2 + 1
                     End If
                     If CInt(PlaceMisc(x)) <= 2 Then
-                        If Val(Num5(2)) = x Then iSave1 = iSave1 + 1
+                        If Val(Ball(2)) = x Then iSave1 = iSave1 + 1
                     End If
                     If CInt(PlaceMisc(x)) >= 3 Then
-                        If Val(Num5(2)) = x Then iSave2 = iSave2 + 1
+                        If Val(Ball(2)) = x Then iSave2 = iSave2 + 1
                     End If
                     If CInt(PlaceFreq(x)) <= 2 Then
-                        If Val(Num5(3)) = x Then iSave1 = iSave1 + 1
+                        If Val(Ball(3)) = x Then iSave1 = iSave1 + 1
                     End If
                     If CInt(PlaceFreq(x)) >= 3 Then
-                        If Val(Num5(3)) = x Then iSave2 = iSave2 + 1
+                        If Val(Ball(3)) = x Then iSave2 = iSave2 + 1
                     End If
                     If CInt(PlaceHS(x)) <= 2 Then
-                        If Val(Num5(4)) = x Then iSave1 = iSave1 + 1
+                        If Val(Ball(4)) = x Then iSave1 = iSave1 + 1
                     End If
                     If CInt(PlaceHS(x)) >= 3 Then
-                        If Val(Num5(4)) = x Then iSave2 = iSave2 + 1
+                        If Val(Ball(4)) = x Then iSave2 = iSave2 + 1
                     End If
                     If CInt(PlaceCS(x)) <= 2 Then
-                        If Val(Num5(5)) = x Then iSave1 = iSave1 + 1
+                        If Val(Ball(5)) = x Then iSave1 = iSave1 + 1
                     End If
                     If CInt(PlaceCS(x)) >= 3 Then
-                        If Val(Num5(5)) = x Then iSave2 = iSave2 + 1
+                        If Val(Ball(5)) = x Then iSave2 = iSave2 + 1
                     End If
                 Next
                 ' Only the splits 5/0, 4/1 and 3/2 between iSave1 and iSave2 pass this test.
@@ -180,7 +180,7 @@ Public Class Filter25
                     frmSYDEDEX.lblMatch.Text = "Match"
                     ResultsSave = ResultsSave + 1
                     Data2(ResultsSave) = string.Format("{0} {1} {2} {3} {4} {5}",
-                                                       Num5(1), Num5(2), Num5(3), Num5(4), Num5(5), Num5(6))
+                                                       Ball(1), Ball(2), Ball(3), Ball(4), Ball(5), Ball(6))
                     With frmSYDEDEX
                         .Ft += 1
                         .lblFT.Text = .Ft
@@ -218,12 +218,12 @@ Public Class Filter25
                 If SavePlace >= 60 Then
                     DoEvents()
                     With frmSYDEDEX
-                        .lblB1.Text = Num5(1)
-                        .lblB2.Text = Num5(2)
-                        .lblB3.Text = Num5(3)
-                        .lblB4.Text = Num5(4)
-                        .lblB5.Text = Num5(5)
-                        .lblB6.Text = Num5(6)
+                        .lblB1.Text = Ball(1)
+                        .lblB2.Text = Ball(2)
+                        .lblB3.Text = Ball(3)
+                        .lblB4.Text = Ball(4)
+                        .lblB5.Text = Ball(5)
+                        .lblB6.Text = Ball(6)
                     End With
                     SavePlace = 0
                     frmSYDEDEX.lblRemaining_Time.Text = "Remaining Time: " & SecsHhmmss(Remain_Time)
