@@ -116,8 +116,8 @@ DoneDeleteY:
                     TestModeiCount_T += 1
                     Dim TestL15 As New Last15
                     TestL15.Last15WithSingles()
-                    Dim TestL92P As New Last15SecondPass
-                    TestL92P.Last15WithSingles_Second_Pass()
+                    Dim TestL15Second As New Last15SecondPass
+                    TestL15Second.Last15WithSingles_Second_Pass()
                 End If
                 Count += 1
                 sData(Count) = sr.ReadLine()
