@@ -167,8 +167,8 @@ Public Class Filter29
         Dim WB3Digit(25551) As String
         Dim WB4Digit(25551) As String
         Dim WB5Digit(25551) As String
-        Dim iZSArrayAdd_1 As Integer = 0
-        Dim iZSArrayAdd_2 As Integer = 0
+        Dim LastRow As Integer = 0
+        Dim FirstRow As Integer = 0
         Dim Match1 As Integer = 0
         Dim Match2 As Integer = 0
         Dim Match3 As Integer = 0
@@ -386,61 +386,61 @@ Public Class Filter29
                 ' scans nothing, so no range carries over from the line before.
                 Select Case Val(str(1))
                     Case 1
-                        iZSArrayAdd_1 = Match1
-                        iZSArrayAdd_2 = 1
+                        LastRow = Match1
+                        FirstRow = 1
                     Case 2
-                        iZSArrayAdd_1 = Match2
-                        iZSArrayAdd_2 = Match1
+                        LastRow = Match2
+                        FirstRow = Match1
                     Case 3
-                        iZSArrayAdd_1 = Match3
-                        iZSArrayAdd_2 = Match2
+                        LastRow = Match3
+                        FirstRow = Match2
                     Case 4
-                        iZSArrayAdd_1 = Match4
-                        iZSArrayAdd_2 = Match3
+                        LastRow = Match4
+                        FirstRow = Match3
                     Case 5
-                        iZSArrayAdd_1 = Match5
-                        iZSArrayAdd_2 = Match4
+                        LastRow = Match5
+                        FirstRow = Match4
                     Case 6
-                        iZSArrayAdd_1 = Match6
-                        iZSArrayAdd_2 = Match5
+                        LastRow = Match6
+                        FirstRow = Match5
                     Case 7
-                        iZSArrayAdd_1 = Match7
-                        iZSArrayAdd_2 = Match6
+                        LastRow = Match7
+                        FirstRow = Match6
                     Case 8
-                        iZSArrayAdd_1 = Match8
-                        iZSArrayAdd_2 = Match7
+                        LastRow = Match8
+                        FirstRow = Match7
                     Case 9
-                        iZSArrayAdd_1 = Match9
-                        iZSArrayAdd_2 = Match8
+                        LastRow = Match9
+                        FirstRow = Match8
                     Case 10
-                        iZSArrayAdd_1 = Match10
-                        iZSArrayAdd_2 = Match9
+                        LastRow = Match10
+                        FirstRow = Match9
                     Case 11
-                        iZSArrayAdd_1 = Match11
-                        iZSArrayAdd_2 = Match10
+                        LastRow = Match11
+                        FirstRow = Match10
                     Case 12
-                        iZSArrayAdd_1 = Match12
-                        iZSArrayAdd_2 = Match11
+                        LastRow = Match12
+                        FirstRow = Match11
                     Case 13
-                        iZSArrayAdd_1 = Match13
-                        iZSArrayAdd_2 = Match12
+                        LastRow = Match13
+                        FirstRow = Match12
                     Case 14
-                        iZSArrayAdd_1 = Match14
-                        iZSArrayAdd_2 = Match13
+                        LastRow = Match14
+                        FirstRow = Match13
                     Case 15
-                        iZSArrayAdd_1 = Match15
-                        iZSArrayAdd_2 = Match14
+                        LastRow = Match15
+                        FirstRow = Match14
                     Case 16
-                        iZSArrayAdd_1 = Match16
-                        iZSArrayAdd_2 = Match15
+                        LastRow = Match16
+                        FirstRow = Match15
                     Case 17
-                        iZSArrayAdd_1 = Match17
-                        iZSArrayAdd_2 = Match16
+                        LastRow = Match17
+                        FirstRow = Match16
                     Case Else
-                        iZSArrayAdd_1 = 0
-                        iZSArrayAdd_2 = 1
+                        LastRow = 0
+                        FirstRow = 1
                 End Select
-                For x = iZSArrayAdd_2 To iZSArrayAdd_1
+                For x = FirstRow To LastRow
                     If $"{Val(str(1))}{Val(str(2))}{Val(str(3))}{Val(str(4))}{Val(str(5))}" = $"{Val(WB1Digit(x))}{Val(WB2Digit(x))}{Val(WB3Digit(x))}{Val(WB4Digit(x))}{Val(WB5Digit(x))}" Then count(24) = 1
                     If $"{Val(str(1))}{Val(str(2))}{Val(str(3))}{Val(str(4))}" = $"{Val(WB1Digit(x))}{Val(WB2Digit(x))}{Val(WB3Digit(x))}{Val(WB4Digit(x))}" Then count(25) = 1
                     If $"{Val(str(3))}{Val(str(4))}{Val(str(5))}" = $"{Val(WB3Digit(x))}{Val(WB4Digit(x))}{Val(WB5Digit(x))}" Then count(26) = 1
