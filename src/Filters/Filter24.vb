@@ -113,67 +113,67 @@ Public Class Filter24
                 If Test_Mode Then
                     TestModeiCount += 1
                     TestModeiCount_T += 1
-                    Dim A As New Last15
-                    A.Last15WithSingles()
+                    Dim FirstPass As New Last15
+                    FirstPass.Last15WithSingles()
                     Dim SecondPass As New Last15SecondPass
                     SecondPass.Last15WithSingles_Second_Pass()
                 End If
                 ComboT += 1
                 LoadFilterFromMemory(ComboT) = inStream.ReadLine
-                Dim B(7) As String
+                Dim Ball(7) As String
                 ' Each line holds six two-digit numbers one character apart, at columns 1, 4, 7,
-                ' 10, 13 and 16; B(1) to B(6) take them in order.
-                B(6) = Mid(LoadFilterFromMemory(ComboT), 16, 2)
-                B(5) = Mid(LoadFilterFromMemory(ComboT), 13, 2)
-                B(4) = Mid(LoadFilterFromMemory(ComboT), 10, 2)
-                B(3) = Mid(LoadFilterFromMemory(ComboT), 7, 2)
-                B(2) = Mid(LoadFilterFromMemory(ComboT), 4, 2)
-                B(1) = Mid(LoadFilterFromMemory(ComboT), 1, 2)
-                Dim C(7) As String
-                C(1) = Mid(B(1), 1, 1)
-                C(2) = Mid(B(2), 1, 1)
-                C(3) = Mid(B(3), 1, 1)
-                C(4) = Mid(B(4), 1, 1)
-                C(5) = Mid(B(5), 1, 1)
-                C(6) = Mid(B(6), 1, 1)
-                Dim D(7) As String
-                D(1) = Mid(B(1), 2, 1)
-                D(2) = Mid(B(2), 2, 1)
-                D(3) = Mid(B(3), 2, 1)
-                D(4) = Mid(B(4), 2, 1)
-                D(5) = Mid(B(5), 2, 1)
-                D(6) = Mid(B(6), 2, 1)
+                ' 10, 13 and 16; Ball(1) to Ball(6) take them in order.
+                Ball(6) = Mid(LoadFilterFromMemory(ComboT), 16, 2)
+                Ball(5) = Mid(LoadFilterFromMemory(ComboT), 13, 2)
+                Ball(4) = Mid(LoadFilterFromMemory(ComboT), 10, 2)
+                Ball(3) = Mid(LoadFilterFromMemory(ComboT), 7, 2)
+                Ball(2) = Mid(LoadFilterFromMemory(ComboT), 4, 2)
+                Ball(1) = Mid(LoadFilterFromMemory(ComboT), 1, 2)
+                Dim Tens(7) As String
+                Tens(1) = Mid(Ball(1), 1, 1)
+                Tens(2) = Mid(Ball(2), 1, 1)
+                Tens(3) = Mid(Ball(3), 1, 1)
+                Tens(4) = Mid(Ball(4), 1, 1)
+                Tens(5) = Mid(Ball(5), 1, 1)
+                Tens(6) = Mid(Ball(6), 1, 1)
+                Dim Units(7) As String
+                Units(1) = Mid(Ball(1), 2, 1)
+                Units(2) = Mid(Ball(2), 2, 1)
+                Units(3) = Mid(Ball(3), 2, 1)
+                Units(4) = Mid(Ball(4), 2, 1)
+                Units(5) = Mid(Ball(5), 2, 1)
+                Units(6) = Mid(Ball(6), 2, 1)
                 My.Application.DoEvents()
 
-                ' Only B(1) to B(5) are scored; B(6) is read for saving and display. Any single
+                ' Only Ball(1) to Ball(5) are scored; Ball(6) is read for saving and display. Any single
                 ' hit sets the flag, so rule one is met if at least one of the five numbers is in
                 ' the list.
                 x = 1
                 Do While x <= 5
                     ' Val turns "08" into 8, so two-digit text with a leading zero matches the
                     ' Case values.
-                    Select Case Val(B(x))
+                    Select Case Val(Ball(x))
                         Case 01, 02, 03, 05, 08, 09, 13, 14, 21, 22, 23, 33, 34, 35, 36, 41, 42, 43, 44, 47, 51, 55, 56, 57, 59, 62, 64, 67, 68, 69
                             NumberHit = 1
                     End Select
                     x += 1
                 Loop
 
-                ' D holds the units digit of each number. For "15", D is "5", which meets this
-                ' rule.
+                ' Units holds the units digit of each number. For "15", Units is "5", which meets
+                ' this rule.
                 x = 1
                 Do While x <= 5
-                    Select Case Val(D(x))
+                    Select Case Val(Units(x))
                         Case 1, 2, 3, 5, 7, 8
                             UnitsHit = 1
                     End Select
                     x += 1
                 Loop
 
-                ' C holds the tens digit. For "15", C is "1", which also meets this rule.
+                ' Tens holds the tens digit. For "15", Tens is "1", which also meets this rule.
                 x = 1
                 Do While x <= 5
-                    Select Case Val(C(x))
+                    Select Case Val(Tens(x))
                         Case 01, 02, 03, 05, 08
                             TensHit = 1
                     End Select
@@ -239,7 +239,7 @@ Public Class Filter24
                     Dim W_T As StreamWriter
                     W_T = New StreamWriter(FileX_T, True)
 
-                    W_T.Write(CStr(Skip_Total) & "   " & B(1) & " " & B(2) & " " & B(3) & " " & B(4) & " " & B(5) & vbCrLf)
+                    W_T.Write(CStr(Skip_Total) & "   " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & vbCrLf)
 
                     W_T.Close()
 
@@ -271,7 +271,7 @@ Public Class Filter24
                     Next_File = True
                     frmSYDEDEX.lblMatch.Text = "Match"
                     ResultsSave = ResultsSave + 1
-                    Results(ResultsSave) = String.Format("{0} {1} {2} {3} {4} {5}", B(1), B(2), B(3), B(4), B(5), B(6))
+                    Results(ResultsSave) = String.Format("{0} {1} {2} {3} {4} {5}", Ball(1), Ball(2), Ball(3), Ball(4), Ball(5), Ball(6))
                     With frmSYDEDEX
                         .Ft += 1
                         .lblFT.Text = CStr(.Ft)
@@ -316,12 +316,12 @@ Public Class Filter24
                     My.Application.DoEvents()
                     With frmSYDEDEX
 
-                        .lblB1.Text = B(1)
-                        .lblB2.Text = B(2)
-                        .lblB3.Text = B(3)
-                        .lblB4.Text = B(4)
-                        .lblB5.Text = B(5)
-                        .lblB6.Text = B(6)
+                        .lblB1.Text = Ball(1)
+                        .lblB2.Text = Ball(2)
+                        .lblB3.Text = Ball(3)
+                        .lblB4.Text = Ball(4)
+                        .lblB5.Text = Ball(5)
+                        .lblB6.Text = Ball(6)
 
                     End With
 
