@@ -55,8 +55,8 @@ Public Class Filter23
         End If
         If FilterNumber > 1 Then
             ' Later stages read the previous stage's output, e.g. FilterNumber 4 reads
-            ' lotto_filter3.txt. The round trip through CDbl and CStr gives back the same integer.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            ' lotto_filter3.txt.
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             ' lblDT holds the number of lines the previous stage kept, because each dropped line
             ' lowers it (a stage that kept none puts back its input's count, and that input is
             ' read here again). That count becomes the array size here, so it must not be
@@ -702,7 +702,7 @@ Public Class Filter23
                     Fnm += 1 : frmSYDEDEX.lblMatch.Text = "No Match" : frmSYDEDEX.lblFNM.Text = Fnm
                     ' Keeps lblDT equal to the number of lines kept so far. The next stage reads
                     ' it as its FileLength.
-                    frmSYDEDEX.lblDT.Text = Val(CInt(frmSYDEDEX.lblDT.Text) - 1)
+                    frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
                 End If
                 ' Clears more slots than the 24 in use. Save and Save1 must be zero and False
                 ' before the next line, because checks only ever set them.
@@ -731,8 +731,7 @@ Public Class Filter23
 
                 ' Appends to a file that was deleted at the start in normal runs.
                 Dim Files As New StreamWriter(Path & FilterFileSave, True)
-                Dim LimitR As Integer = ResultsSave
-                For x = 1 To LimitR
+                For x = 1 To ResultsSave
                     Files.WriteLine(Results(x))
                     frmSYDEDEX.PBarMain.Maximum = ResultsSave
                     frmSYDEDEX.PBarMain.Minimum = 0

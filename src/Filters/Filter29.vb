@@ -8,7 +8,7 @@ Namespace Filters
 Public Class Filter29
     Sub New()
         Const Fnumber As Integer = 29
-        Const File_Read_Only As String = "Compare with Previous Drawings"
+        Const FilterName As String = "Compare with Previous Drawings"
         FilterFile = GetFilterFileName(FilterFile)
 
         ' Smart list and check-answers mode each replace the input file and force the run to act
@@ -59,7 +59,7 @@ Public Class Filter29
         If FilterNumber > 1 Then
             ' Later filters read the previous filter's output. For example, FilterNumber 5 reads
             ' lotto_filter4.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", (CInt(CStr(CDbl(FilterNumber))) - 1))
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CLng(frmSYDEDEX.lblDT.Text)
         End If
 
@@ -107,7 +107,7 @@ Public Class Filter29
             End If
         End If
 
-        frmSYDEDEX.lblFilterName.Text = "(" & File_Read_Only & ")"
+        frmSYDEDEX.lblFilterName.Text = "(" & FilterName & ")"
 
         frmSYDEDEX.Label5.Text = "Running Filter..."
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
@@ -167,19 +167,19 @@ Public Class Filter29
         Dim WB3Digit(25551) As String
         Dim WB4Digit(25551) As String
         Dim WB5Digit(25551) As String
-        Dim iZSArrayAdd_1 As Integer = 0
-        Dim iZSArrayAdd_2 As Integer = 0
-        Dim Match22 As Integer = 0
-        Dim Match11 As Integer = 0
-        Dim Match0 As Integer = 0
+        Dim LastRow As Integer = 0
+        Dim FirstRow As Integer = 0
         Dim Match1 As Integer = 0
         Dim Match2 As Integer = 0
         Dim Match3 As Integer = 0
         Dim Match4 As Integer = 0
         Dim Match5 As Integer = 0
+        Dim Match6 As Integer = 0
+        Dim Match7 As Integer = 0
         Dim Match8 As Integer = 0
         Dim Match9 As Integer = 0
         Dim Match10 As Integer = 0
+        Dim Match11 As Integer = 0
         Dim Match12 As Integer = 0
         Dim Match13 As Integer = 0
         Dim Match14 As Integer = 0
@@ -200,60 +200,59 @@ Public Class Filter29
                 WB5Digit(cRow2_15) = Mid(cRowDigit(cRow2_15), 13, 2)
 
                 ' These tallies count the drawings whose first number is 1 through 17, one
-                ' variable per value, despite their names: Match22 counts 1, Match11 counts 2,
-                ' Match0 counts 3, then Match1 onward continue.
+                ' variable per value: MatchN counts the drawings whose first number is N.
                 If Val(WB1Digit(cRow2_15)) = 1 Then
-                    Match22 = Match22 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 2 Then
-                    Match11 = Match11 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 3 Then
-                    Match0 = Match0 + 1
-                End If
-
-
-                If Val(WB1Digit(cRow2_15)) = 4 Then
                     Match1 = Match1 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 5 Then
+                If Val(WB1Digit(cRow2_15)) = 2 Then
                     Match2 = Match2 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 6 Then
+                If Val(WB1Digit(cRow2_15)) = 3 Then
                     Match3 = Match3 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 7 Then
+                If Val(WB1Digit(cRow2_15)) = 4 Then
                     Match4 = Match4 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 8 Then
+                If Val(WB1Digit(cRow2_15)) = 5 Then
                     Match5 = Match5 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 9 Then
+                If Val(WB1Digit(cRow2_15)) = 6 Then
+                    Match6 = Match6 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 7 Then
+                    Match7 = Match7 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 8 Then
                     Match8 = Match8 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 10 Then
+                If Val(WB1Digit(cRow2_15)) = 9 Then
                     Match9 = Match9 + 1
                 End If
 
 
-                If Val(WB1Digit(cRow2_15)) = 11 Then
+                If Val(WB1Digit(cRow2_15)) = 10 Then
                     Match10 = Match10 + 1
+                End If
+
+
+                If Val(WB1Digit(cRow2_15)) = 11 Then
+                    Match11 = Match11 + 1
                 End If
 
 
@@ -359,10 +358,9 @@ Public Class Filter29
                     Next
 
                 Next
-                Dim iFileLength1 As Integer = FileLengthP
 
                 'Parses the whole text file and checks all entries
-                For x = 1 To iFileLength1
+                For x = 1 To FileLengthP
                     ' Values are joined as text after Val drops leading zeros, with no separator,
                     ' so 1 and 23 give "123", the same as 12 and 3. Any later test built this way
                     ' shares that property.
@@ -388,61 +386,61 @@ Public Class Filter29
                 ' scans nothing, so no range carries over from the line before.
                 Select Case Val(str(1))
                     Case 1
-                        iZSArrayAdd_1 = Match22
-                        iZSArrayAdd_2 = 1
+                        LastRow = Match1
+                        FirstRow = 1
                     Case 2
-                        iZSArrayAdd_1 = Match11
-                        iZSArrayAdd_2 = Match22
+                        LastRow = Match2
+                        FirstRow = Match1
                     Case 3
-                        iZSArrayAdd_1 = Match0
-                        iZSArrayAdd_2 = Match11
+                        LastRow = Match3
+                        FirstRow = Match2
                     Case 4
-                        iZSArrayAdd_1 = Match1
-                        iZSArrayAdd_2 = Match0
+                        LastRow = Match4
+                        FirstRow = Match3
                     Case 5
-                        iZSArrayAdd_1 = Match2
-                        iZSArrayAdd_2 = Match1
+                        LastRow = Match5
+                        FirstRow = Match4
                     Case 6
-                        iZSArrayAdd_1 = Match3
-                        iZSArrayAdd_2 = Match2
+                        LastRow = Match6
+                        FirstRow = Match5
                     Case 7
-                        iZSArrayAdd_1 = Match4
-                        iZSArrayAdd_2 = Match3
+                        LastRow = Match7
+                        FirstRow = Match6
                     Case 8
-                        iZSArrayAdd_1 = Match5
-                        iZSArrayAdd_2 = Match4
+                        LastRow = Match8
+                        FirstRow = Match7
                     Case 9
-                        iZSArrayAdd_1 = Match8
-                        iZSArrayAdd_2 = Match5
+                        LastRow = Match9
+                        FirstRow = Match8
                     Case 10
-                        iZSArrayAdd_1 = Match9
-                        iZSArrayAdd_2 = Match8
+                        LastRow = Match10
+                        FirstRow = Match9
                     Case 11
-                        iZSArrayAdd_1 = Match10
-                        iZSArrayAdd_2 = Match9
+                        LastRow = Match11
+                        FirstRow = Match10
                     Case 12
-                        iZSArrayAdd_1 = Match12
-                        iZSArrayAdd_2 = Match10
+                        LastRow = Match12
+                        FirstRow = Match11
                     Case 13
-                        iZSArrayAdd_1 = Match13
-                        iZSArrayAdd_2 = Match12
+                        LastRow = Match13
+                        FirstRow = Match12
                     Case 14
-                        iZSArrayAdd_1 = Match14
-                        iZSArrayAdd_2 = Match13
+                        LastRow = Match14
+                        FirstRow = Match13
                     Case 15
-                        iZSArrayAdd_1 = Match15
-                        iZSArrayAdd_2 = Match14
+                        LastRow = Match15
+                        FirstRow = Match14
                     Case 16
-                        iZSArrayAdd_1 = Match16
-                        iZSArrayAdd_2 = Match15
+                        LastRow = Match16
+                        FirstRow = Match15
                     Case 17
-                        iZSArrayAdd_1 = Match17
-                        iZSArrayAdd_2 = Match16
+                        LastRow = Match17
+                        FirstRow = Match16
                     Case Else
-                        iZSArrayAdd_1 = 0
-                        iZSArrayAdd_2 = 1
+                        LastRow = 0
+                        FirstRow = 1
                 End Select
-                For x = iZSArrayAdd_2 To iZSArrayAdd_1
+                For x = FirstRow To LastRow
                     If $"{Val(str(1))}{Val(str(2))}{Val(str(3))}{Val(str(4))}{Val(str(5))}" = $"{Val(WB1Digit(x))}{Val(WB2Digit(x))}{Val(WB3Digit(x))}{Val(WB4Digit(x))}{Val(WB5Digit(x))}" Then count(24) = 1
                     If $"{Val(str(1))}{Val(str(2))}{Val(str(3))}{Val(str(4))}" = $"{Val(WB1Digit(x))}{Val(WB2Digit(x))}{Val(WB3Digit(x))}{Val(WB4Digit(x))}" Then count(25) = 1
                     If $"{Val(str(3))}{Val(str(4))}{Val(str(5))}" = $"{Val(WB3Digit(x))}{Val(WB4Digit(x))}{Val(WB5Digit(x))}" Then count(26) = 1
@@ -589,7 +587,7 @@ Public Class Filter29
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = Fnm
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
 
                     End With
                 End If
