@@ -49,9 +49,8 @@ Namespace Filters
 
             If FilterNumber > 1 Then
                 ' For a later stage, the input is the previous stage's output. For example,
-                ' FilterNumber 4 reads lotto_filter3.txt and saves to lotto_filter4.txt. The chain
-                ' of conversions only produces FilterNumber - 1 as text.
-                FilterFile = "lotto_filter" & CStr(CInt(CStr(CDbl(FilterNumber))) - 1) & ".txt"
+                ' FilterNumber 4 reads lotto_filter3.txt and saves to lotto_filter4.txt.
+                FilterFile = "lotto_filter" & CStr(FilterNumber - 1) & ".txt"
                 FileLength = CInt(frmSYDEDEX.lblDT.Text)
             End If
             If FilterNumber < 0 Then FilterNumber = 0

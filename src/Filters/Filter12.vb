@@ -30,7 +30,7 @@ Public Class Filter12
         If FilterNumber > 1 Then
             ' Each filter reads the output of the one before it: FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
         If FilterNumber < 1 Then FilterNumber = 1

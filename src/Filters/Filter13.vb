@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.IO
-Imports EvriDor.LSFilter
 Imports EvriDor.GetFilterFile
 Imports System.Timers
 
@@ -45,7 +44,7 @@ Public Class Filter13
         If FilterNumber > 1 Then
             ' A later filter reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt and saves lotto_filter3.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 

@@ -42,7 +42,7 @@ Public Class Filter15
             ' Later filters read the previous filter's output. For example, FilterNumber 4 reads
             ' lotto_filter3.txt. The line count comes from lblDT, which each rejected line
             ' decrements.
-            FilterFile = "lotto_filter" + CStr(CInt(CStr(FilterNumber)) - 1) + ".txt"
+            FilterFile = "lotto_filter" + CStr(FilterNumber - 1) + ".txt"
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
 

@@ -49,7 +49,7 @@ Public Class Filter16
         If FilterNumber > 1 Then
             ' Each stage reads the previous stage's output. Example: FilterNumber 5 reads
             ' lotto_filter4.txt.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 

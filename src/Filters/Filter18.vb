@@ -22,7 +22,7 @@ Public Class Filter18
             frmSYDEDEX.Label5.Text = "Loading Database..." : My.Application.DoEvents()
             DbCount(FilterFile) : FileLength = CountTotal : frmSYDEDEX.lblDT.Text = FileLength
         End If
-        If FilterNumber > 1 Then FilterFile = "lotto_filter" & CInt(CStr(CDbl(FilterNumber))) - 1 & ".txt" : FileLength = CInt(frmSYDEDEX.lblDT.Text)
+        If FilterNumber > 1 Then FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt" : FileLength = CInt(frmSYDEDEX.lblDT.Text)
         If FilterNumber < 1 Then FilterNumber = 1
         My.Application.DoEvents() : Next_File = False
 

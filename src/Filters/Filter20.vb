@@ -44,7 +44,7 @@ AutoLoadR:
         If FilterNumber > 1 Then
             ' A later filter reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt and writes lotto_filter3.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             ' lblDT holds the count of combinations still matching, because it is decremented on
             ' every no-match. It sets the array sizes below.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
