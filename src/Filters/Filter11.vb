@@ -672,7 +672,7 @@ Namespace Filters
                         With frmSYDEDEX
                             .lblMatch.Text = "No Match"
                             .lblFNM.Text = CStr(Fnm)
-                            .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                            .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                         End With
                     End If
 

@@ -212,7 +212,7 @@ Public Class Filter12
                         .lblFNM.Text = Fnm
                         ' The next filter reads this label as its file length, so each rejected
                         ' line must lower it by one.
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
 

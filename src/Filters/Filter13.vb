@@ -340,7 +340,7 @@ Public Class Filter13
                 frmSYDEDEX.lblFNM.Text = Fnm
                 ' The count of combinations still left becomes FileLength for the next filter when
                 ' it reads this filter's output, so one is taken off for every rejection.
-                frmSYDEDEX.lblDT.Text = Val(CInt(frmSYDEDEX.lblDT.Text) - 1)
+                frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
             End If
 
             ' io3 flags are never cleared inside the check loop, so they and the counts must be

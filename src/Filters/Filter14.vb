@@ -178,7 +178,7 @@ Public Class Filter14
                         .lblFNM.Text = Fnm
                         ' Lowering lblDT leaves the surviving count for the next step's array
                         ' size.
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
                 ' Per-line counters are reset so each combination is counted on its own.

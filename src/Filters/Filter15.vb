@@ -657,7 +657,7 @@ Public Class Filter15
                         .lblFNM.Text = CStr(Fnm)
                         ' Each rejected line lowers lblDT by one. What remains is the count the
                         ' next filter reads as its FileLength.
-                        .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                        .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                     End With
                 End If
 

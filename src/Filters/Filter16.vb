@@ -294,7 +294,7 @@ SkipCD:
                     With frmSYDEDEX
                         ' lblDT is decremented for every rejected line, so it ends as the line
                         ' count the next stage reads back as FileLength.
-                        .lblMatch.Text = "No Match" : .lblFNM.Text = Fnm : .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblMatch.Text = "No Match" : .lblFNM.Text = Fnm : .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
 

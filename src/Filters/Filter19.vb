@@ -227,7 +227,7 @@ Public Class Filter19
                 ' 3, 11, 15 and 19 are all unflagged. Each rejection lowers lblDT by one, so after
                 ' the run lblDT holds the survivor count that the next stage reads as its
                 ' FileLength.
-                If Skip_Total >= CInt(SetAnswers.sAF19.Text) AndAlso Skip_Total <= CInt(SetAnswers.sAF19b.Text) AndAlso Save1(3) AndAlso Save1(11) AndAlso Save1(15) AndAlso Save1(19) Then Next_File = True : frmSYDEDEX.lblMatch.Text = "Match" : ResultsSave += 1 : ResultsArray(ResultsSave) = ZeroA(1) & " " & ZeroA(2) & " " & ZeroA(3) & " " & ZeroA(4) & " " & ZeroA(5) & " " & ZeroA(6) : frmSYDEDEX.Ft += 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft Else Fnm += 1 : frmSYDEDEX.lblMatch.Text = "No Match" : frmSYDEDEX.lblFNM.Text = Fnm : frmSYDEDEX.lblDT.Text = Val(CInt(frmSYDEDEX.lblDT.Text) - 1)
+                If Skip_Total >= CInt(SetAnswers.sAF19.Text) AndAlso Skip_Total <= CInt(SetAnswers.sAF19b.Text) AndAlso Save1(3) AndAlso Save1(11) AndAlso Save1(15) AndAlso Save1(19) Then Next_File = True : frmSYDEDEX.lblMatch.Text = "Match" : ResultsSave += 1 : ResultsArray(ResultsSave) = ZeroA(1) & " " & ZeroA(2) & " " & ZeroA(3) & " " & ZeroA(4) & " " & ZeroA(5) & " " & ZeroA(6) : frmSYDEDEX.Ft += 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft Else Fnm += 1 : frmSYDEDEX.lblMatch.Text = "No Match" : frmSYDEDEX.lblFNM.Text = Fnm : frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
 
                 ' FltrAr is declared outside the read loop and only ever set to 1, so without this
                 ' reset a flag from one combination would carry into every later one. False

@@ -401,7 +401,7 @@ NFMode:
                             .lblFNM.Text = CStr(Fnm)
                             ' This keeps lblDT equal to the matches remaining, which the next
                             ' filter reads as its FileLength.
-                            .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                            .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                         End With
                     End If
                 Else
@@ -409,7 +409,7 @@ NFMode:
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = CStr(Fnm)
-                        .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                        .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                     End With
                 End If
 
