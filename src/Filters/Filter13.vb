@@ -117,13 +117,13 @@ Public Class Filter13
                 TestModeiCount += 1
                 TestModeiCount_T += 1
 
-                Dim Filter_Test15a As New Last15
+                Dim L15 As New Last15
 
-                Filter_Test15a.Last15WithSingles()
+                L15.Last15WithSingles()
 
-                Dim Filter_Test15aSP As New Last15SecondPass
+                Dim L15SP As New Last15SecondPass
 
-                Filter_Test15aSP.Last15WithSingles_Second_Pass()
+                L15SP.Last15WithSingles_Second_Pass()
             End If
 
             DBi += 1

@@ -54,8 +54,8 @@ Sub New()
         While sr1.Peek() >= 0
             If Test_Mode = True Then
                 TestModeiCount += 1 : TestModeiCount_T += 1
-                Dim frmSAS As New Last15() : frmSAS.Last15WithSingles()
-                Dim F16_2 As New Last15SecondPass() : F16_2.Last15WithSingles_Second_Pass()
+                Dim L15 As New Last15() : L15.Last15WithSingles()
+                Dim L15_2 As New Last15SecondPass() : L15_2.Last15WithSingles_Second_Pass()
 
             End If
             ' Each line is fixed width: two-digit numbers start at columns 1, 4, 7, 10, 13 and 16.

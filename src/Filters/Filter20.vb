@@ -116,10 +116,10 @@ AutoLoadR:
                 If Test_Mode Then
                     TestModeiCount += 1
                     TestModeiCount_T += 1
-                    Dim L1542 As New Last15
-                    L1542.Last15WithSingles()
-                    Dim L1542_2 As New Last15SecondPass
-                    L1542_2.Last15WithSingles_Second_Pass()
+                    Dim L15 As New Last15
+                    L15.Last15WithSingles()
+                    Dim L15_2 As New Last15SecondPass
+                    L15_2.Last15WithSingles_Second_Pass()
                 End If
 
                 Count += 1
