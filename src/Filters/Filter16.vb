@@ -334,11 +334,11 @@ SkipCD:
                 frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
                 frmSYDEDEX.Label5.Text = "Saving Results..."
                 'Append the results from the filters to the next filter file.
-                Dim CountSave As New StreamWriter(Path & FilterFileSave, True)
+                Dim ResultsWriter As New StreamWriter(Path & FilterFileSave, True)
                 ' Entries run from index 1, matching the way ResultsSave is advanced before each
                 ' store.
                 For x = 1 To ResultsSave
-                    CountSave.WriteLine(SL16(x))
+                    ResultsWriter.WriteLine(SL16(x))
                     With frmSYDEDEX.PBarMain
                         .Maximum = ResultsSave : .Minimum = 0 : .Value = x
                     End With
@@ -346,7 +346,7 @@ SkipCD:
                     SL16(x) = Nothing
                     My.Application.DoEvents()
                 Next
-                CountSave.Close()
+                ResultsWriter.Close()
             End If
         End If
 

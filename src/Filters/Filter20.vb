@@ -107,11 +107,11 @@ AutoLoadR:
             FilterFile = "Smart_List--(Test).txt"
         End If
 
-        Using runTest As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+        Using reader As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
 1056:
             ' Each pass handles one line and jumps back to 1056 until Peek returns -1 at end of
             ' file.
-            If runTest.Peek() >= 0 Then
+            If reader.Peek() >= 0 Then
 
                 If Test_Mode Then
                     TestModeiCount += 1
@@ -123,7 +123,7 @@ AutoLoadR:
                 End If
 
                 Count += 1
-                DoFilter(Count) = runTest.ReadLine()
+                DoFilter(Count) = reader.ReadLine()
                 Dim xValB(7) As String
                 ' Lines are fixed width, with two-digit fields at columns 1, 4, 7, 10, 13 and 16
                 ' (Mid is 1-based). For example, "03 14 22 35 41 07" gives P1 "03" through Total
