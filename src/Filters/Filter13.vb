@@ -150,16 +150,16 @@ Public Class Filter13
             AAL(3) = Mid(AA(3), 2, 1)
             AAL(4) = Mid(AA(4), 2, 1)
             AAL(5) = Mid(AA(5), 2, 1)
-            iczb_1(5) = (Math.Abs((CDbl(Val(FirstLastA(5))))) - CDbl(Val(FirstLastA(10))))
-            iczb_2(5) = (Math.Abs((CDbl(Val(SecondLastA(5))))) - CDbl(Val(SecondLastA(10))))
-            iczb_1(4) = (Math.Abs((CDbl(Val(FirstLastA(4))))) - CDbl(Val(FirstLastA(9))))
-            iczb_2(4) = (Math.Abs((CDbl(Val(SecondLastA(4))))) - CDbl(Val(SecondLastA(9))))
-            iczb_1(3) = (Math.Abs((CDbl(Val(FirstLastA(3))))) - CDbl(Val(FirstLastA(8))))
-            iczb_2(3) = (Math.Abs((CDbl(Val(SecondLastA(3))))) - CDbl(Val(SecondLastA(8))))
-            iczb_1(2) = (Math.Abs((CDbl(Val(FirstLastA(7))))) - CDbl(Val(FirstLastA(2))))
-            iczb_2(2) = (Math.Abs((CDbl(Val(SecondLastA(2))))) - CDbl(Val(SecondLastA(7))))
-            iczb_1(1) = (Math.Abs((CDbl(Val(FirstLastA(1))))) - CDbl(Val(FirstLastA(6))))
-            iczb_2(1) = (Math.Abs((CDbl(Val(SecondLastA(1))))) - CDbl(Val(SecondLastA(6))))
+            iczb_1(5) = (Math.Abs(Val(FirstLastA(5))) - Val(FirstLastA(10)))
+            iczb_2(5) = (Math.Abs(Val(SecondLastA(5))) - Val(SecondLastA(10)))
+            iczb_1(4) = (Math.Abs(Val(FirstLastA(4))) - Val(FirstLastA(9)))
+            iczb_2(4) = (Math.Abs(Val(SecondLastA(4))) - Val(SecondLastA(9)))
+            iczb_1(3) = (Math.Abs(Val(FirstLastA(3))) - Val(FirstLastA(8)))
+            iczb_2(3) = (Math.Abs(Val(SecondLastA(3))) - Val(SecondLastA(8)))
+            iczb_1(2) = (Math.Abs(Val(FirstLastA(7))) - Val(FirstLastA(2)))
+            iczb_2(2) = (Math.Abs(Val(SecondLastA(2))) - Val(SecondLastA(7)))
+            iczb_1(1) = (Math.Abs(Val(FirstLastA(1))) - Val(FirstLastA(6)))
+            iczb_2(1) = (Math.Abs(Val(SecondLastA(1))) - Val(SecondLastA(6)))
 
             x = 1
             ' Each pass compares against one of the first five numbers. A flag that is set stays
@@ -168,65 +168,65 @@ Public Class Filter13
                 'Calculation
                 If Val(AA(1)) <> 15 AndAlso Val(AA(1)) <> 17 Then
                     'Main calc
-                    If Math.Abs((CDbl(Val(BothLastA(4))) - CDbl(Val(BothLastA(3))) + 10)) <> 12 Then
+                    If Math.Abs(Val(BothLastA(4)) - Val(BothLastA(3)) + 10) <> 12 Then
                         ' The value is |BothLastA(4) - BothLastA(3) + 10|, and the check is
                         ' skipped when that value is 12. For example, 20 and 15 give 15.
-                        If CDbl(Math.Abs((CDbl(Val(BothLastA(4))) - CDbl(Val(BothLastA(3))) + 10))) = CDbl(Val(AA(x))) Then
+                        If Math.Abs(Val(BothLastA(4)) - Val(BothLastA(3)) + 10) = Val(AA(x)) Then
                             io3(1) = 1
                         End If
                     End If
                 End If
-                If CDbl(Val(AA(3))) + CDbl(Val(AA(4))) = CDbl(Val(AA(x))) Then
+                If Val(AA(3)) + Val(AA(4)) = Val(AA(x)) Then
                     io3(3) = 1
                 End If
-                If CDbl(Val(AA(4))) + CDbl(Val(AA(5))) = CDbl(Val(AA(x))) Then
+                If Val(AA(4)) + Val(AA(5)) = Val(AA(x)) Then
                     io3(4) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(1))) Then
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(1)) Then
                     io3(5) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(2))) Then
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(2)) Then
                     io3(6) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(3))) Then
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(3)) Then
                     io3(7) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(4))) Then
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(4)) Then
                     io3(8) = 1
                 End If
 
                 If Val(AA(2)) <> 10 AndAlso Val(AA(2)) <> 18 AndAlso Val(AA(2)) <> 26 Then
-                    If CDbl(Val(BothLastA(2))) + CDbl(Val(BothLastA(3))) = CDbl(Val(AA(x))) Then
+                    If Val(BothLastA(2)) + Val(BothLastA(3)) = Val(AA(x)) Then
                         io3(10) = 1
                     End If
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(1))) Then
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(1)) Then
                     io3(11) = 1
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(3))) Then
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(3)) Then
                     io3(12) = 1
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(5))) Then
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(5)) Then
                     io3(13) = 1
                 End If
 
                 x += 1
             Loop Until x > 5
             'If the "units" add sum to 11 then add checks (For Remove)
-            If Math.Abs(CDbl(Val(AAF(5))) + CDbl(Val(AAL(5)))) = 11 Then
-                If CDbl(Val(AA(2))) = 11 Then
+            If Math.Abs(Val(AAF(5)) + Val(AAL(5))) = 11 Then
+                If Val(AA(2)) = 11 Then
                     'filter 120
                     io3(14) = 1
                 End If
-                If CDbl(Val(AA(3))) = 11 Then
+                If Val(AA(3)) = 11 Then
                     'filter 120
                     io3(15) = 1
                 End If
-                If CDbl(Val(AA(4))) = 11 Then
+                If Val(AA(4)) = 11 Then
                     'filter 120
                     io3(16) = 1
                 End If
-                If CDbl(Val(AA(5))) = 11 Then
+                If Val(AA(5)) = 11 Then
                     'filter 120
                     io3(17) = 1
                 End If
@@ -360,7 +360,7 @@ Public Class Filter13
             With frmSYDEDEX.PBarMain
                 .Maximum = FileLength
                 .Minimum = 0
-                .Value = CInt(DBi)
+                .Value = DBi
             End With
 
             ' The screen is refreshed only every 60 combinations, which keeps DoEvents from
@@ -403,7 +403,7 @@ Public Class Filter13
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave
                     .Minimum = 0
-                    .Value = CInt(x)
+                    .Value = x
                 End With
 
                 ' Each saved entry is released once it is written.
