@@ -22,8 +22,8 @@ Public Class Filter13
         End If
 
         Dim io3(100) As Integer
-        Dim iczb_1(6) As Integer
-        Dim iczb_2(6) As Integer
+        Dim FirstLastDiff(6) As Integer
+        Dim SecondLastDiff(6) As Integer
         TestModeiCount = 1
         TestModeiCount_T = 1
         Start_Total = 0
@@ -150,16 +150,16 @@ Public Class Filter13
             AAL(3) = Mid(AA(3), 2, 1)
             AAL(4) = Mid(AA(4), 2, 1)
             AAL(5) = Mid(AA(5), 2, 1)
-            iczb_1(5) = (Math.Abs(Val(FirstLastA(5))) - Val(FirstLastA(10)))
-            iczb_2(5) = (Math.Abs(Val(SecondLastA(5))) - Val(SecondLastA(10)))
-            iczb_1(4) = (Math.Abs(Val(FirstLastA(4))) - Val(FirstLastA(9)))
-            iczb_2(4) = (Math.Abs(Val(SecondLastA(4))) - Val(SecondLastA(9)))
-            iczb_1(3) = (Math.Abs(Val(FirstLastA(3))) - Val(FirstLastA(8)))
-            iczb_2(3) = (Math.Abs(Val(SecondLastA(3))) - Val(SecondLastA(8)))
-            iczb_1(2) = (Math.Abs(Val(FirstLastA(7))) - Val(FirstLastA(2)))
-            iczb_2(2) = (Math.Abs(Val(SecondLastA(2))) - Val(SecondLastA(7)))
-            iczb_1(1) = (Math.Abs(Val(FirstLastA(1))) - Val(FirstLastA(6)))
-            iczb_2(1) = (Math.Abs(Val(SecondLastA(1))) - Val(SecondLastA(6)))
+            FirstLastDiff(5) = (Math.Abs(Val(FirstLastA(5))) - Val(FirstLastA(10)))
+            SecondLastDiff(5) = (Math.Abs(Val(SecondLastA(5))) - Val(SecondLastA(10)))
+            FirstLastDiff(4) = (Math.Abs(Val(FirstLastA(4))) - Val(FirstLastA(9)))
+            SecondLastDiff(4) = (Math.Abs(Val(SecondLastA(4))) - Val(SecondLastA(9)))
+            FirstLastDiff(3) = (Math.Abs(Val(FirstLastA(3))) - Val(FirstLastA(8)))
+            SecondLastDiff(3) = (Math.Abs(Val(SecondLastA(3))) - Val(SecondLastA(8)))
+            FirstLastDiff(2) = (Math.Abs(Val(FirstLastA(7))) - Val(FirstLastA(2)))
+            SecondLastDiff(2) = (Math.Abs(Val(SecondLastA(2))) - Val(SecondLastA(7)))
+            FirstLastDiff(1) = (Math.Abs(Val(FirstLastA(1))) - Val(FirstLastA(6)))
+            SecondLastDiff(1) = (Math.Abs(Val(SecondLastA(1))) - Val(SecondLastA(6)))
 
             x = 1
             ' Each pass compares against one of the first five numbers. A flag that is set stays
@@ -427,8 +427,8 @@ Public Class Filter13
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
 
-        iczb_1 = Nothing
-        iczb_2 = Nothing
+        FirstLastDiff = Nothing
+        SecondLastDiff = Nothing
         DBArray = Nothing
         SaveArray = Nothing
         io3 = Nothing
