@@ -581,14 +581,14 @@ Namespace Filters
                     ' ResultsB1 counts how many past drawings have the same digit signature as
                     ' this combination.
                     For x = 1 To 1000
-                        If Val(Cht(x)) = Val(GtA2) Then ResultsB1 += 1
+                        If Val(Cht(x)) = GtA2 Then ResultsB1 += 1
                     Next
                     If ResultsA1 < 0 Then ResultsA1 = 0
                     For x = 1 To 100
-                        If Val(Sp5Total) = Val(Gt(x)) Then Save1(1) = True
-                        If Val(FpTotal) = Val(Fp(x)) Then Save1(2) = True
-                        If Val(Ep5Total) = Val(Fn(x)) Then Save1(4) = True
-                        If Val(ResultsA1) = Val(Fn5B(x)) Then Save1(6) = True
+                        If Sp5Total = Gt(x) Then Save1(1) = True
+                        If FpTotal = Fp(x) Then Save1(2) = True
+                        If Ep5Total = Fn(x) Then Save1(4) = True
+                        If ResultsA1 = Val(Fn5B(x)) Then Save1(6) = True
                     Next
 
                     Save1(7) = If(Sp5Total >= 12, True, Sp5Total <= 15)

@@ -99,8 +99,8 @@ Sub New()
             ' The spread is last minus first, e.g. 05 ... 40 gives 35, which lies in 19..68 and
             ' sets c.
             jN = CInt(Val(sM(5)) - Val(sM(1)))
-            If Val(jN) >= 19 Then
-                If Val(jN) <= 68 Then
+            If jN >= 19 Then
+                If jN <= 68 Then
                     c = 1
                 End If
             End If

@@ -266,7 +266,7 @@ Public Class Filter19
 
         If frmSYDEDEX.chkBoxSL.CheckState <> CheckState.Checked AndAlso frmSYDEDEX.chkBoxTM.CheckState <> CheckState.Checked Then
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)" : frmSYDEDEX.Label5.Text = "Saving Results..." : Dim ResultsF As StreamWriter = New StreamWriter(Path & FilterFileSave, True)         'Save results if not smart list or test mode
-            Dim p As Integer = CInt(ResultsSave)
+            Dim p As Integer = ResultsSave
             x = 1
             While x <= p
                 ResultsF.WriteLine(ResultsArray(x))

@@ -289,10 +289,10 @@ Filter22:
 Xpm163:
                 ' ExcludeNumber values in these bands set Exclude(11), which counts as a pass
                 ' below.
-                If Val(ExcludeNumber) <= 9 Then
+                If ExcludeNumber <= 9 Then
                     Exclude(11) = 1
                 End If
-                If Val(ExcludeNumber) = 13 Then
+                If ExcludeNumber = 13 Then
                     Exclude(11) = 1
                 End If
                 If ExcludeNumber >= 17 And ExcludeNumber <= 20 Then
@@ -366,7 +366,7 @@ TestQQ:
                     If x <= 12 Then GoTo TestQQ
                     Dim Filter20re As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/" & "Filter20.txt"
                     Dim objWriter20re As New StreamWriter(Filter20re, True)
-                    objWriter20re.Write(CStr(Skip_Total) & "   " & CStr(xValB(1)) & " " & CStr(xValB(2)) & " " & CStr(xValB(3)) & " " & CStr(xValB(4)) & " " & CStr(xValB(5)) & vbCrLf)
+                    objWriter20re.Write(CStr(Skip_Total) & "   " & xValB(1) & " " & xValB(2) & " " & xValB(3) & " " & xValB(4) & " " & xValB(5) & vbCrLf)
                     objWriter20re.Close()
                     Application.DoEvents()
                 End If
