@@ -517,21 +517,21 @@ Public Class Filter15
                 Dim SoloCount As Integer =
                     CInt(Val(R2(1)) + Val(R2(2)) + Val(R2(3)) + Val(R2(4)) + Val(R2(5)))
 
-                Dim EvenNumCount As Integer = CInt(Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
+                Dim SumOf2To5 As Integer = CInt(Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
 
-                Dim ODD_Count As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
+                Dim SumOf1To5 As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
 
                 ' Same line: 3+12+20+33+41 give 109. This is the value compared against the bucket
                 ' for the line's first number.
                 Dim SumLine As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
                 '---------------------------------------------------------------------------------------------
-                Dim BBB As Integer = 50
+                Dim EntriesChecked As Integer = 50
                 x = 1
 
                 ' Only the first 50 entries of the matching bucket are checked. Unfilled slots
                 ' convert to 0, which a line of positive numbers never sums to. A first number
                 ' outside 1..30 matches no bucket and leaves Found at 0.
-                Do Until x > BBB
+                Do Until x > EntriesChecked
                     If Val(Fin1(1)) = 1 Then If SumLine = CInt(SumA(x)) Then Found = 1
                     If Val(Fin1(1)) = 2 Then If SumLine = CInt(SumA2(x)) Then Found = 1
                     If Val(Fin1(1)) = 3 Then If SumLine = CInt(SumA3(x)) Then Found = 1
