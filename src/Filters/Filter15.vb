@@ -606,7 +606,6 @@ Public Class Filter15
                 ' x is 4 here, left over from the counting loop.
                 FilterN(15) = x
                 If Test_Mode Then
-                    Dim ii As Integer
                     x = 1
                     ' Writes one failed-log row per check not met. The check number is written
                     ' directly before TensCount with no space between them. For example, check 2
@@ -615,8 +614,7 @@ Public Class Filter15
                         If Save1(x) = False Then
                             Dim FilePath As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter15.txt"
                             Dim writer As New StreamWriter(FilePath, True)
-                            ii = i
-                            writer.Write(CStr(Pass) + " " + CStr(ii) + CStr(TensCount) + " " + CStr(SoloCount) + " " + CStr(Found) + vbCrLf)
+                            writer.Write(CStr(Pass) + " " + CStr(i) + CStr(TensCount) + " " + CStr(SoloCount) + " " + CStr(Found) + vbCrLf)
                             writer.Close()
                         End If
                         x += 1
