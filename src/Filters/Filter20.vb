@@ -20,7 +20,7 @@ Public Class Filter20
         End If
 
         Dim ExcludeNumber As Integer = 0
-        Dim Iterations As Integer = 0
+        Dim DiffMatches As Integer = 0
         Dim Exclude(50) As Integer
 
         Dim xVal(6) As Integer
@@ -98,8 +98,8 @@ AutoLoadR:
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
 
         ' Index 0 is unused and Count starts at 1. A file with more than FileLength lines
-        ' overflows DoFilter.
-        Dim DoFilter(FileLength) As String
+        ' overflows FileLines.
+        Dim FileLines(FileLength) As String
         Dim SavedResults(FileLength) As String
         Dim Count As Integer = 0
 
@@ -123,17 +123,17 @@ AutoLoadR:
                 End If
 
                 Count += 1
-                DoFilter(Count) = reader.ReadLine()
+                FileLines(Count) = reader.ReadLine()
                 Dim xValB(7) As String
                 ' Lines are fixed width, with two-digit fields at columns 1, 4, 7, 10, 13 and 16
                 ' (Mid is 1-based). For example, "03 14 22 35 41 07" gives P1 "03" through Total
                 ' "07".
-                xValB(6) = Mid(DoFilter(Count), 16, 2) 'Total
-                xValB(5) = Mid(DoFilter(Count), 13, 2) 'P5
-                xValB(4) = Mid(DoFilter(Count), 10, 2) 'P4
-                xValB(3) = Mid(DoFilter(Count), 7, 2) 'P3
-                xValB(2) = Mid(DoFilter(Count), 4, 2) 'P2
-                xValB(1) = Mid(DoFilter(Count), 1, 2) 'P1
+                xValB(6) = Mid(FileLines(Count), 16, 2) 'Total
+                xValB(5) = Mid(FileLines(Count), 13, 2) 'P5
+                xValB(4) = Mid(FileLines(Count), 10, 2) 'P4
+                xValB(3) = Mid(FileLines(Count), 7, 2) 'P3
+                xValB(2) = Mid(FileLines(Count), 4, 2) 'P2
+                xValB(1) = Mid(FileLines(Count), 1, 2) 'P1
 
                 Dim xValC(7) As String
                 xValC(6) = Mid(xValB(6), 1, 1)
@@ -252,7 +252,7 @@ Xpm5:
 
                 ' For offsets y = 0 to 5 and positions x = 2 to 5, this counts sums and
                 ' differences equal to some field plus y. The pass runs 24 times, so ExcludeNumber
-                ' ranges from 0 to 48 and Iterations from 0 to 24.
+                ' ranges from 0 to 48 and DiffMatches from 0 to 24.
                 y = 0
 AddSubPM:
                 x = 2
@@ -265,7 +265,7 @@ Add_PM_Only:
                 End If
                 ' Field 1 is compared with the offset subtracted here, unlike the other fields.
                 If Val(xVal_P(x)) = Val(xValB(1)) - y Or Val(xVal_P(x)) = Val(xValB(2)) + y Or Val(xVal_P(x)) = Val(xValB(3)) + y Or Val(xVal_P(x)) = Val(xValB(4)) + y Or Val(xVal_P(x)) = Val(xValB(5)) + y Then
-                    Iterations += 1
+                    DiffMatches += 1
                 End If
 
                 x = x + 1
@@ -276,7 +276,7 @@ Add_PM_Only:
                 ' Index 1 of xVal and xVal_P is never assigned, so for x = 1 both stay 0 and are
                 ' compared with P1.
                 x = 1
-Filter22:
+SameFieldCheck:
                 If Val(xVal(x)) = Val(xValB(x)) Then
                     Exclude(9) = 1
                 End If
@@ -284,7 +284,7 @@ Filter22:
                     Exclude(10) = 1
                 End If
                 x = x + 1
-                If x <= 5 Then GoTo Filter22
+                If x <= 5 Then GoTo SameFieldCheck
 
 Xpm163:
                 ' ExcludeNumber values in these bands set Exclude(11), which counts as a pass
@@ -303,17 +303,17 @@ Xpm163:
                 End If
 
 Fpm5:
-                ' Iterations values in these bands set Exclude(12), which counts as a pass below.
-                If Iterations <= 4 Then
+                ' DiffMatches values in these bands set Exclude(12), which counts as a pass below.
+                If DiffMatches <= 4 Then
                     Exclude(12) = 1
                 End If
-                If Iterations = 9 Then
+                If DiffMatches = 9 Then
                     Exclude(12) = 1
                 End If
-                If Iterations = 12 Then
+                If DiffMatches = 12 Then
                     Exclude(12) = 1
                 End If
-                If Iterations >= 17 And Iterations <= 21 Then
+                If DiffMatches >= 17 And DiffMatches <= 21 Then
                     Exclude(12) = 1
                 End If
 
@@ -416,7 +416,7 @@ NFMode:
                 ' Flags are only ever set to 1, so they must be cleared before the next line.
                 ' Otherwise one line's exclusions would carry into the next.
                 ExcludeNumber = 0
-                Iterations = 0
+                DiffMatches = 0
                 Skip_Total = 0
                 Skip_Total_TM = 0
                 x = 1
@@ -488,7 +488,7 @@ CLEARx21:
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
-        Exclude = Nothing : xVal = Nothing : xVal_P = Nothing : DoFilter = Nothing : SavedResults = Nothing
+        Exclude = Nothing : xVal = Nothing : xVal_P = Nothing : FileLines = Nothing : SavedResults = Nothing
         Application.DoEvents()
 
         With frmSYDEDEX
