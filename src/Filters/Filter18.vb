@@ -42,10 +42,10 @@ Public Class Filter18
         frmSYDEDEX.Label5.Text = "Running Filter..."
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
         'Variables
-        Dim MM18, iOE1, iOE2 As Integer, RL1() As String, ResultsArray() As String, a As Integer = 0
+        Dim MixOk, OddCount, EvenCount As Integer, RL1() As String, ResultsArray() As String, a As Integer = 0
 
         ' Lines are stored from index 1, so FileLength must cover every line read.
-        iOE1 = 0 : iOE2 = 0 : ReDim RL1(FileLength) : ReDim ResultsArray(FileLength)
+        OddCount = 0 : EvenCount = 0 : ReDim RL1(FileLength) : ReDim ResultsArray(FileLength)
 
         Using sr1 As New System.IO.StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
         While sr1.Peek() >= 0
@@ -53,19 +53,19 @@ Public Class Filter18
             ' for parity.
             a = a + 1 : RL1(a) = sr1.ReadLine() : Dim sM(7) As String : sM(6) = Mid$(RL1(a), 16, 2) : sM(5) = Mid$(RL1(a), 13, 2) : sM(4) = Mid$(RL1(a), 10, 2) : sM(3) = Mid$(RL1(a), 7, 2) : sM(2) = Mid$(RL1(a), 4, 2) : sM(1) = Mid$(RL1(a), 1, 2)
             ' A number counts as odd when CheckOddNumber returns True.
-            If CheckOddNumber(CInt(Val(sM(1)))) = True Then iOE1 += 1 Else iOE2 += 1
-            If CheckOddNumber(CInt(Val(sM(2)))) = True Then iOE1 += 1 Else iOE2 += 1
-            If CheckOddNumber(CInt(Val(sM(3)))) = True Then iOE1 += 1 Else iOE2 += 1
-            If CheckOddNumber(CInt(Val(sM(4)))) = True Then iOE1 += 1 Else iOE2 += 1
-            If CheckOddNumber(CInt(Val(sM(5)))) = True Then iOE1 += 1 Else iOE2 += 1
+            If CheckOddNumber(CInt(Val(sM(1)))) = True Then OddCount += 1 Else EvenCount += 1
+            If CheckOddNumber(CInt(Val(sM(2)))) = True Then OddCount += 1 Else EvenCount += 1
+            If CheckOddNumber(CInt(Val(sM(3)))) = True Then OddCount += 1 Else EvenCount += 1
+            If CheckOddNumber(CInt(Val(sM(4)))) = True Then OddCount += 1 Else EvenCount += 1
+            If CheckOddNumber(CInt(Val(sM(5)))) = True Then OddCount += 1 Else EvenCount += 1
             ' Every odd/even mix passes except all even, e.g. 02 14 22 36 48 gives 0 odd and a
             ' score of 0.
-            If iOE1 = 3 And iOE2 = 2 Then MM18 = 1
-            If iOE1 = 2 And iOE2 = 3 Then MM18 = 1
-            If iOE1 = 4 And iOE2 = 1 Then MM18 = 1
-            If iOE1 = 5 And iOE2 = 0 Then MM18 = 1
-            If iOE1 = 1 And iOE2 = 4 Then MM18 = 1
-            Save1(1) = MM18 = 1
+            If OddCount = 3 And EvenCount = 2 Then MixOk = 1
+            If OddCount = 2 And EvenCount = 3 Then MixOk = 1
+            If OddCount = 4 And EvenCount = 1 Then MixOk = 1
+            If OddCount = 5 And EvenCount = 0 Then MixOk = 1
+            If OddCount = 1 And EvenCount = 4 Then MixOk = 1
+            Save1(1) = MixOk = 1
             ' Skip_Total is 0 or 1 for this filter.
             If Save1(1) = True Then Skip_Total += 1
             FilterN(18) = x
@@ -88,7 +88,7 @@ SLSkip18:
             End If
 
             ' Per-line counters are reset here because they are declared outside the loop.
-            iOE2 = 0 : iOE1 = 0 : MM18 = 0
+            EvenCount = 0 : OddCount = 0 : MixOk = 0
             Skip_Total = 0
             Save1(1) = False
             SavePlace += 1
