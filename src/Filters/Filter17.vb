@@ -13,8 +13,8 @@ Sub New()
             FilterFile = "lotto_filter30.txt" : FilterNumber = 1
         End If
 
-        Dim OL As Integer = 0, OH As Integer = 0, iEL1 As Integer = 0, iFive As Integer = 0
-        Dim a As Integer, b As Integer = 0, jN As Integer = 0, c As Integer = 0, fInUse As Boolean = False
+        Dim Count1To20 As Integer = 0, Count21To40 As Integer = 0, Count41To69 As Integer = 0, Under30 As Integer = 0
+        Dim a As Integer, From30 As Integer = 0, Spread As Integer = 0, SpreadOk As Integer = 0, SplitOk As Boolean = False
 
         TestModeiCount = 1 : TestModeiCount_T = 1 : Start_Total = 0 : SALoad = True
 
@@ -66,50 +66,50 @@ Sub New()
             ' falls in no band.
             Do
                 If Val(sM(x)) <= 20 Then
-                    OL += 1
+                    Count1To20 += 1
                 End If
                 If Val(sM(x)) >= 21 And Val(sM(x)) <= 40 Then
-                    OH += 1
+                    Count21To40 += 1
                 End If
                 If Val(sM(x)) >= 41 And Val(sM(x)) <= 69 Then
-                    iEL1 += 1
+                    Count41To69 += 1
                 End If
                 x += 1
             Loop Until x = 5 + 1
-            ' The low/high split at 30 counts each of the five numbers exactly once, so iFive + b
-            ' = 5.
-            If Val(sM(1)) < 30 Then iFive += 1 Else b += 1
-            If Val(sM(2)) < 30 Then iFive += 1 Else b += 1
-            If Val(sM(3)) < 30 Then iFive += 1 Else b += 1
-            If Val(sM(4)) < 30 Then iFive += 1 Else b += 1
-            If Val(sM(5)) < 30 Then iFive += 1 Else b += 1
-            If iFive = 3 And b = 2 Then
-                fInUse = True
-            ElseIf iFive = 2 And b = 3 Then
-                fInUse = True
-            ElseIf iFive = 1 And b = 4 Then
-                fInUse = True
-            ElseIf iFive = 4 And b = 1 Then
-                fInUse = True
-            ElseIf iFive = 0 And b = 5 Then
-                fInUse = True
-            ElseIf iFive = 5 And b = 0 Then
-                fInUse = True
+            ' The low/high split at 30 counts each of the five numbers exactly once, so
+            ' Under30 + From30 = 5.
+            If Val(sM(1)) < 30 Then Under30 += 1 Else From30 += 1
+            If Val(sM(2)) < 30 Then Under30 += 1 Else From30 += 1
+            If Val(sM(3)) < 30 Then Under30 += 1 Else From30 += 1
+            If Val(sM(4)) < 30 Then Under30 += 1 Else From30 += 1
+            If Val(sM(5)) < 30 Then Under30 += 1 Else From30 += 1
+            If Under30 = 3 And From30 = 2 Then
+                SplitOk = True
+            ElseIf Under30 = 2 And From30 = 3 Then
+                SplitOk = True
+            ElseIf Under30 = 1 And From30 = 4 Then
+                SplitOk = True
+            ElseIf Under30 = 4 And From30 = 1 Then
+                SplitOk = True
+            ElseIf Under30 = 0 And From30 = 5 Then
+                SplitOk = True
+            ElseIf Under30 = 5 And From30 = 0 Then
+                SplitOk = True
             End If
             ' The spread is last minus first, e.g. 05 ... 40 gives 35, which lies in 19..68 and
-            ' sets c.
-            jN = CInt(Val(sM(5)) - Val(sM(1)))
-            If jN >= 19 Then
-                If jN <= 68 Then
-                    c = 1
+            ' sets SpreadOk.
+            Spread = CInt(Val(sM(5)) - Val(sM(1)))
+            If Spread >= 19 Then
+                If Spread <= 68 Then
+                    SpreadOk = 1
                 End If
             End If
             ' A band check passes unless four or more of the five numbers fall in that band.
-            Save1(1) = OL <= 3
-            Save1(2) = OH <= 3
-            Save1(3) = iEL1 <= 3
-            Save1(4) = c = 1
-            Save1(5) = fInUse
+            Save1(1) = Count1To20 <= 3
+            Save1(2) = Count21To40 <= 3
+            Save1(3) = Count41To69 <= 3
+            Save1(4) = SpreadOk = 1
+            Save1(5) = SplitOk
             x = 1
             ' Skip_Total is the number of passed checks, from 0 to 5.
             Do
@@ -162,15 +162,15 @@ SLSkip17:
                 Save1(x) = False
                 x += 1
             Loop Until x = 5 + 1
-            iFive = 0
-            b = 0
-            OL = 0
-            OH = 0
-            iEL1 = 0
-            fInUse = False
+            Under30 = 0
+            From30 = 0
+            Count1To20 = 0
+            Count21To40 = 0
+            Count41To69 = 0
+            SplitOk = False
             Skip_Total = 0
             Skip_Total_TM = 0
-            c = 0
+            SpreadOk = 0
             SavePlace += 1
             With frmSYDEDEX.PBarMain
                 .Maximum = FileLength
