@@ -21,7 +21,7 @@ Public Class Filter13
             FilterNumber = 1
         End If
 
-        Dim io3(100) As Integer
+        Dim CheckFired(100) As Integer
         Dim FirstLastDiff(6) As Integer
         Dim SecondLastDiff(6) As Integer
         TestModeiCount = 1
@@ -172,42 +172,42 @@ Public Class Filter13
                         ' The value is |BothLastA(4) - BothLastA(3) + 10|, and the check is
                         ' skipped when that value is 12. For example, 20 and 15 give 15.
                         If Math.Abs(Val(BothLastA(4)) - Val(BothLastA(3)) + 10) = Val(AA(x)) Then
-                            io3(1) = 1
+                            CheckFired(1) = 1
                         End If
                     End If
                 End If
                 If Val(AA(3)) + Val(AA(4)) = Val(AA(x)) Then
-                    io3(3) = 1
+                    CheckFired(3) = 1
                 End If
                 If Val(AA(4)) + Val(AA(5)) = Val(AA(x)) Then
-                    io3(4) = 1
+                    CheckFired(4) = 1
                 End If
                 If Val(AA(1)) + Val(AA(4)) = Val(AA(1)) Then
-                    io3(5) = 1
+                    CheckFired(5) = 1
                 End If
                 If Val(AA(1)) + Val(AA(4)) = Val(AA(2)) Then
-                    io3(6) = 1
+                    CheckFired(6) = 1
                 End If
                 If Val(AA(1)) + Val(AA(4)) = Val(AA(3)) Then
-                    io3(7) = 1
+                    CheckFired(7) = 1
                 End If
                 If Val(AA(1)) + Val(AA(4)) = Val(AA(4)) Then
-                    io3(8) = 1
+                    CheckFired(8) = 1
                 End If
 
                 If Val(AA(2)) <> 10 AndAlso Val(AA(2)) <> 18 AndAlso Val(AA(2)) <> 26 Then
                     If Val(BothLastA(2)) + Val(BothLastA(3)) = Val(AA(x)) Then
-                        io3(10) = 1
+                        CheckFired(10) = 1
                     End If
                 End If
                 If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(1)) Then
-                    io3(11) = 1
+                    CheckFired(11) = 1
                 End If
                 If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(3)) Then
-                    io3(12) = 1
+                    CheckFired(12) = 1
                 End If
                 If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(5)) Then
-                    io3(13) = 1
+                    CheckFired(13) = 1
                 End If
 
                 x += 1
@@ -216,42 +216,42 @@ Public Class Filter13
             If Math.Abs(Val(AAF(5)) + Val(AAL(5))) = 11 Then
                 If Val(AA(2)) = 11 Then
                     'filter 120
-                    io3(14) = 1
+                    CheckFired(14) = 1
                 End If
                 If Val(AA(3)) = 11 Then
                     'filter 120
-                    io3(15) = 1
+                    CheckFired(15) = 1
                 End If
                 If Val(AA(4)) = 11 Then
                     'filter 120
-                    io3(16) = 1
+                    CheckFired(16) = 1
                 End If
                 If Val(AA(5)) = 11 Then
                     'filter 120
-                    io3(17) = 1
+                    CheckFired(17) = 1
                 End If
             End If
 
             ' Save1(n) is True when check n did not fire, so Skip_Total counts the checks a
-            ' combination passed, from 0 to 17. io3(2) and io3(9) are never set here, so those two
-            ' always count as passed.
-            Save1(1) = If(io3(1) = 0, True, False)
-            Save1(2) = If(io3(2) = 0, True, False)
-            Save1(3) = If(io3(3) = 0, True, False)
-            Save1(4) = If(io3(4) = 0, True, False)
-            Save1(5) = If(io3(5) = 0, True, False)
-            Save1(6) = If(io3(6) = 0, True, False)
-            Save1(7) = If(io3(7) = 0, True, False)
-            Save1(8) = If(io3(8) = 0, True, False)
-            Save1(9) = If(io3(9) = 0, True, False)
-            Save1(10) = If(io3(10) = 0, True, False)
-            Save1(11) = If(io3(11) = 0, True, False)
-            Save1(12) = If(io3(12) = 0, True, False)
-            Save1(13) = If(io3(13) = 0, True, False)
-            Save1(14) = If(io3(14) = 0, True, False)
-            Save1(15) = If(io3(15) = 0, True, False)
-            Save1(16) = If(io3(16) = 0, True, False)
-            Save1(17) = If(io3(17) = 0, True, False)
+            ' combination passed, from 0 to 17. CheckFired(2) and CheckFired(9) are never set here, so
+            ' those two always count as passed.
+            Save1(1) = If(CheckFired(1) = 0, True, False)
+            Save1(2) = If(CheckFired(2) = 0, True, False)
+            Save1(3) = If(CheckFired(3) = 0, True, False)
+            Save1(4) = If(CheckFired(4) = 0, True, False)
+            Save1(5) = If(CheckFired(5) = 0, True, False)
+            Save1(6) = If(CheckFired(6) = 0, True, False)
+            Save1(7) = If(CheckFired(7) = 0, True, False)
+            Save1(8) = If(CheckFired(8) = 0, True, False)
+            Save1(9) = If(CheckFired(9) = 0, True, False)
+            Save1(10) = If(CheckFired(10) = 0, True, False)
+            Save1(11) = If(CheckFired(11) = 0, True, False)
+            Save1(12) = If(CheckFired(12) = 0, True, False)
+            Save1(13) = If(CheckFired(13) = 0, True, False)
+            Save1(14) = If(CheckFired(14) = 0, True, False)
+            Save1(15) = If(CheckFired(15) = 0, True, False)
+            Save1(16) = If(CheckFired(16) = 0, True, False)
+            Save1(17) = If(CheckFired(17) = 0, True, False)
 
             x = 1
             Do
@@ -343,14 +343,14 @@ Public Class Filter13
                 frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
             End If
 
-            ' io3 flags are never cleared inside the check loop, so they and the counts must be
-            ' reset here before the next combination.
+            ' CheckFired flags are never cleared inside the check loop, so they and the counts must
+            ' be reset here before the next combination.
             Skip_Total = 0
             Skip_Total_TM = 0
 
             x = 1
             Do
-                io3(x) = 0
+                CheckFired(x) = 0
                 Save1(x) = False
                 x += 1
             Loop Until x > 17
@@ -431,7 +431,7 @@ Public Class Filter13
         SecondLastDiff = Nothing
         DBArray = Nothing
         SaveArray = Nothing
-        io3 = Nothing
+        CheckFired = Nothing
 
         Application.DoEvents()
 
