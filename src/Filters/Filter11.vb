@@ -49,9 +49,8 @@ Namespace Filters
 
             If FilterNumber > 1 Then
                 ' For a later stage, the input is the previous stage's output. For example,
-                ' FilterNumber 4 reads lotto_filter3.txt and saves to lotto_filter4.txt. The chain
-                ' of conversions only produces FilterNumber - 1 as text.
-                FilterFile = "lotto_filter" & CStr(CInt(CStr(CDbl(FilterNumber))) - 1) & ".txt"
+                ' FilterNumber 4 reads lotto_filter3.txt and saves to lotto_filter4.txt.
+                FilterFile = "lotto_filter" & CStr(FilterNumber - 1) & ".txt"
                 FileLength = CInt(frmSYDEDEX.lblDT.Text)
             End If
             If FilterNumber < 0 Then FilterNumber = 0
@@ -582,14 +581,14 @@ Namespace Filters
                     ' ResultsB1 counts how many past drawings have the same digit signature as
                     ' this combination.
                     For x = 1 To 1000
-                        If Val(Cht(x)) = Val(GtA2) Then ResultsB1 += 1
+                        If Val(Cht(x)) = GtA2 Then ResultsB1 += 1
                     Next
                     If ResultsA1 < 0 Then ResultsA1 = 0
                     For x = 1 To 100
-                        If Val(Sp5Total) = Val(Gt(x)) Then Save1(1) = True
-                        If Val(FpTotal) = Val(Fp(x)) Then Save1(2) = True
-                        If Val(Ep5Total) = Val(Fn(x)) Then Save1(4) = True
-                        If Val(ResultsA1) = Val(Fn5B(x)) Then Save1(6) = True
+                        If Sp5Total = Gt(x) Then Save1(1) = True
+                        If FpTotal = Fp(x) Then Save1(2) = True
+                        If Ep5Total = Fn(x) Then Save1(4) = True
+                        If ResultsA1 = Val(Fn5B(x)) Then Save1(6) = True
                     Next
 
                     Save1(7) = If(Sp5Total >= 12, True, Sp5Total <= 15)
@@ -673,7 +672,7 @@ Namespace Filters
                         With frmSYDEDEX
                             .lblMatch.Text = "No Match"
                             .lblFNM.Text = CStr(Fnm)
-                            .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                            .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                         End With
                     End If
 

@@ -30,7 +30,7 @@ Public Class Filter12
         If FilterNumber > 1 Then
             ' Each filter reads the output of the one before it: FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
         If FilterNumber < 1 Then FilterNumber = 1
@@ -212,7 +212,7 @@ Public Class Filter12
                         .lblFNM.Text = Fnm
                         ' The next filter reads this label as its file length, so each rejected
                         ' line must lower it by one.
-                        .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
 

@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.IO
-Imports EvriDor.LSFilter
 Imports EvriDor.GetFilterFile
 Imports System.Timers
 
@@ -22,9 +21,9 @@ Public Class Filter13
             FilterNumber = 1
         End If
 
-        Dim io3(100) As Integer
-        Dim iczb_1(6) As Integer
-        Dim iczb_2(6) As Integer
+        Dim CheckFired(100) As Integer
+        Dim FirstLastDiff(6) As Integer
+        Dim SecondLastDiff(6) As Integer
         TestModeiCount = 1
         TestModeiCount_T = 1
         Start_Total = 0
@@ -45,7 +44,7 @@ Public Class Filter13
         If FilterNumber > 1 Then
             ' A later filter reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt and saves lotto_filter3.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
@@ -118,13 +117,13 @@ Public Class Filter13
                 TestModeiCount += 1
                 TestModeiCount_T += 1
 
-                Dim Filter_Test15a As New Last15
+                Dim L15 As New Last15
 
-                Filter_Test15a.Last15WithSingles()
+                L15.Last15WithSingles()
 
-                Dim Filter_Test15aSP As New Last15SecondPass
+                Dim L15SP As New Last15SecondPass
 
-                Filter_Test15aSP.Last15WithSingles_Second_Pass()
+                L15SP.Last15WithSingles_Second_Pass()
             End If
 
             DBi += 1
@@ -151,16 +150,16 @@ Public Class Filter13
             AAL(3) = Mid(AA(3), 2, 1)
             AAL(4) = Mid(AA(4), 2, 1)
             AAL(5) = Mid(AA(5), 2, 1)
-            iczb_1(5) = (Math.Abs((CDbl(Val(FirstLastA(5))))) - CDbl(Val(FirstLastA(10))))
-            iczb_2(5) = (Math.Abs((CDbl(Val(SecondLastA(5))))) - CDbl(Val(SecondLastA(10))))
-            iczb_1(4) = (Math.Abs((CDbl(Val(FirstLastA(4))))) - CDbl(Val(FirstLastA(9))))
-            iczb_2(4) = (Math.Abs((CDbl(Val(SecondLastA(4))))) - CDbl(Val(SecondLastA(9))))
-            iczb_1(3) = (Math.Abs((CDbl(Val(FirstLastA(3))))) - CDbl(Val(FirstLastA(8))))
-            iczb_2(3) = (Math.Abs((CDbl(Val(SecondLastA(3))))) - CDbl(Val(SecondLastA(8))))
-            iczb_1(2) = (Math.Abs((CDbl(Val(FirstLastA(7))))) - CDbl(Val(FirstLastA(2))))
-            iczb_2(2) = (Math.Abs((CDbl(Val(SecondLastA(2))))) - CDbl(Val(SecondLastA(7))))
-            iczb_1(1) = (Math.Abs((CDbl(Val(FirstLastA(1))))) - CDbl(Val(FirstLastA(6))))
-            iczb_2(1) = (Math.Abs((CDbl(Val(SecondLastA(1))))) - CDbl(Val(SecondLastA(6))))
+            FirstLastDiff(5) = (Math.Abs(Val(FirstLastA(5))) - Val(FirstLastA(10)))
+            SecondLastDiff(5) = (Math.Abs(Val(SecondLastA(5))) - Val(SecondLastA(10)))
+            FirstLastDiff(4) = (Math.Abs(Val(FirstLastA(4))) - Val(FirstLastA(9)))
+            SecondLastDiff(4) = (Math.Abs(Val(SecondLastA(4))) - Val(SecondLastA(9)))
+            FirstLastDiff(3) = (Math.Abs(Val(FirstLastA(3))) - Val(FirstLastA(8)))
+            SecondLastDiff(3) = (Math.Abs(Val(SecondLastA(3))) - Val(SecondLastA(8)))
+            FirstLastDiff(2) = (Math.Abs(Val(FirstLastA(7))) - Val(FirstLastA(2)))
+            SecondLastDiff(2) = (Math.Abs(Val(SecondLastA(2))) - Val(SecondLastA(7)))
+            FirstLastDiff(1) = (Math.Abs(Val(FirstLastA(1))) - Val(FirstLastA(6)))
+            SecondLastDiff(1) = (Math.Abs(Val(SecondLastA(1))) - Val(SecondLastA(6)))
 
             x = 1
             ' Each pass compares against one of the first five numbers. A flag that is set stays
@@ -169,90 +168,90 @@ Public Class Filter13
                 'Calculation
                 If Val(AA(1)) <> 15 AndAlso Val(AA(1)) <> 17 Then
                     'Main calc
-                    If Math.Abs((CDbl(Val(BothLastA(4))) - CDbl(Val(BothLastA(3))) + 10)) <> 12 Then
+                    If Math.Abs(Val(BothLastA(4)) - Val(BothLastA(3)) + 10) <> 12 Then
                         ' The value is |BothLastA(4) - BothLastA(3) + 10|, and the check is
                         ' skipped when that value is 12. For example, 20 and 15 give 15.
-                        If CDbl(Math.Abs((CDbl(Val(BothLastA(4))) - CDbl(Val(BothLastA(3))) + 10))) = CDbl(Val(AA(x))) Then
-                            io3(1) = 1
+                        If Math.Abs(Val(BothLastA(4)) - Val(BothLastA(3)) + 10) = Val(AA(x)) Then
+                            CheckFired(1) = 1
                         End If
                     End If
                 End If
-                If CDbl(Val(AA(3))) + CDbl(Val(AA(4))) = CDbl(Val(AA(x))) Then
-                    io3(3) = 1
+                If Val(AA(3)) + Val(AA(4)) = Val(AA(x)) Then
+                    CheckFired(3) = 1
                 End If
-                If CDbl(Val(AA(4))) + CDbl(Val(AA(5))) = CDbl(Val(AA(x))) Then
-                    io3(4) = 1
+                If Val(AA(4)) + Val(AA(5)) = Val(AA(x)) Then
+                    CheckFired(4) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(1))) Then
-                    io3(5) = 1
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(1)) Then
+                    CheckFired(5) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(2))) Then
-                    io3(6) = 1
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(2)) Then
+                    CheckFired(6) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(3))) Then
-                    io3(7) = 1
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(3)) Then
+                    CheckFired(7) = 1
                 End If
-                If CDbl(Val(AA(1))) + CDbl(Val(AA(4))) = CDbl(Val(AA(4))) Then
-                    io3(8) = 1
+                If Val(AA(1)) + Val(AA(4)) = Val(AA(4)) Then
+                    CheckFired(8) = 1
                 End If
 
                 If Val(AA(2)) <> 10 AndAlso Val(AA(2)) <> 18 AndAlso Val(AA(2)) <> 26 Then
-                    If CDbl(Val(BothLastA(2))) + CDbl(Val(BothLastA(3))) = CDbl(Val(AA(x))) Then
-                        io3(10) = 1
+                    If Val(BothLastA(2)) + Val(BothLastA(3)) = Val(AA(x)) Then
+                        CheckFired(10) = 1
                     End If
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(1))) Then
-                    io3(11) = 1
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(1)) Then
+                    CheckFired(11) = 1
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(3))) Then
-                    io3(12) = 1
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(3)) Then
+                    CheckFired(12) = 1
                 End If
-                If CDbl(Val(BothLastA(3))) + CDbl(Val(BothLast_PBA(2))) = CDbl(Val(AA(5))) Then
-                    io3(13) = 1
+                If Val(BothLastA(3)) + Val(BothLast_PBA(2)) = Val(AA(5)) Then
+                    CheckFired(13) = 1
                 End If
 
                 x += 1
             Loop Until x > 5
             'If the "units" add sum to 11 then add checks (For Remove)
-            If Math.Abs(CDbl(Val(AAF(5))) + CDbl(Val(AAL(5)))) = 11 Then
-                If CDbl(Val(AA(2))) = 11 Then
+            If Math.Abs(Val(AAF(5)) + Val(AAL(5))) = 11 Then
+                If Val(AA(2)) = 11 Then
                     'filter 120
-                    io3(14) = 1
+                    CheckFired(14) = 1
                 End If
-                If CDbl(Val(AA(3))) = 11 Then
+                If Val(AA(3)) = 11 Then
                     'filter 120
-                    io3(15) = 1
+                    CheckFired(15) = 1
                 End If
-                If CDbl(Val(AA(4))) = 11 Then
+                If Val(AA(4)) = 11 Then
                     'filter 120
-                    io3(16) = 1
+                    CheckFired(16) = 1
                 End If
-                If CDbl(Val(AA(5))) = 11 Then
+                If Val(AA(5)) = 11 Then
                     'filter 120
-                    io3(17) = 1
+                    CheckFired(17) = 1
                 End If
             End If
 
             ' Save1(n) is True when check n did not fire, so Skip_Total counts the checks a
-            ' combination passed, from 0 to 17. io3(2) and io3(9) are never set here, so those two
-            ' always count as passed.
-            Save1(1) = If(io3(1) = 0, True, False)
-            Save1(2) = If(io3(2) = 0, True, False)
-            Save1(3) = If(io3(3) = 0, True, False)
-            Save1(4) = If(io3(4) = 0, True, False)
-            Save1(5) = If(io3(5) = 0, True, False)
-            Save1(6) = If(io3(6) = 0, True, False)
-            Save1(7) = If(io3(7) = 0, True, False)
-            Save1(8) = If(io3(8) = 0, True, False)
-            Save1(9) = If(io3(9) = 0, True, False)
-            Save1(10) = If(io3(10) = 0, True, False)
-            Save1(11) = If(io3(11) = 0, True, False)
-            Save1(12) = If(io3(12) = 0, True, False)
-            Save1(13) = If(io3(13) = 0, True, False)
-            Save1(14) = If(io3(14) = 0, True, False)
-            Save1(15) = If(io3(15) = 0, True, False)
-            Save1(16) = If(io3(16) = 0, True, False)
-            Save1(17) = If(io3(17) = 0, True, False)
+            ' combination passed, from 0 to 17. CheckFired(2) and CheckFired(9) are never set here, so
+            ' those two always count as passed.
+            Save1(1) = If(CheckFired(1) = 0, True, False)
+            Save1(2) = If(CheckFired(2) = 0, True, False)
+            Save1(3) = If(CheckFired(3) = 0, True, False)
+            Save1(4) = If(CheckFired(4) = 0, True, False)
+            Save1(5) = If(CheckFired(5) = 0, True, False)
+            Save1(6) = If(CheckFired(6) = 0, True, False)
+            Save1(7) = If(CheckFired(7) = 0, True, False)
+            Save1(8) = If(CheckFired(8) = 0, True, False)
+            Save1(9) = If(CheckFired(9) = 0, True, False)
+            Save1(10) = If(CheckFired(10) = 0, True, False)
+            Save1(11) = If(CheckFired(11) = 0, True, False)
+            Save1(12) = If(CheckFired(12) = 0, True, False)
+            Save1(13) = If(CheckFired(13) = 0, True, False)
+            Save1(14) = If(CheckFired(14) = 0, True, False)
+            Save1(15) = If(CheckFired(15) = 0, True, False)
+            Save1(16) = If(CheckFired(16) = 0, True, False)
+            Save1(17) = If(CheckFired(17) = 0, True, False)
 
             x = 1
             Do
@@ -341,17 +340,17 @@ Public Class Filter13
                 frmSYDEDEX.lblFNM.Text = Fnm
                 ' The count of combinations still left becomes FileLength for the next filter when
                 ' it reads this filter's output, so one is taken off for every rejection.
-                frmSYDEDEX.lblDT.Text = Val(CInt(frmSYDEDEX.lblDT.Text) - 1)
+                frmSYDEDEX.lblDT.Text = CInt(frmSYDEDEX.lblDT.Text) - 1
             End If
 
-            ' io3 flags are never cleared inside the check loop, so they and the counts must be
-            ' reset here before the next combination.
+            ' CheckFired flags are never cleared inside the check loop, so they and the counts must
+            ' be reset here before the next combination.
             Skip_Total = 0
             Skip_Total_TM = 0
 
             x = 1
             Do
-                io3(x) = 0
+                CheckFired(x) = 0
                 Save1(x) = False
                 x += 1
             Loop Until x > 17
@@ -361,7 +360,7 @@ Public Class Filter13
             With frmSYDEDEX.PBarMain
                 .Maximum = FileLength
                 .Minimum = 0
-                .Value = CInt(DBi)
+                .Value = DBi
             End With
 
             ' The screen is refreshed only every 60 combinations, which keeps DoEvents from
@@ -404,7 +403,7 @@ Public Class Filter13
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave
                     .Minimum = 0
-                    .Value = CInt(x)
+                    .Value = x
                 End With
 
                 ' Each saved entry is released once it is written.
@@ -428,11 +427,11 @@ Public Class Filter13
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
 
-        iczb_1 = Nothing
-        iczb_2 = Nothing
+        FirstLastDiff = Nothing
+        SecondLastDiff = Nothing
         DBArray = Nothing
         SaveArray = Nothing
-        io3 = Nothing
+        CheckFired = Nothing
 
         Application.DoEvents()
 

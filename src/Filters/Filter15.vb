@@ -42,7 +42,7 @@ Public Class Filter15
             ' Later filters read the previous filter's output. For example, FilterNumber 4 reads
             ' lotto_filter3.txt. The line count comes from lblDT, which each rejected line
             ' decrements.
-            FilterFile = "lotto_filter" + CStr(CInt(CStr(FilterNumber)) - 1) + ".txt"
+            FilterFile = "lotto_filter" + CStr(FilterNumber - 1) + ".txt"
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
         End If
 
@@ -517,21 +517,21 @@ Public Class Filter15
                 Dim SoloCount As Integer =
                     CInt(Val(R2(1)) + Val(R2(2)) + Val(R2(3)) + Val(R2(4)) + Val(R2(5)))
 
-                Dim EvenNumCount As Integer = CInt(Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
+                Dim SumOf2To5 As Integer = CInt(Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
 
-                Dim ODD_Count As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
+                Dim SumOf1To5 As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
 
                 ' Same line: 3+12+20+33+41 give 109. This is the value compared against the bucket
                 ' for the line's first number.
                 Dim SumLine As Integer = CInt(Val(Fin1(1)) + Val(Fin1(2)) + Val(Fin1(3)) + Val(Fin1(4)) + Val(Fin1(5)))
                 '---------------------------------------------------------------------------------------------
-                Dim BBB As Integer = 50
+                Dim EntriesChecked As Integer = 50
                 x = 1
 
                 ' Only the first 50 entries of the matching bucket are checked. Unfilled slots
                 ' convert to 0, which a line of positive numbers never sums to. A first number
                 ' outside 1..30 matches no bucket and leaves Found at 0.
-                Do Until x > BBB
+                Do Until x > EntriesChecked
                     If Val(Fin1(1)) = 1 Then If SumLine = CInt(SumA(x)) Then Found = 1
                     If Val(Fin1(1)) = 2 Then If SumLine = CInt(SumA2(x)) Then Found = 1
                     If Val(Fin1(1)) = 3 Then If SumLine = CInt(SumA3(x)) Then Found = 1
@@ -606,7 +606,6 @@ Public Class Filter15
                 ' x is 4 here, left over from the counting loop.
                 FilterN(15) = x
                 If Test_Mode Then
-                    Dim ii As Integer
                     x = 1
                     ' Writes one failed-log row per check not met. The check number is written
                     ' directly before TensCount with no space between them. For example, check 2
@@ -615,8 +614,7 @@ Public Class Filter15
                         If Save1(x) = False Then
                             Dim FilePath As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter15.txt"
                             Dim writer As New StreamWriter(FilePath, True)
-                            ii = i
-                            writer.Write(CStr(Pass) + " " + CStr(ii) + CStr(TensCount) + " " + CStr(SoloCount) + " " + CStr(Found) + vbCrLf)
+                            writer.Write(CStr(Pass) + " " + CStr(i) + CStr(TensCount) + " " + CStr(SoloCount) + " " + CStr(Found) + vbCrLf)
                             writer.Close()
                         End If
                         x += 1
@@ -657,7 +655,7 @@ Public Class Filter15
                         .lblFNM.Text = CStr(Fnm)
                         ' Each rejected line lowers lblDT by one. What remains is the count the
                         ' next filter reads as its FileLength.
-                        .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                        .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                     End With
                 End If
 

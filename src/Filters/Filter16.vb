@@ -49,7 +49,7 @@ Public Class Filter16
         If FilterNumber > 1 Then
             ' Each stage reads the previous stage's output. Example: FilterNumber 5 reads
             ' lotto_filter4.txt.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             FileLength = frmSYDEDEX.lblDT.Text
         End If
 
@@ -294,7 +294,7 @@ SkipCD:
                     With frmSYDEDEX
                         ' lblDT is decremented for every rejected line, so it ends as the line
                         ' count the next stage reads back as FileLength.
-                        .lblMatch.Text = "No Match" : .lblFNM.Text = Fnm : .lblDT.Text = Val(CInt(.lblDT.Text) - 1)
+                        .lblMatch.Text = "No Match" : .lblFNM.Text = Fnm : .lblDT.Text = CInt(.lblDT.Text) - 1
                     End With
                 End If
 
@@ -334,11 +334,11 @@ SkipCD:
                 frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
                 frmSYDEDEX.Label5.Text = "Saving Results..."
                 'Append the results from the filters to the next filter file.
-                Dim CountSave As New StreamWriter(Path & FilterFileSave, True)
+                Dim ResultsWriter As New StreamWriter(Path & FilterFileSave, True)
                 ' Entries run from index 1, matching the way ResultsSave is advanced before each
                 ' store.
                 For x = 1 To ResultsSave
-                    CountSave.WriteLine(SL16(x))
+                    ResultsWriter.WriteLine(SL16(x))
                     With frmSYDEDEX.PBarMain
                         .Maximum = ResultsSave : .Minimum = 0 : .Value = x
                     End With
@@ -346,7 +346,7 @@ SkipCD:
                     SL16(x) = Nothing
                     My.Application.DoEvents()
                 Next
-                CountSave.Close()
+                ResultsWriter.Close()
             End If
         End If
 

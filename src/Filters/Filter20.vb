@@ -20,7 +20,7 @@ Public Class Filter20
         End If
 
         Dim ExcludeNumber As Integer = 0
-        Dim Iterations As Integer = 0
+        Dim DiffMatches As Integer = 0
         Dim Exclude(50) As Integer
 
         Dim xVal(6) As Integer
@@ -44,7 +44,7 @@ AutoLoadR:
         If FilterNumber > 1 Then
             ' A later filter reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt and writes lotto_filter3.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             ' lblDT holds the count of combinations still matching, because it is decremented on
             ' every no-match. It sets the array sizes below.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
@@ -98,8 +98,8 @@ AutoLoadR:
         frmSYDEDEX.Label7.Text = "Calculating Combinations:"
 
         ' Index 0 is unused and Count starts at 1. A file with more than FileLength lines
-        ' overflows DoFilter.
-        Dim DoFilter(FileLength) As String
+        ' overflows FileLines.
+        Dim FileLines(FileLength) As String
         Dim SavedResults(FileLength) As String
         Dim Count As Integer = 0
 
@@ -107,33 +107,33 @@ AutoLoadR:
             FilterFile = "Smart_List--(Test).txt"
         End If
 
-        Using runTest As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+        Using reader As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
 1056:
             ' Each pass handles one line and jumps back to 1056 until Peek returns -1 at end of
             ' file.
-            If runTest.Peek() >= 0 Then
+            If reader.Peek() >= 0 Then
 
                 If Test_Mode Then
                     TestModeiCount += 1
                     TestModeiCount_T += 1
-                    Dim L1542 As New Last15
-                    L1542.Last15WithSingles()
-                    Dim L1542_2 As New Last15SecondPass
-                    L1542_2.Last15WithSingles_Second_Pass()
+                    Dim L15 As New Last15
+                    L15.Last15WithSingles()
+                    Dim L15_2 As New Last15SecondPass
+                    L15_2.Last15WithSingles_Second_Pass()
                 End If
 
                 Count += 1
-                DoFilter(Count) = runTest.ReadLine()
+                FileLines(Count) = reader.ReadLine()
                 Dim xValB(7) As String
                 ' Lines are fixed width, with two-digit fields at columns 1, 4, 7, 10, 13 and 16
                 ' (Mid is 1-based). For example, "03 14 22 35 41 07" gives P1 "03" through Total
                 ' "07".
-                xValB(6) = Mid(DoFilter(Count), 16, 2) 'Total
-                xValB(5) = Mid(DoFilter(Count), 13, 2) 'P5
-                xValB(4) = Mid(DoFilter(Count), 10, 2) 'P4
-                xValB(3) = Mid(DoFilter(Count), 7, 2) 'P3
-                xValB(2) = Mid(DoFilter(Count), 4, 2) 'P2
-                xValB(1) = Mid(DoFilter(Count), 1, 2) 'P1
+                xValB(6) = Mid(FileLines(Count), 16, 2) 'Total
+                xValB(5) = Mid(FileLines(Count), 13, 2) 'P5
+                xValB(4) = Mid(FileLines(Count), 10, 2) 'P4
+                xValB(3) = Mid(FileLines(Count), 7, 2) 'P3
+                xValB(2) = Mid(FileLines(Count), 4, 2) 'P2
+                xValB(1) = Mid(FileLines(Count), 1, 2) 'P1
 
                 Dim xValC(7) As String
                 xValC(6) = Mid(xValB(6), 1, 1)
@@ -252,7 +252,7 @@ Xpm5:
 
                 ' For offsets y = 0 to 5 and positions x = 2 to 5, this counts sums and
                 ' differences equal to some field plus y. The pass runs 24 times, so ExcludeNumber
-                ' ranges from 0 to 48 and Iterations from 0 to 24.
+                ' ranges from 0 to 48 and DiffMatches from 0 to 24.
                 y = 0
 AddSubPM:
                 x = 2
@@ -265,7 +265,7 @@ Add_PM_Only:
                 End If
                 ' Field 1 is compared with the offset subtracted here, unlike the other fields.
                 If Val(xVal_P(x)) = Val(xValB(1)) - y Or Val(xVal_P(x)) = Val(xValB(2)) + y Or Val(xVal_P(x)) = Val(xValB(3)) + y Or Val(xVal_P(x)) = Val(xValB(4)) + y Or Val(xVal_P(x)) = Val(xValB(5)) + y Then
-                    Iterations += 1
+                    DiffMatches += 1
                 End If
 
                 x = x + 1
@@ -276,7 +276,7 @@ Add_PM_Only:
                 ' Index 1 of xVal and xVal_P is never assigned, so for x = 1 both stay 0 and are
                 ' compared with P1.
                 x = 1
-Filter22:
+SameFieldCheck:
                 If Val(xVal(x)) = Val(xValB(x)) Then
                     Exclude(9) = 1
                 End If
@@ -284,15 +284,15 @@ Filter22:
                     Exclude(10) = 1
                 End If
                 x = x + 1
-                If x <= 5 Then GoTo Filter22
+                If x <= 5 Then GoTo SameFieldCheck
 
 Xpm163:
                 ' ExcludeNumber values in these bands set Exclude(11), which counts as a pass
                 ' below.
-                If Val(ExcludeNumber) <= 9 Then
+                If ExcludeNumber <= 9 Then
                     Exclude(11) = 1
                 End If
-                If Val(ExcludeNumber) = 13 Then
+                If ExcludeNumber = 13 Then
                     Exclude(11) = 1
                 End If
                 If ExcludeNumber >= 17 And ExcludeNumber <= 20 Then
@@ -303,17 +303,17 @@ Xpm163:
                 End If
 
 Fpm5:
-                ' Iterations values in these bands set Exclude(12), which counts as a pass below.
-                If Iterations <= 4 Then
+                ' DiffMatches values in these bands set Exclude(12), which counts as a pass below.
+                If DiffMatches <= 4 Then
                     Exclude(12) = 1
                 End If
-                If Iterations = 9 Then
+                If DiffMatches = 9 Then
                     Exclude(12) = 1
                 End If
-                If Iterations = 12 Then
+                If DiffMatches = 12 Then
                     Exclude(12) = 1
                 End If
-                If Iterations >= 17 And Iterations <= 21 Then
+                If DiffMatches >= 17 And DiffMatches <= 21 Then
                     Exclude(12) = 1
                 End If
 
@@ -366,7 +366,7 @@ TestQQ:
                     If x <= 12 Then GoTo TestQQ
                     Dim Filter20re As String = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/" & "Filter20.txt"
                     Dim objWriter20re As New StreamWriter(Filter20re, True)
-                    objWriter20re.Write(CStr(Skip_Total) & "   " & CStr(xValB(1)) & " " & CStr(xValB(2)) & " " & CStr(xValB(3)) & " " & CStr(xValB(4)) & " " & CStr(xValB(5)) & vbCrLf)
+                    objWriter20re.Write(CStr(Skip_Total) & "   " & xValB(1) & " " & xValB(2) & " " & xValB(3) & " " & xValB(4) & " " & xValB(5) & vbCrLf)
                     objWriter20re.Close()
                     Application.DoEvents()
                 End If
@@ -401,7 +401,7 @@ NFMode:
                             .lblFNM.Text = CStr(Fnm)
                             ' This keeps lblDT equal to the matches remaining, which the next
                             ' filter reads as its FileLength.
-                            .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                            .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                         End With
                     End If
                 Else
@@ -409,14 +409,14 @@ NFMode:
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match"
                         .lblFNM.Text = CStr(Fnm)
-                        .lblDT.Text = CStr(Val(CInt(.lblDT.Text) - 1))
+                        .lblDT.Text = CStr(CInt(.lblDT.Text) - 1)
                     End With
                 End If
 
                 ' Flags are only ever set to 1, so they must be cleared before the next line.
                 ' Otherwise one line's exclusions would carry into the next.
                 ExcludeNumber = 0
-                Iterations = 0
+                DiffMatches = 0
                 Skip_Total = 0
                 Skip_Total_TM = 0
                 x = 1
@@ -488,7 +488,7 @@ CLEARx21:
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
-        Exclude = Nothing : xVal = Nothing : xVal_P = Nothing : DoFilter = Nothing : SavedResults = Nothing
+        Exclude = Nothing : xVal = Nothing : xVal_P = Nothing : FileLines = Nothing : SavedResults = Nothing
         Application.DoEvents()
 
         With frmSYDEDEX
