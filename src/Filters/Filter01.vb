@@ -56,7 +56,7 @@ Public Class Filter01
         If FilterNumber > 1 Then
             ' The input is the previous stage's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CLng(frmSYDEDEX.lblDT.Text)
         End If
 

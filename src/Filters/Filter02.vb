@@ -43,7 +43,7 @@ Public Class Filter02
         If FilterNumber > 1 Then
             ' The input is the previous filter's output. With FilterNumber 3 this reads
             ' lotto_filter2.txt and, further down, writes lotto_filter3.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             ' Later filters take their size from lblDT, which the previous run reduced for every
             ' failed line, rather than counting the file again.
             FileLength = frmSYDEDEX.lblDT.Text

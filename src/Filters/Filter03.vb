@@ -19,7 +19,7 @@ Public Class Filter03
         If FilterNumber > 1 Then
             ' A later filter reads the previous filter's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt and writes lotto_filter3.txt.
-            FilterFile = "lotto_filter" & CInt(FilterNumber.ToString) - 1 & ".txt"
+            FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt"
             FileLength = frmSYDEDEX.lblDT.Text
         End If
         If FilterNumber < 1 Then FilterNumber = 1

@@ -22,9 +22,9 @@ Public Class Filter05
             frmSYDEDEX.lblDT.Text = FileLength
         End If
         If FilterNumber > 1 Then
-            ' The conversions leave the integer unchanged, so FilterNumber 3 reads
+            ' For example, FilterNumber 3 reads
             ' lotto_filter2.txt, which is the previous filter's output.
-            FilterFile = $"lotto_filter{CInt(CStr(CDbl(FilterNumber))) - 1}.txt"
+            FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             ' lblDT was lowered once for every line the previous filter rejected, so it holds that
             ' filter's kept count. For example, 1000 lines read with 200 rejected leaves 800.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)

@@ -31,7 +31,7 @@ Public Class Filter07
         If FilterNumber > 1 Then
             ' Each later stage reads the previous stage's output. For example, FilterNumber 3
             ' reads lotto_filter2.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(FilterNumber)) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             ' Later stages take their size from lblDT, which the previous stage counted down to
             ' its number of matches.
             FileLength = frmSYDEDEX.lblDT.Text

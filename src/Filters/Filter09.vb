@@ -29,13 +29,9 @@ Sub New()
 
 
     If FilterNumber > 1 Then
-        Dim FP1 As String
-        FP1 = FilterNumber
-        Dim FP_Last As Integer
-        FP_Last = CInt(FP1) - 1
         ' Each later stage reads the previous stage's output. For example, FilterNumber 5 reads
         ' lotto_filter4.txt.
-        FilterFile = ("lotto_filter" & FP_Last & ".txt")
+        FilterFile = ("lotto_filter" & FilterNumber - 1 & ".txt")
         ' lblDT was counted down once per rejected combination by the previous stage, so it holds
         ' that stage's survivor count, which is the line count of the file read here.
         FileLength = frmSYDEDEX.lblDT.Text

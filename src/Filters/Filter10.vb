@@ -29,7 +29,7 @@ Public Class Filter10
         End If
         If FilterNumber > 1 Then
             FilterFile = String.Format("lotto_filter{0}.txt",
-                    CInt(CStr(FilterNumber)) - 1)
+                    FilterNumber - 1)
             ' Later filters take their line count from lblDT, which the previous filter lowered
             ' once for each line it dropped.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
