@@ -2,7 +2,6 @@ Imports System.IO
 Imports EvriDor.MdlFileLength
 Imports System.Media
 Imports EvriDor.MdlConvertToSec
-Imports EvriDor.Normal
 Imports EvriDor.Last15
 Imports EvriDor.Last15SecondPass
 
