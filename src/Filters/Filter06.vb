@@ -139,10 +139,10 @@ Public Class Filter06
         End If
         ' ----------- Open First File -----------
         'Filter File Start
-        Using sender As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+        Using reader As New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
             ' Peek returns -1 at the end of the file, which ends the loop. An empty file skips
             ' scoring but still reaches the save and finish steps.
-            While sender.Peek >= 0
+            While reader.Peek >= 0
                 ' In test mode both Last15 passes run again before every candidate line is scored.
                 If Test_Mode = True Then
                     'used to count the drawing to set the test skip amount - needed here
@@ -161,7 +161,7 @@ Public Class Filter06
 
                 'load
                 LC += 1
-                ST(LC) = sender.ReadLine()
+                ST(LC) = reader.ReadLine()
 
                 'split into balls
                 Dim iStrLine(6) As String
