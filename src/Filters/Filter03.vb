@@ -37,9 +37,9 @@ Public Class Filter03
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then FileDel = My.Application.Info.DirectoryPath & "/Database/Answers/Filter3.txt" : If File.Exists(FileDel) Then File.Delete(FileDel)
 
 
-        ' LineSave and ResultSave have slots 0 to FileLength and are filled from index 1. The
+        ' LineSave and Kept have slots 0 to FileLength and are filled from index 1. The
         ' input file must therefore hold no more than FileLength lines.
-        Dim BCrissArray(50) As Integer, FCrissArray(50) As Integer, FirstDiff(6) As Integer, SecondDiff(6) As Integer, BothDiff(6) As Integer, CrissDiff(6) As Integer, LineSave(FileLength) As String, ResultSave(FileLength) As String
+        Dim BCrissArray(50) As Integer, FCrissArray(50) As Integer, FirstDiff(6) As Integer, SecondDiff(6) As Integer, BothDiff(6) As Integer, CrissDiff(6) As Integer, LineSave(FileLength) As String, Kept(FileLength) As String
 
         TestModeiCount = 1
         TestModeiCount_T = 1
@@ -89,12 +89,12 @@ Public Class Filter03
         CrissDiff(5) = Math.Abs(CInt(Val(FirstLastA(5)) - Val(SecondLastA(10))))
         My.Application.DoEvents()
 
-        Dim iCount As Integer = 0, strLine As StreamReader, FD As String(), fd2 As String(), fd3 As String()
+        Dim iCount As Integer = 0, reader As StreamReader, FD As String(), fd2 As String(), fd3 As String()
 
         If Test_Mode Then FilterFile = "Smart_List--(Test).txt"
-        strLine = New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
-        Using strLine
-            Do While strLine.Peek >= 0
+        reader = New StreamReader(My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFile)
+        Using reader
+            Do While reader.Peek >= 0
                 If Test_Mode Then
                     TestModeiCount += 1
                     TestModeiCount_T += 1
@@ -104,7 +104,7 @@ Public Class Filter03
                     L15SP.Last15WithSingles_Second_Pass()
                 End If
                 iCount += 1
-                LineSave(iCount) = strLine.ReadLine
+                LineSave(iCount) = reader.ReadLine
                 FD = New String(7) {}
                 ' Each line needs fixed, zero-padded two-digit fields at columns 1, 4, 7, 10, 13
                 ' and 16. For example, "03 12 25 31 44 07" gives FD(1)="03" through FD(6)="07".
@@ -234,7 +234,7 @@ Public Class Filter03
                 ' The bounds are inclusive. A score equal to sAF3 or to sAF3b is kept. CInt throws
                 ' if either box is not numeric.
                 If Skip_Total >= CInt(SetAnswers.sAF3.Text) AndAlso Skip_Total <= CInt(SetAnswers.sAF3b.Text) Then
-                    Next_File = True : frmSYDEDEX.lblMatch.Text = "Match" : ResultsSave += 1 : ResultSave(ResultsSave) = (FD(1) & " " & FD(2) & " " & FD(3) & " " & FD(4) & " " & FD(5) & " " & FD(6)) : frmSYDEDEX.Ft += 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft
+                    Next_File = True : frmSYDEDEX.lblMatch.Text = "Match" : ResultsSave += 1 : Kept(ResultsSave) = (FD(1) & " " & FD(2) & " " & FD(3) & " " & FD(4) & " " & FD(5) & " " & FD(6)) : frmSYDEDEX.Ft += 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft
                 Else
                     ' lblDT counts down the lines still in play. The next filter reads it back as
                     ' its FileLength.
@@ -285,7 +285,7 @@ Public Class Filter03
             frmSYDEDEX.Label5.Text = "Saving Results..."
             Dim strSave = New StreamWriter(mdlPublic.Path & FilterFileSave, True)
             Dim Save = ResultsSave
-            For x = 1 To Save : strSave.WriteLine(ResultSave(x))
+            For x = 1 To Save : strSave.WriteLine(Kept(x))
 
 
                 With frmSYDEDEX.PBarMain
@@ -294,7 +294,7 @@ Public Class Filter03
                     .Value = x
                 End With
                 ' Each result is released as soon as it is written.
-                ResultSave(x) = Nothing
+                Kept(x) = Nothing
 
                 My.Application.DoEvents()
             Next
@@ -308,7 +308,7 @@ Public Class Filter03
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         LineSave = Nothing
-        ResultSave = Nothing
+        Kept = Nothing
 
         BCrissArray = Nothing
         FCrissArray = Nothing
