@@ -95,8 +95,8 @@ Public Class Filter07
 
         'results save array
         Dim Output(FileLength) As String
-        Dim Results(FileLength) As String
-        Dim SavePlace As Integer = 0
+        Dim Lines(FileLength) As String
+        Dim LineCount As Integer = 0
 
         'Filter file to array
         If Test_Mode = True Then FilterFile = "Smart_List--(Test).txt"
@@ -115,15 +115,15 @@ Public Class Filter07
 
                 ' Each line holds six two-character numbers starting at columns 1, 4, 7, 10, 13
                 ' and 16. Example: "03 14 22 35 41 07" gives Both(1) = "03" and Both(6) = "07".
-                SavePlace += 1
-                Results(SavePlace) = reader.ReadLine
+                LineCount += 1
+                Lines(LineCount) = reader.ReadLine
                 Dim Both(7) As String
-                Both(6) = Mid(Results(SavePlace), 16, 2)
-                Both(5) = Mid(Results(SavePlace), 13, 2)
-                Both(4) = Mid(Results(SavePlace), 10, 2)
-                Both(3) = Mid(Results(SavePlace), 7, 2)
-                Both(2) = Mid(Results(SavePlace), 4, 2)
-                Both(1) = Mid(Results(SavePlace), 1, 2)
+                Both(6) = Mid(Lines(LineCount), 16, 2)
+                Both(5) = Mid(Lines(LineCount), 13, 2)
+                Both(4) = Mid(Lines(LineCount), 10, 2)
+                Both(3) = Mid(Lines(LineCount), 7, 2)
+                Both(2) = Mid(Lines(LineCount), 4, 2)
+                Both(1) = Mid(Lines(LineCount), 1, 2)
 
                 Dim SecondLast(7) As String
                 ' Second character of each number, e.g. "14" gives "4".
@@ -143,8 +143,8 @@ Public Class Filter07
                 FirstLast(2) = Mid(Both(2), 1, 1)
                 FirstLast(1) = Mid(Both(1), 1, 1)
 
-                Dim SecondBack(6) As Integer
-                Dim FirstBack(6) As Integer
+                Dim FirstDigits(6) As Integer
+                Dim SecondDigits(6) As Integer
 
 
                 ' Both loops run 1 to 5, so the sixth number is never compared here.
@@ -152,21 +152,21 @@ Public Class Filter07
                 Do Until x = 6
                     y = 1
                     Do Until y = 6
-                        SecondBack(x) = Val(FirstLast(x))
-                        FirstBack(y) = Val(SecondLast(y))
+                        FirstDigits(x) = Val(FirstLast(x))
+                        SecondDigits(y) = Val(SecondLast(y))
                         ' i(1) is set when a first digit equals a second digit, is one more or one
                         ' less, or is two less. Math.Abs turns negative results positive, e.g.
                         ' second digit 0 minus 2 gives 2.
-                        If Val(SecondBack(x)) = Val(FirstBack(y)) Then
+                        If FirstDigits(x) = SecondDigits(y) Then
                             i(1) = 1
                         End If
-                        If Val(SecondBack(x)) = Math.Abs(Val(FirstBack(y)) + 1) Then
+                        If FirstDigits(x) = Math.Abs(SecondDigits(y) + 1) Then
                             i(1) = 1
                         End If
-                        If Val(SecondBack(x)) = Math.Abs(Val(FirstBack(y)) - 1) Then
+                        If FirstDigits(x) = Math.Abs(SecondDigits(y) - 1) Then
                             i(1) = 1
                         End If
-                        If Val(SecondBack(x)) = Math.Abs(Val(FirstBack(y)) - 2) Then
+                        If FirstDigits(x) = Math.Abs(SecondDigits(y) - 2) Then
                             i(1) = 1
                         End If
                         ' DoEvents runs 25 times per line here to keep the form responsive.
@@ -548,16 +548,16 @@ SkipSave:
                     i(x) = 0
                     x += 1
                 Loop Until x = 42
-                ' mdlPublic.SavePlace is separate from the local SavePlace, which counts lines
+                ' mdlPublic.SavePlace is separate from the local LineCount, which counts lines
                 ' read. This one only paces the display updates.
                 mdlPublic.SavePlace += 1
 
                 With frmSYDEDEX.PBarMain
-                    ' ProgressBar throws when Value is outside Minimum to Maximum, so SavePlace
+                    ' ProgressBar throws when Value is outside Minimum to Maximum, so LineCount
                     ' must not exceed FileLength.
                     .Maximum = FileLength
                     .Minimum = 0
-                    .Value = SavePlace
+                    .Value = LineCount
                 End With
 
                 ' The display is refreshed every tenth line.
@@ -611,7 +611,7 @@ SkipSave:
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
         Erase a
-        Erase Results
+        Erase Lines
         Erase Output
 
         My.Application.DoEvents()
