@@ -105,9 +105,9 @@ Sub New()
     Start_Total = 0
 
     ' Lines are stored from index 1, so the source file must hold no more than FileLength lines or
-    ' the Split assignment throws. The progress bar Value would also exceed its Maximum.
+    ' the Lines assignment throws. The progress bar Value would also exceed its Maximum.
     Dim ResultsSplit(FileLength) As String
-    Dim Split(FileLength) As String
+    Dim Lines(FileLength) As String
 
 
     Dim line As Integer = 0
@@ -134,18 +134,18 @@ Sub New()
 
             line = line + 1
 
-            Split(line) = f.ReadLine()
+            Lines(line) = f.ReadLine()
 
 
             ' Fixed-width parse with two characters per ball and one separator. For "03 14 22 35
             ' 41 07", Ball(1) is "03" and Ball(6), the bonus, is "07".
             Dim Ball(7) As String
-            Ball(6) = Mid(Split(line), 16, 2)
-            Ball(5) = Mid(Split(line), 13, 2)
-            Ball(4) = Mid(Split(line), 10, 2)
-            Ball(3) = Mid(Split(line), 7, 2)
-            Ball(2) = Mid(Split(line), 4, 2)
-            Ball(1) = Mid(Split(line), 1, 2)
+            Ball(6) = Mid(Lines(line), 16, 2)
+            Ball(5) = Mid(Lines(line), 13, 2)
+            Ball(4) = Mid(Lines(line), 10, 2)
+            Ball(3) = Mid(Lines(line), 7, 2)
+            Ball(2) = Mid(Lines(line), 4, 2)
+            Ball(1) = Mid(Lines(line), 1, 2)
 
             ' BallR takes the first character of each main ball and BallL the second. For "35",
             ' BallR is "3" and BallL is "5". The bonus ball is not split.
@@ -527,10 +527,10 @@ Sub New()
                 Next
 
 
-                Dim PathFailureFile As String
-                PathFailureFile = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter9.txt"
+                Dim PathTestLog As String
+                PathTestLog = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Filter9.txt"
                 Dim af0 As StreamWriter
-                af0 = New StreamWriter(PathFailureFile, True)
+                af0 = New StreamWriter(PathTestLog, True)
                 af0.Write(Skip_Total & "   " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & vbNewLine)
                 af0.Close()
 
@@ -655,7 +655,7 @@ Sub New()
 
     frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
     frmSYDEDEX.Label5.Text = "Cleaning..."
-    Split = Nothing
+    Lines = Nothing
     ResultsSplit = Nothing
     FX = Nothing
 
