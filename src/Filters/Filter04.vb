@@ -152,18 +152,18 @@ Public Class Filter04
                 If Val(BothLastA(4)) = Val(FilterA(3)) Then Hits(11) = 1
                 If Val(BothLastA(5)) = Val(FilterA(3)) Then Hits(12) = 1
                 '====================================================================================
-                Save1(1) = CBool(Hits(1) = 0)
-                Save1(2) = CBool(Hits(2) = 0)
-                Save1(3) = CBool(Hits(3) = 0)
-                Save1(4) = CBool(Hits(4) = 0)
-                Save1(5) = CBool(Hits(5) = 0)
-                Save1(6) = CBool(Hits(6) = 0)
-                Save1(7) = CBool(Hits(7) = 0)
-                Save1(8) = CBool(Hits(8) = 0)
-                Save1(9) = CBool(Hits(9) = 0)
-                Save1(10) = CBool(Hits(10) = 0)
-                Save1(11) = CBool(Hits(11) = 0)
-                Save1(12) = CBool(Hits(12) = 0)
+                Save1(1) = Hits(1) = 0
+                Save1(2) = Hits(2) = 0
+                Save1(3) = Hits(3) = 0
+                Save1(4) = Hits(4) = 0
+                Save1(5) = Hits(5) = 0
+                Save1(6) = Hits(6) = 0
+                Save1(7) = Hits(7) = 0
+                Save1(8) = Hits(8) = 0
+                Save1(9) = Hits(9) = 0
+                Save1(10) = Hits(10) = 0
+                Save1(11) = Hits(11) = 0
+                Save1(12) = Hits(12) = 0
 
                 x = 1
 
