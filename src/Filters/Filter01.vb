@@ -458,7 +458,7 @@ Public Class Filter01
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match" '                      Set Label Match / No-Match
                         .lblFNM.Text = CStr(Fnm) '                         Total number failed filter
-                        .lblDT.Text = CStr(Val(.lblDT.Text) - CDbl(1)) '   Total number numbers for next filter
+                        .lblDT.Text = CStr(Val(.lblDT.Text) - 1) '   Total number numbers for next filter
                     End With
                 End If
                 '********************************************************************

@@ -147,17 +147,17 @@ Public Class Filter10
                 ' Set when the fifth number is 1 to 50 above the third, e.g. 23 and 45 differ by
                 ' 22.
                 For X = 1 To 50
-                    If Val(CInt(Val(Bring_Together(3)) + X)) = Val(Bring_Together(5)) Then MCL(16) = 1
+                    If CInt(Val(Bring_Together(3)) + X) = Val(Bring_Together(5)) Then MCL(16) = 1
                 Next X
 
                 ' Set when the fourth number is 1 to 70 above the first; the loop below does the
                 ' same for the fifth.
                 For X = 1 To 70
-                    If Val(CInt(Val(Bring_Together(1))) + X) = Val(Bring_Together(4)) Then MCL(18) = 1
+                    If CInt(Val(Bring_Together(1))) + X = Val(Bring_Together(4)) Then MCL(18) = 1
                 Next X
 
                 For X = 1 To 70
-                    If Val(CInt(Val(Bring_Together(1))) + X) = Val(Bring_Together(5)) Then MCL(19) = 1
+                    If CInt(Val(Bring_Together(1))) + X = Val(Bring_Together(5)) Then MCL(19) = 1
                 Next X
                 For X = 1 To 5
                     If Val(Bring_Together(X)) < 11 Then
