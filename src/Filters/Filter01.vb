@@ -186,7 +186,6 @@ Public Class Filter01
         '*** Load pattern file ***
         '********************************************************************
 
-        Dim TextLine As String
         Dim count2 As Integer = 0
 
         ' Each line is one pattern string. A combination's pattern must equal a line exactly,

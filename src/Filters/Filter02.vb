@@ -680,8 +680,7 @@ Public Class Filter02
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
             frmSYDEDEX.Label5.Text = "Saving Results..."
             Dim objWriter As New System.IO.StreamWriter(mdlPublic.Path & FilterFileSave, True)
-            Dim xmax As Integer = ResultsSave
-            For x = 1 To xmax
+            For x = 1 To ResultsSave
                 objWriter.WriteLine(Result(x))
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave

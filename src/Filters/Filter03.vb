@@ -284,8 +284,7 @@ Public Class Filter03
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
             frmSYDEDEX.Label5.Text = "Saving Results..."
             Dim strSave = New StreamWriter(mdlPublic.Path & FilterFileSave, True)
-            Dim Save = ResultsSave
-            For x = 1 To Save : strSave.WriteLine(Kept(x))
+            For x = 1 To ResultsSave : strSave.WriteLine(Kept(x))
 
 
                 With frmSYDEDEX.PBarMain

@@ -490,9 +490,7 @@ Public Class Filter08
 
                 'Clears results if any were saved twice 
 
-                Dim ISave As Integer
-                ISave = ResultsSave
-                For x = 1 To ISave
+                For x = 1 To ResultsSave
                     Save.WriteLine(Results(x))
                     With frmSYDEDEX.PBarMain
                         .Maximum = ResultsSave

@@ -626,9 +626,7 @@ Sub New()
             frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
             frmSYDEDEX.Label5.Text = "Saving Results..."
             Dim ts As New StreamWriter(Path & FilterFileSave, True)
-            Dim Savesp As Integer
-            Savesp = ResultsSave
-            For x = 1 To Savesp
+            For x = 1 To ResultsSave
                 ts.WriteLine(ResultsSplit(x))
                 With frmSYDEDEX.PBarMain
                     .Maximum = ResultsSave

@@ -306,8 +306,7 @@ Public Class Filter10
                 ' Nothing is written in Smart List or test mode; the kept lines stay in memory
                 ' until this point.
                 Dim CFW As New StreamWriter(mdlPublic.Path & FilterFileSave, True)
-                Dim ResSaveCF As Integer = ResultsSave
-                For X = 1 To ResSaveCF
+                For X = 1 To ResultsSave
                     CFW.WriteLine(ResultsArray(X))
                     With frmSYDEDEX.PBarMain
                         .Maximum = ResultsSave
