@@ -121,8 +121,8 @@ SkipTo2_5:
         ' Index 0 is unused because aa starts filling at 1. The input file must hold no more than
         ' FileLength lines, and the progress bar below needs the same, since its Value is aa and
         ' its Maximum is FileLength.
-        Dim LLWMD(FileLength) As String 'NOTE: This is the size for the database file that loaded into the readarray below to run against
-        Dim LLWMD_Results(FileLength) As String 'NOTE: This is the size for the database file that loaded into the readarray below to run against
+        Dim Lines(FileLength) As String 'NOTE: This is the size for the database file that loaded into the readarray below to run against
+        Dim Kept(FileLength) As String 'NOTE: This is the size for the database file that loaded into the readarray below to run against
         Dim aa As Integer = 0 : If Test_Mode Then FilterFile = "Smart_List--(Test).txt"
         Using DataFileRA As New StreamReader(My.Application.Info.DirectoryPath + "/Database/Filters/" + FilterFile)
             Do While DataFileRA.Peek >= 0
@@ -130,11 +130,11 @@ SkipTo2_5:
                 ' read.
                 If Test_Mode Then : TestModeiCount += 1 : TestModeiCount_T += 1 : Dim l15 As New Last15 : l15.Last15WithSingles() : Dim l15SP As New Last15SecondPass : l15SP.Last15WithSingles_Second_Pass() : End If
                 aa = aa + 1
-                LLWMD(aa) = DataFileRA.ReadLine 'NOTE: The array is set above (Always search the array with a variable) and being searched here
+                Lines(aa) = DataFileRA.ReadLine 'NOTE: The array is set above (Always search the array with a variable) and being searched here
                 ' Each line is read as six two-character fields starting in columns 1, 4, 7, 10,
                 ' 13 and 16, e.g. "01 05 12 23 34 40". A shorter line gives empty fields, which
                 ' Val turns into 0.
-                Dim QRA(7) As String : QRA(6) = Mid(LLWMD(aa), 16, 2) : QRA(5) = Mid(LLWMD(aa), 13, 2) : QRA(4) = Mid(LLWMD(aa), 10, 2) : QRA(3) = Mid(LLWMD(aa), 7, 2) : QRA(2) = Mid(LLWMD(aa), 4, 2) : QRA(1) = Mid(LLWMD(aa), 1, 2)
+                Dim QRA(7) As String : QRA(6) = Mid(Lines(aa), 16, 2) : QRA(5) = Mid(Lines(aa), 13, 2) : QRA(4) = Mid(Lines(aa), 10, 2) : QRA(3) = Mid(Lines(aa), 7, 2) : QRA(2) = Mid(Lines(aa), 4, 2) : QRA(1) = Mid(Lines(aa), 1, 2)
 
                 '******** Filter 1 ********
                 x = 1
@@ -177,171 +177,171 @@ SkipTo4_5:
                 If x <= 25 Then GoTo LL4
 
                 '******** Filter 5 ********
-                Dim intDifference As Integer = Math.Abs(Val(QRA(1)) + Val(QRA(2)))
+                Dim intSum As Integer = Math.Abs(Val(QRA(1)) + Val(QRA(2)))
                 ' The range is inclusive. For example, 3 and 20 give 23, which sets flag 5 and
                 ' adds one to the count.
-                If intDifference >= 5 AndAlso intDifference <= 51 Then
+                If intSum >= 5 AndAlso intSum <= 51 Then
                     Filter5Answer(5) = 1
                 End If
                 ' Only bucket entries 1 to 50 are compared, which are the first 50 matching groups
                 ' in index order.
                 Dim intEpeat As Integer = 50
 
-                ' QRA(1) is at least 1 in every branch below, so intDifference is at least 1 and
+                ' QRA(1) is at least 1 in every branch below, so intSum is at least 1 and
                 ' the zero slots of a partly filled bucket never match.
                 If Val(QRA(1)) = 1 Then
                     For x = 1 To intEpeat
-                        If intDifference = SDR(x) Then Filter5Answer(6) = 1
+                        If intSum = SDR(x) Then Filter5Answer(6) = 1
                     Next
                 End If
                 ' When the first number is 2 and the sum is 8 (second number 6), this check is
                 ' skipped, so flag 7 stays 0 and is counted.
-                If intDifference <> 8 Then
+                If intSum <> 8 Then
                     If Val(QRA(1)) = 2 Then
                         For x = 1 To intEpeat
-                            If intDifference = DDR(x) Then Filter5Answer(7) = 1
+                            If intSum = DDR(x) Then Filter5Answer(7) = 1
                         Next
                     End If
                 End If
                 If Val(QRA(1)) = 3 Then
                     For x = 1 To intEpeat
-                        If intDifference = AC(x) Then Filter5Answer(8) = 1
+                        If intSum = AC(x) Then Filter5Answer(8) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 4 Then
                     For x = 1 To intEpeat
-                        If intDifference = BC(x) Then Filter5Answer(9) = 1
+                        If intSum = BC(x) Then Filter5Answer(9) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 5 Then
                     For x = 1 To intEpeat
-                        If intDifference = CC(x) Then Filter5Answer(10) = 1
+                        If intSum = CC(x) Then Filter5Answer(10) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 6 Then
                     For x = 1 To intEpeat
-                        If intDifference = DDDR(x) Then Filter5Answer(11) = 1
+                        If intSum = DDDR(x) Then Filter5Answer(11) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 7 Then
                     For x = 1 To intEpeat
-                        If intDifference = ED(x) Then Filter5Answer(12) = 1
+                        If intSum = ED(x) Then Filter5Answer(12) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 8 Then
                     For x = 1 To intEpeat
-                        If intDifference = FC(x) Then Filter5Answer(13) = 1
+                        If intSum = FC(x) Then Filter5Answer(13) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 9 Then
                     For x = 1 To intEpeat
-                        If intDifference = GC(x) Then Filter5Answer(14) = 1
+                        If intSum = GC(x) Then Filter5Answer(14) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 10 Then
                     For x = 1 To intEpeat
-                        If intDifference = HC(x) Then Filter5Answer(15) = 1
+                        If intSum = HC(x) Then Filter5Answer(15) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 11 Then
                     For x = 1 To intEpeat
-                        If intDifference = IC(x) Then Filter5Answer(16) = 1
+                        If intSum = IC(x) Then Filter5Answer(16) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 12 Then
                     For x = 1 To intEpeat
-                        If intDifference = JC(x) Then Filter5Answer(17) = 1
+                        If intSum = JC(x) Then Filter5Answer(17) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 13 Then
                     For x = 1 To intEpeat
-                        If intDifference = KC(x) Then Filter5Answer(18) = 1
+                        If intSum = KC(x) Then Filter5Answer(18) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 14 Then
                     For x = 1 To intEpeat
-                        If intDifference = LC(x) Then Filter5Answer(19) = 1
+                        If intSum = LC(x) Then Filter5Answer(19) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 15 Then
                     For x = 1 To intEpeat
-                        If intDifference = MC(x) Then Filter5Answer(20) = 1
+                        If intSum = MC(x) Then Filter5Answer(20) = 1
                     Next
                 End If
 
                 If Val(QRA(1)) = 16 Then
                     For x = 1 To intEpeat
-                        If intDifference = NC(x) Then Filter5Answer(21) = 1
+                        If intSum = NC(x) Then Filter5Answer(21) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 17 Then
                     For x = 1 To intEpeat
-                        If intDifference = OC(x) Then Filter5Answer(22) = 1
+                        If intSum = OC(x) Then Filter5Answer(22) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 18 Then
                     For x = 1 To intEpeat
-                        If intDifference = PC(x) Then Filter5Answer(23) = 1
+                        If intSum = PC(x) Then Filter5Answer(23) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 19 Then
                     For x = 1 To intEpeat
-                        If intDifference = QC(x) Then Filter5Answer(24) = 1
+                        If intSum = QC(x) Then Filter5Answer(24) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 20 Then
                     For x = 1 To intEpeat
-                        If intDifference = RC(x) Then Filter5Answer(25) = 1
+                        If intSum = RC(x) Then Filter5Answer(25) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 21 Then
                     For x = 1 To intEpeat
-                        If intDifference = SC(x) Then Filter5Answer(26) = 1
+                        If intSum = SC(x) Then Filter5Answer(26) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 22 Then
                     For x = 1 To intEpeat
-                        If intDifference = TC(x) Then Filter5Answer(27) = 1
+                        If intSum = TC(x) Then Filter5Answer(27) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 23 Then
                     For x = 1 To intEpeat
-                        If intDifference = UC(x) Then Filter5Answer(28) = 1
+                        If intSum = UC(x) Then Filter5Answer(28) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 24 Then
                     For x = 1 To intEpeat
-                        If intDifference = VC(x) Then Filter5Answer(29) = 1
+                        If intSum = VC(x) Then Filter5Answer(29) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 25 Then
                     For x = 1 To intEpeat
-                        If intDifference = WC(x) Then Filter5Answer(30) = 1
+                        If intSum = WC(x) Then Filter5Answer(30) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 26 Then
                     For x = 1 To intEpeat
-                        If intDifference = XC(x) Then Filter5Answer(31) = 1
+                        If intSum = XC(x) Then Filter5Answer(31) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 27 Then
                     For x = 1 To intEpeat
-                        If intDifference = YC(x) Then Filter5Answer(32) = 1
+                        If intSum = YC(x) Then Filter5Answer(32) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 28 Then
                     For x = 1 To intEpeat
-                        If intDifference = ZC(x) Then Filter5Answer(33) = 1
+                        If intSum = ZC(x) Then Filter5Answer(33) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 29 Then
                     For x = 1 To intEpeat
-                        If intDifference = AAC(x) Then Filter5Answer(34) = 1
+                        If intSum = AAC(x) Then Filter5Answer(34) = 1
                     Next
                 End If
                 If Val(QRA(1)) = 30 Then
                     For x = 1 To intEpeat
-                        If intDifference = ABC(x) Then Filter5Answer(35) = 1
+                        If intSum = ABC(x) Then Filter5Answer(35) = 1
                     Next
                 End If
 
@@ -440,7 +440,7 @@ SkipTo4_5:
                     Next_File = True
                     frmSYDEDEX.lblMatch.Text = "Match" : ResultsSave = ResultsSave + 1
                     ' The fields are rejoined with single spaces.
-                    LLWMD_Results(ResultsSave) = $"{QRA(1)} {QRA(2)} {QRA(3)} {QRA(4)} {QRA(5)} {QRA(6)}"
+                    Kept(ResultsSave) = $"{QRA(1)} {QRA(2)} {QRA(3)} {QRA(4)} {QRA(5)} {QRA(6)}"
                     frmSYDEDEX.Ft = frmSYDEDEX.Ft + 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft
                 Else : Fnm = Fnm + 1 : With frmSYDEDEX : .lblMatch.Text = "No Match" : .lblFNM.Text = Fnm : .lblDT.Text = Val(.lblDT.Text) - 1 : End With
                 End If
@@ -467,9 +467,9 @@ SkipTo4_5:
             frmSYDEDEX.Label5.Text = "Saving Results..."
             Dim SR As StreamWriter = New StreamWriter(Path + FilterFileSave, True)
             For x = 1 To ResultsSave
-                SR.WriteLine(LLWMD_Results(x))
+                SR.WriteLine(Kept(x))
                 With frmSYDEDEX.PBarMain : .Maximum = ResultsSave : .Minimum = 0 : .Value = x : End With
-                LLWMD_Results(x) = Nothing
+                Kept(x) = Nothing
                 My.Application.DoEvents()
             Next
             SR.Close()
@@ -481,7 +481,7 @@ SkipTo4_5:
 
         frmSYDEDEX.lblMatch.Text = "(Please Wait...)"
         frmSYDEDEX.Label5.Text = "Cleaning..."
-        LLWMD = Nothing : LLWMD_Results = Nothing : AC = Nothing : BC = Nothing : CC = Nothing : DDDR = Nothing : ED = Nothing : FC = Nothing : GC = Nothing : HC = Nothing : IC = Nothing : JC = Nothing : KC = Nothing : LC = Nothing : MC = Nothing : NC = Nothing : OC = Nothing : PC = Nothing : QC = Nothing : RC = Nothing : SC = Nothing : TC = Nothing : UC = Nothing : VC = Nothing : WC = Nothing : XC = Nothing : YC = Nothing : ZC = Nothing : AAC = Nothing : ABC = Nothing
+        Lines = Nothing : Kept = Nothing : AC = Nothing : BC = Nothing : CC = Nothing : DDDR = Nothing : ED = Nothing : FC = Nothing : GC = Nothing : HC = Nothing : IC = Nothing : JC = Nothing : KC = Nothing : LC = Nothing : MC = Nothing : NC = Nothing : OC = Nothing : PC = Nothing : QC = Nothing : RC = Nothing : SC = Nothing : TC = Nothing : UC = Nothing : VC = Nothing : WC = Nothing : XC = Nothing : YC = Nothing : ZC = Nothing : AAC = Nothing : ABC = Nothing
         My.Application.DoEvents()
         ' Constructing Filter05 runs the whole filter and ends by calling the start button
         ' handler. FileClose with no arguments closes every file opened through FileOpen.
