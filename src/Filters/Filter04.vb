@@ -99,11 +99,11 @@ Public Class Filter04
                     TestModeiCount = TestModeiCount + 1
                     TestModeiCount_T = TestModeiCount_T + 1
                     '----------------/SMARTLIST--------------
-                    Dim Last15WithSingles = New Last15
-                    Last15WithSingles.Last15WithSingles()
+                    Dim firstPass = New Last15
+                    firstPass.Last15WithSingles()
                     'Last 15
-                    Dim Last15WithSinglesPass = New Last15SecondPass
-                    Last15WithSinglesPass.Last15WithSingles_Second_Pass()
+                    Dim secondPass = New Last15SecondPass
+                    secondPass.Last15WithSingles_Second_Pass()
                 End If
                 '=================================================================================
                 ToCheck1Place += 1

@@ -80,10 +80,10 @@ Public Class Filter10
                 If Test_Mode Then
                     TestModeiCount = TestModeiCount + 1
                     TestModeiCount_T = TestModeiCount_T + 1
-                    Dim CAT As New Last15
-                    CAT.Last15WithSingles()
-                    Dim SPT As New Last15SecondPass
-                    SPT.Last15WithSingles_Second_Pass()
+                    Dim firstPass As New Last15
+                    firstPass.Last15WithSingles()
+                    Dim secondPass As New Last15SecondPass
+                    secondPass.Last15WithSingles_Second_Pass()
                 End If
 
                 r = r + 1
