@@ -496,10 +496,10 @@ SkipSave2:
                     Loop Until x = 42
 
                     Dim TestModePathG As String = My.Application.Info.DirectoryPath + "/Database/Previous/TestMode/Filter7.txt"
-                    Dim FailedWriterG As System.IO.StreamWriter
-                    FailedWriterG = New System.IO.StreamWriter(TestModePathG, True)
-                    FailedWriterG.Write(Skip_Total & "   " & Both(1) & " " & Both(2) & " " & Both(3) & " " & Both(4) & " " & Both(5) & vbCrLf)
-                    FailedWriterG.Close()
+                    Dim TestModeWriter As System.IO.StreamWriter
+                    TestModeWriter = New System.IO.StreamWriter(TestModePathG, True)
+                    TestModeWriter.Write(Skip_Total & "   " & Both(1) & " " & Both(2) & " " & Both(3) & " " & Both(4) & " " & Both(5) & vbCrLf)
+                    TestModeWriter.Close()
                     My.Application.DoEvents()
                 End If
 SkipTestMode:
