@@ -497,10 +497,10 @@ Sub New()
                 PathAnswer = My.Application.Info.DirectoryPath & "/Database/Answers/Filter9.txt"
 
 
-                Dim aFileNumber As StreamWriter
-                aFileNumber = New StreamWriter(PathAnswer, True)
-                aFileNumber.Write(Skip_Total & " " & vbCrLf)
-                aFileNumber.Close()
+                Dim AnswerWriter As StreamWriter
+                AnswerWriter = New StreamWriter(PathAnswer, True)
+                AnswerWriter.Write(Skip_Total & " " & vbCrLf)
+                AnswerWriter.Close()
             End If
 
 
@@ -518,10 +518,10 @@ Sub New()
 
                         PathFailedLog = My.Application.Info.DirectoryPath & "/Database/Previous/TestMode/Failed/Filter9.txt"
 
-                        Dim aFileNumber10 As StreamWriter
-                        aFileNumber10 = New StreamWriter(PathFailedLog, True)
-                        aFileNumber10.Write(Skip_Total & " " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & " " & x & vbNewLine)
-                        aFileNumber10.Close()
+                        Dim FailedWriter As StreamWriter
+                        FailedWriter = New StreamWriter(PathFailedLog, True)
+                        FailedWriter.Write(Skip_Total & " " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & " " & x & vbNewLine)
+                        FailedWriter.Close()
 
                     End If
                 Next
