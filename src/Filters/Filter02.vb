@@ -94,11 +94,11 @@ Public Class Filter02
         End If
 
         Dim s(0 To 100) As Int32
-        Dim DP(0 To 151) As Integer
-        Dim DP2(0 To 151) As Integer
-        Dim DP2_means(0 To 151) As Integer
-        Dim save_number(0 To 151) As Integer
-        Dim save_special_number(0 To 151) As Integer
+        Dim Pairs2(0 To 151) As Integer
+        Dim Pairs3(0 To 151) As Integer
+        Dim Pairs4(0 To 151) As Integer
+        Dim Pairs1(0 To 151) As Integer
+        Dim Pairs5(0 To 151) As Integer
         ' Line and Result are indexed from 1, so the input file must not hold more than FileLength
         ' lines. Otherwise the read at Line(i) raises IndexOutOfRangeException.
         Dim Line(0 To FileLength) As String
@@ -245,12 +245,12 @@ Public Class Filter02
                         Case Else
                             xx += 1
                             xc += 1
-                            save_number(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
-                            If Val(FirstLineArray(1)) = Val(save_number(xc)) Then s(12) += 1
-                            If Val(FirstLineArray(2)) = Val(save_number(xc)) Then s(12) += 1
-                            If Val(FirstLineArray(3)) = Val(save_number(xc)) Then s(12) += 1
-                            If Val(FirstLineArray(4)) = Val(save_number(xc)) Then s(12) += 1
-                            If Val(FirstLineArray(5)) = Val(save_number(xc)) Then s(12) += 1
+                            Pairs1(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
+                            If Val(FirstLineArray(1)) = Pairs1(xc) Then s(12) += 1
+                            If Val(FirstLineArray(2)) = Pairs1(xc) Then s(12) += 1
+                            If Val(FirstLineArray(3)) = Pairs1(xc) Then s(12) += 1
+                            If Val(FirstLineArray(4)) = Pairs1(xc) Then s(12) += 1
+                            If Val(FirstLineArray(5)) = Pairs1(xc) Then s(12) += 1
                             ' The count is capped at 6 and the scan stops as soon as it passes 5.
                             ' Save1(12) to Save1(16) only ask whether a count stayed at 5 or less.
                             If s(12) > 5 Then
@@ -270,12 +270,12 @@ Public Class Filter02
                         Case Else
                             xx += 1
                             xc += 1
-                            DP(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
-                            If Val(FirstLineArray(1)) = Val(DP(xc)) Then s(13) += 1
-                            If Val(FirstLineArray(2)) = Val(DP(xc)) Then s(13) += 1
-                            If Val(FirstLineArray(3)) = Val(DP(xc)) Then s(13) += 1
-                            If Val(FirstLineArray(4)) = Val(DP(xc)) Then s(13) += 1
-                            If Val(FirstLineArray(5)) = Val(DP(xc)) Then s(13) += 1
+                            Pairs2(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
+                            If Val(FirstLineArray(1)) = Pairs2(xc) Then s(13) += 1
+                            If Val(FirstLineArray(2)) = Pairs2(xc) Then s(13) += 1
+                            If Val(FirstLineArray(3)) = Pairs2(xc) Then s(13) += 1
+                            If Val(FirstLineArray(4)) = Pairs2(xc) Then s(13) += 1
+                            If Val(FirstLineArray(5)) = Pairs2(xc) Then s(13) += 1
                             If s(13) > 5 Then
                                 s(13) = 6
                                 Exit Do
@@ -297,12 +297,12 @@ Public Class Filter02
                             Case Else
                                 xx += 1
                                 xc += 1
-                                DP2(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
-                                If Val(FirstLineArray(1)) = Val(DP2(xc)) Then s(14) += 1
-                                If Val(FirstLineArray(2)) = Val(DP2(xc)) Then s(14) += 1
-                                If Val(FirstLineArray(3)) = Val(DP2(xc)) Then s(14) += 1
-                                If Val(FirstLineArray(4)) = Val(DP2(xc)) Then s(14) += 1
-                                If Val(FirstLineArray(5)) = Val(DP2(xc)) Then s(14) += 1
+                                Pairs3(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
+                                If Val(FirstLineArray(1)) = Pairs3(xc) Then s(14) += 1
+                                If Val(FirstLineArray(2)) = Pairs3(xc) Then s(14) += 1
+                                If Val(FirstLineArray(3)) = Pairs3(xc) Then s(14) += 1
+                                If Val(FirstLineArray(4)) = Pairs3(xc) Then s(14) += 1
+                                If Val(FirstLineArray(5)) = Pairs3(xc) Then s(14) += 1
                                 If s(14) > 5 Then
                                     s(14) = 6
                                     Exit Do
@@ -322,12 +322,12 @@ Public Class Filter02
                             Case Else
                                 xx += 1
                                 xc += 1
-                                DP2_means(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
-                                If Val(FirstLineArray(1)) = Val(DP2_means(xc)) Then s(15) += 1
-                                If Val(FirstLineArray(2)) = Val(DP2_means(xc)) Then s(15) += 1
-                                If Val(FirstLineArray(3)) = Val(DP2_means(xc)) Then s(15) += 1
-                                If Val(FirstLineArray(4)) = Val(DP2_means(xc)) Then s(15) += 1
-                                If Val(FirstLineArray(5)) = Val(DP2_means(xc)) Then s(15) += 1
+                                Pairs4(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
+                                If Val(FirstLineArray(1)) = Pairs4(xc) Then s(15) += 1
+                                If Val(FirstLineArray(2)) = Pairs4(xc) Then s(15) += 1
+                                If Val(FirstLineArray(3)) = Pairs4(xc) Then s(15) += 1
+                                If Val(FirstLineArray(4)) = Pairs4(xc) Then s(15) += 1
+                                If Val(FirstLineArray(5)) = Pairs4(xc) Then s(15) += 1
                                 If s(15) > 5 Then
                                     s(15) = 6
                                     Exit Do
@@ -347,12 +347,12 @@ Public Class Filter02
                             Case Else
                                 xx += 1
                                 xc += 1
-                                save_special_number(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
-                                If Val(FirstLineArray(1)) = Val(save_special_number(xc)) Then s(16) += 1
-                                If Val(FirstLineArray(2)) = Val(save_special_number(xc)) Then s(16) += 1
-                                If Val(FirstLineArray(3)) = Val(save_special_number(xc)) Then s(16) += 1
-                                If Val(FirstLineArray(4)) = Val(save_special_number(xc)) Then s(16) += 1
-                                If Val(FirstLineArray(5)) = Val(save_special_number(xc)) Then s(16) += 1
+                                Pairs5(xc) = Val(SecondLastA(xx)) & Val(FirstLastA(xx))
+                                If Val(FirstLineArray(1)) = Pairs5(xc) Then s(16) += 1
+                                If Val(FirstLineArray(2)) = Pairs5(xc) Then s(16) += 1
+                                If Val(FirstLineArray(3)) = Pairs5(xc) Then s(16) += 1
+                                If Val(FirstLineArray(4)) = Pairs5(xc) Then s(16) += 1
+                                If Val(FirstLineArray(5)) = Pairs5(xc) Then s(16) += 1
                                 If s(16) > 5 Then
                                     s(16) = 6
                                     Exit Do
@@ -708,7 +708,7 @@ Public Class Filter02
         Line = Nothing
         Result = Nothing
         s = Nothing
-        save_number = Nothing
+        Pairs1 = Nothing
 
 
         With frmSYDEDEX
