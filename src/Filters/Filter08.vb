@@ -16,11 +16,11 @@ Public Class Filter08
         FilterFile = GetFilterFileName(FilterFile)
         If frmSYDEDEX.chkBoxSL.CheckState = CheckState.Checked Then
             FilterFile = "Smart_List_Test.txt"
-            filterNumber = 1
+            FilterNumber = 1
         End If
         If frmSYDEDEX.chkBoxCA.CheckState = CheckState.Checked Then
             FilterFile = "lotto_filter30.txt"
-            filterNumber = 1
+            FilterNumber = 1
         End If
 
         TestModeiCount = 1
@@ -28,7 +28,7 @@ Public Class Filter08
         Start_Total = 0
 
         My.Application.DoEvents()
-        If filterNumber <= 1 Then
+        If FilterNumber <= 1 Then
             frmSYDEDEX.Label5.Text = "Loading Database..."
             My.Application.DoEvents()
             DbCount(FilterFile)
@@ -39,14 +39,14 @@ Public Class Filter08
             frmSYDEDEX.lblDT.Text = FileLength
         End If
         ' Later filters read the previous filter's output instead of the database.
-        If filterNumber > 1 Then
-            FilterFile = "lotto_filter" & filterNumber - 1 & ".txt"
+        If FilterNumber > 1 Then
+            FilterFile = "lotto_filter" & FilterNumber - 1 & ".txt"
             FileLength = frmSYDEDEX.lblDT.Text
         End If
         ' This reset comes after the input file was chosen. At 0 the input name and FileLength are
         ' left as set above.
-        If filterNumber < 1 Then
-            filterNumber = 1
+        If FilterNumber < 1 Then
+            FilterNumber = 1
         End If
 
 
@@ -57,9 +57,9 @@ Public Class Filter08
         SALoad = True
 
 
-        ' This filter writes lotto_filterN.txt and the next filter reads it as filterNumber - 1.
+        ' This filter writes lotto_filterN.txt and the next filter reads it as FilterNumber - 1.
         ' For example, filter 3 reads lotto_filter2.txt and writes lotto_filter3.txt.
-        FilterFileSave = "lotto_filter" & filterNumber & ".txt"
+        FilterFileSave = "lotto_filter" & FilterNumber & ".txt"
 
 
         FileDel = My.Application.Info.DirectoryPath & "/Database/Filters/" & FilterFileSave
@@ -106,7 +106,7 @@ Public Class Filter08
         Dim Results(FileLength) As String
         Dim i As Integer = 0
 
-        ' GetFilterFileName has already chosen this list in test mode, with filterNumber 1, so
+        ' GetFilterFileName has already chosen this list in test mode, with FilterNumber 1, so
         ' Fout and Results were sized from its own count.
         If Test_Mode Then
             FilterFile = "Smart_List--(Test).txt"
@@ -419,7 +419,7 @@ Public Class Filter08
                 If (Skip_Total >= CInt(SetAnswers.sAF8.Text) AndAlso Skip_Total <= CInt(SetAnswers.sAF8b.Text)) Then
 
 
-                    ' Set by any kept line. It is the only thing that advances filterNumber at the
+                    ' Set by any kept line. It is the only thing that advances FilterNumber at the
                     ' end, so a run that keeps nothing leaves the number unchanged.
                     Next_File = True
                     'This will only work with one filter loop 
@@ -510,7 +510,7 @@ Public Class Filter08
         ' With no line kept the next filter reads this filter's input, so lblDT is put back to
         ' its count.
         If Next_File Then
-            filterNumber = filterNumber + 1
+            FilterNumber = FilterNumber + 1
         Else
             frmSYDEDEX.lblDT.Text = FileLength
         End If
