@@ -56,7 +56,7 @@ Public Class Filter01
         If FilterNumber > 1 Then
             ' The input is the previous stage's output. For example, FilterNumber 3 reads
             ' lotto_filter2.txt.
-            FilterFile = String.Format("lotto_filter{0}.txt", CInt(CStr(CDbl(FilterNumber))) - 1)
+            FilterFile = String.Format("lotto_filter{0}.txt", FilterNumber - 1)
             FileLength = CLng(frmSYDEDEX.lblDT.Text)
         End If
 
@@ -186,7 +186,6 @@ Public Class Filter01
         '*** Load pattern file ***
         '********************************************************************
 
-        Dim TextLine As String
         Dim count2 As Integer = 0
 
         ' Each line is one pattern string. A combination's pattern must equal a line exactly,
@@ -458,7 +457,7 @@ Public Class Filter01
                     With frmSYDEDEX
                         .lblMatch.Text = "No Match" '                      Set Label Match / No-Match
                         .lblFNM.Text = CStr(Fnm) '                         Total number failed filter
-                        .lblDT.Text = CStr(Val(.lblDT.Text) - CDbl(1)) '   Total number numbers for next filter
+                        .lblDT.Text = CStr(Val(.lblDT.Text) - 1) '   Total number numbers for next filter
                     End With
                 End If
                 '********************************************************************

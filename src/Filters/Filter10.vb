@@ -29,7 +29,7 @@ Public Class Filter10
         End If
         If FilterNumber > 1 Then
             FilterFile = String.Format("lotto_filter{0}.txt",
-                    CInt(CStr(FilterNumber)) - 1)
+                    FilterNumber - 1)
             ' Later filters take their line count from lblDT, which the previous filter lowered
             ' once for each line it dropped.
             FileLength = CInt(frmSYDEDEX.lblDT.Text)
@@ -80,10 +80,10 @@ Public Class Filter10
                 If Test_Mode Then
                     TestModeiCount = TestModeiCount + 1
                     TestModeiCount_T = TestModeiCount_T + 1
-                    Dim CAT As New Last15
-                    CAT.Last15WithSingles()
-                    Dim SPT As New Last15SecondPass
-                    SPT.Last15WithSingles_Second_Pass()
+                    Dim firstPass As New Last15
+                    firstPass.Last15WithSingles()
+                    Dim secondPass As New Last15SecondPass
+                    secondPass.Last15WithSingles_Second_Pass()
                 End If
 
                 r = r + 1
@@ -147,17 +147,17 @@ Public Class Filter10
                 ' Set when the fifth number is 1 to 50 above the third, e.g. 23 and 45 differ by
                 ' 22.
                 For X = 1 To 50
-                    If Val(CInt(Val(Bring_Together(3)) + X)) = Val(Bring_Together(5)) Then MCL(16) = 1
+                    If CInt(Val(Bring_Together(3)) + X) = Val(Bring_Together(5)) Then MCL(16) = 1
                 Next X
 
                 ' Set when the fourth number is 1 to 70 above the first; the loop below does the
                 ' same for the fifth.
                 For X = 1 To 70
-                    If Val(CInt(Val(Bring_Together(1))) + X) = Val(Bring_Together(4)) Then MCL(18) = 1
+                    If CInt(Val(Bring_Together(1))) + X = Val(Bring_Together(4)) Then MCL(18) = 1
                 Next X
 
                 For X = 1 To 70
-                    If Val(CInt(Val(Bring_Together(1))) + X) = Val(Bring_Together(5)) Then MCL(19) = 1
+                    If CInt(Val(Bring_Together(1))) + X = Val(Bring_Together(5)) Then MCL(19) = 1
                 Next X
                 For X = 1 To 5
                     If Val(Bring_Together(X)) < 11 Then
@@ -306,8 +306,7 @@ Public Class Filter10
                 ' Nothing is written in Smart List or test mode; the kept lines stay in memory
                 ' until this point.
                 Dim CFW As New StreamWriter(mdlPublic.Path & FilterFileSave, True)
-                Dim ResSaveCF As Integer = ResultsSave
-                For X = 1 To ResSaveCF
+                For X = 1 To ResultsSave
                     CFW.WriteLine(ResultsArray(X))
                     With frmSYDEDEX.PBarMain
                         .Maximum = ResultsSave
