@@ -1,7 +1,7 @@
 Imports System.IO
 Imports EvriDor.MdlFileLength
 Imports System.Media
-Imports EvriDor.MdlConvertToSec
+Imports EvriDor.MdlSecsHhmmss
 Imports EvriDor.Last15
 Imports EvriDor.Last15SecondPass
 

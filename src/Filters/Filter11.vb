@@ -1,5 +1,5 @@
 Imports System.IO
-Imports EvriDor.MdlConvertToSec
+Imports EvriDor.MdlSecsHhmmss
 
 Namespace Filters
     ''' <summary>

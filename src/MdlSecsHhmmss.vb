@@ -1,4 +1,4 @@
-Module MdlConvertToSec
+Module MdlSecsHhmmss
     ''' <summary>
     ''' For example, 3725 gives "01:02:05". Hours do not wrap, so 90000 gives "25:00:00".
     ''' </summary>
