@@ -147,95 +147,95 @@ Sub New()
             Ball(2) = Mid(Lines(line), 4, 2)
             Ball(1) = Mid(Lines(line), 1, 2)
 
-            ' BallR takes the first character of each main ball and BallL the second. For "35",
-            ' BallR is "3" and BallL is "5". The bonus ball is not split.
-            Dim BallR(7) As String
-            BallR(1) = Mid(Ball(1), 1, 1)
-            BallR(2) = Mid(Ball(2), 1, 1)
-            BallR(3) = Mid(Ball(3), 1, 1)
-            BallR(4) = Mid(Ball(4), 1, 1)
-            BallR(5) = Mid(Ball(5), 1, 1)
+            ' The tens and units digits of each main ball, e.g. "35" gives "3" and "5". The bonus ball
+            ' is not split.
+            Dim Tens(7) As String
+            Tens(1) = Mid(Ball(1), 1, 1)
+            Tens(2) = Mid(Ball(2), 1, 1)
+            Tens(3) = Mid(Ball(3), 1, 1)
+            Tens(4) = Mid(Ball(4), 1, 1)
+            Tens(5) = Mid(Ball(5), 1, 1)
 
-            Dim BallL(7) As String
-            BallL(1) = Mid(Ball(1), 2, 1)
-            BallL(2) = Mid(Ball(2), 2, 1)
-            BallL(3) = Mid(Ball(3), 2, 1)
-            BallL(4) = Mid(Ball(4), 2, 1)
-            BallL(5) = Mid(Ball(5), 2, 1)
+            Dim Units(7) As String
+            Units(1) = Mid(Ball(1), 2, 1)
+            Units(2) = Mid(Ball(2), 2, 1)
+            Units(3) = Mid(Ball(3), 2, 1)
+            Units(4) = Mid(Ball(4), 2, 1)
+            Units(5) = Mid(Ball(5), 2, 1)
 
             ' Flags are only ever set, never cleared, inside the loop, so FX(n) = 1 means the test
             ' held for at least one digit position x of the previous draws.
             For x = 1 To 5
 
-                If Val(SecondLastA(x)) = Val(BallR(x)) Then FX(1) = 1
-                If Val(SecondLastA(x)) = Math.Abs(Val(BallR(x)) - 1) Then FX(1) = 1
-                If Val(SecondLastA(x)) = Math.Abs(Val(BallR(x)) + 1) Then FX(2) = 1
+                If Val(SecondLastA(x)) = Val(Tens(x)) Then FX(1) = 1
+                If Val(SecondLastA(x)) = Math.Abs(Val(Tens(x)) - 1) Then FX(1) = 1
+                If Val(SecondLastA(x)) = Math.Abs(Val(Tens(x)) + 1) Then FX(2) = 1
 
-                If Val(SecondLastA(x)) = Val(BallL(x)) Then FX(3) = 1
+                If Val(SecondLastA(x)) = Val(Units(x)) Then FX(3) = 1
 
 
-                If Val(BallL(1)) = Val(FirstLastA(x)) Then FX(4) = 1
-                If Val(BallL(1)) = Val(SecondLastA(x)) Then FX(5) = 1
-                If Val(BallL(2)) = Val(FirstLastA(x)) Then FX(6) = 1
-                If Val(BallL(2)) = Val(SecondLastA(x)) Then FX(7) = 1
-                If Val(BallL(3)) = Val(FirstLastA(x)) Then FX(8) = 1
-                If Val(BallL(3)) = Val(SecondLastA(x)) Then FX(9) = 1
-                If Math.Abs(Val(BallL(1)) + 1) = Val(FirstLastA(x)) Then FX(10) = 1
-                If Math.Abs(Val(BallL(1)) + 1) = Val(SecondLastA(x)) Then FX(11) = 1
-                If Math.Abs(Val(BallL(2)) + 1) = Val(FirstLastA(x)) Then FX(12) = 1
-                If Math.Abs(Val(BallL(2)) + 1) = Val(SecondLastA(x)) Then FX(13) = 1
-                If Math.Abs(Val(BallL(3)) + 1) = Val(FirstLastA(x)) Then FX(14) = 1
-                If Math.Abs(Val(BallL(3)) + 1) = Val(SecondLastA(x)) Then FX(15) = 1
+                If Val(Units(1)) = Val(FirstLastA(x)) Then FX(4) = 1
+                If Val(Units(1)) = Val(SecondLastA(x)) Then FX(5) = 1
+                If Val(Units(2)) = Val(FirstLastA(x)) Then FX(6) = 1
+                If Val(Units(2)) = Val(SecondLastA(x)) Then FX(7) = 1
+                If Val(Units(3)) = Val(FirstLastA(x)) Then FX(8) = 1
+                If Val(Units(3)) = Val(SecondLastA(x)) Then FX(9) = 1
+                If Math.Abs(Val(Units(1)) + 1) = Val(FirstLastA(x)) Then FX(10) = 1
+                If Math.Abs(Val(Units(1)) + 1) = Val(SecondLastA(x)) Then FX(11) = 1
+                If Math.Abs(Val(Units(2)) + 1) = Val(FirstLastA(x)) Then FX(12) = 1
+                If Math.Abs(Val(Units(2)) + 1) = Val(SecondLastA(x)) Then FX(13) = 1
+                If Math.Abs(Val(Units(3)) + 1) = Val(FirstLastA(x)) Then FX(14) = 1
+                If Math.Abs(Val(Units(3)) + 1) = Val(SecondLastA(x)) Then FX(15) = 1
 
-                If Val(BallL(1)) = Math.Abs(Val(FirstLastA(x)) + 3) Then FX(16) = 1
+                If Val(Units(1)) = Math.Abs(Val(FirstLastA(x)) + 3) Then FX(16) = 1
 
-                If Val(BallL(4)) = Val(FirstLastA(x)) Then FX(17) = 1
-                If Val(BallL(4)) = Val(SecondLastA(x)) Then FX(18) = 1
-                If Val(BallL(5)) = Val(FirstLastA(x)) Then FX(19) = 1
-                If Val(BallL(5)) = Val(SecondLastA(x)) Then FX(20) = 1
-                If Val(BallR(4)) = Val(FirstLastA(x)) Then FX(21) = 1
-                If Val(BallR(4)) = Val(SecondLastA(x)) Then FX(22) = 1
-                If Val(BallR(5)) = Val(FirstLastA(x)) Then FX(23) = 1
-                If Val(BallR(5)) = Val(SecondLastA(x)) Then FX(24) = 1
-                If Math.Abs(Val(BallL(4)) + 1) = Val(FirstLastA(x)) Then FX(25) = 1
-                If Math.Abs(Val(BallL(4)) + 1) = Val(SecondLastA(x)) Then FX(26) = 1
-                If Math.Abs(Val(BallL(5)) + 1) = Val(FirstLastA(x)) Then FX(27) = 1
-                If Math.Abs(Val(BallL(5)) + 1) = Val(SecondLastA(x)) Then FX(28) = 1
-                If Math.Abs(Val(BallR(4)) + 1) = Val(FirstLastA(x)) Then FX(29) = 1
-                If Math.Abs(Val(BallR(4)) + 1) = Val(SecondLastA(x)) Then FX(30) = 1
-                If Math.Abs(Val(BallR(5)) + 1) = Val(FirstLastA(x)) Then FX(31) = 1
-                If Math.Abs(Val(BallR(5)) + 1) = Val(SecondLastA(x)) Then FX(32) = 1
+                If Val(Units(4)) = Val(FirstLastA(x)) Then FX(17) = 1
+                If Val(Units(4)) = Val(SecondLastA(x)) Then FX(18) = 1
+                If Val(Units(5)) = Val(FirstLastA(x)) Then FX(19) = 1
+                If Val(Units(5)) = Val(SecondLastA(x)) Then FX(20) = 1
+                If Val(Tens(4)) = Val(FirstLastA(x)) Then FX(21) = 1
+                If Val(Tens(4)) = Val(SecondLastA(x)) Then FX(22) = 1
+                If Val(Tens(5)) = Val(FirstLastA(x)) Then FX(23) = 1
+                If Val(Tens(5)) = Val(SecondLastA(x)) Then FX(24) = 1
+                If Math.Abs(Val(Units(4)) + 1) = Val(FirstLastA(x)) Then FX(25) = 1
+                If Math.Abs(Val(Units(4)) + 1) = Val(SecondLastA(x)) Then FX(26) = 1
+                If Math.Abs(Val(Units(5)) + 1) = Val(FirstLastA(x)) Then FX(27) = 1
+                If Math.Abs(Val(Units(5)) + 1) = Val(SecondLastA(x)) Then FX(28) = 1
+                If Math.Abs(Val(Tens(4)) + 1) = Val(FirstLastA(x)) Then FX(29) = 1
+                If Math.Abs(Val(Tens(4)) + 1) = Val(SecondLastA(x)) Then FX(30) = 1
+                If Math.Abs(Val(Tens(5)) + 1) = Val(FirstLastA(x)) Then FX(31) = 1
+                If Math.Abs(Val(Tens(5)) + 1) = Val(SecondLastA(x)) Then FX(32) = 1
 
 
             Next
 
             ' Only a Ball(2) of "07" satisfies this, since first digit t plus 7 must equal 10t
             ' plus the second digit.
-            If Math.Abs(Val(BallR(2))) + 7 = Val(Ball(2)) Then FX(33) = 1
+            If Math.Abs(Val(Tens(2))) + 7 = Val(Ball(2)) Then FX(33) = 1
 
             Dim BH1 As Integer
             Dim BH2 As Integer
             Dim BH3 As Integer
             Dim BH4 As Integer
             Dim BH5 As Integer
-            BH1 = (Val(BallL(1)))
-            BH2 = (Val(BallL(2)))
-            BH3 = (Val(BallL(3)))
-            BH4 = (Val(BallL(4)))
-            BH5 = (Val(BallL(5)))
+            BH1 = (Val(Units(1)))
+            BH2 = (Val(Units(2)))
+            BH3 = (Val(Units(3)))
+            BH4 = (Val(Units(4)))
+            BH5 = (Val(Units(5)))
 
             Dim Pass10 As Double = (Val(BothLastA(2)) + 10)
             If Pass10 = Val(Ball(1)) Or Pass10 = Val(Ball(5)) Then FX(47) = 1
             ' BL1 sums the second digits and BR1 the first digits. For 03 14 22 35 41, BR1 is
             ' 0+1+2+3+4 = 10 and BL1 is 3+4+2+5+1 = 15.
-            Dim BL1 As Integer = (Val(BallL(1)) + Val(BallL(2)) + Val(BallL(3)) + Val(BallL(4)) + Val(BallL(5)))
-            Dim BR1 As Integer = (Val(BallR(1)) + Val(BallR(2)) + Val(BallR(3)) + Val(BallR(4)) + Val(BallR(5)))
-            Dim BR2 As Integer = (Val(BallR(1)) + Val(BallR(2)))
-            Dim BR3 As Integer = (Val(BallR(4)) + Val(BallR(5)))
-            Dim BL2 As Integer = (Val(BallR(1)) + Val(BallR(2)))
-            Dim BL3 As Integer = (Val(BallR(2)) + Val(BallR(3)))
-            Dim BL4 As Integer = (Val(BallR(3)) + Val(BallR(4)))
-            Dim BL5 As Integer = (Val(BallR(4)) + Val(BallR(5)))
+            Dim BL1 As Integer = (Val(Units(1)) + Val(Units(2)) + Val(Units(3)) + Val(Units(4)) + Val(Units(5)))
+            Dim BR1 As Integer = (Val(Tens(1)) + Val(Tens(2)) + Val(Tens(3)) + Val(Tens(4)) + Val(Tens(5)))
+            Dim BR2 As Integer = (Val(Tens(1)) + Val(Tens(2)))
+            Dim BR3 As Integer = (Val(Tens(4)) + Val(Tens(5)))
+            Dim BL2 As Integer = (Val(Tens(1)) + Val(Tens(2)))
+            Dim BL3 As Integer = (Val(Tens(2)) + Val(Tens(3)))
+            Dim BL4 As Integer = (Val(Tens(3)) + Val(Tens(4)))
+            Dim BL5 As Integer = (Val(Tens(4)) + Val(Tens(5)))
             If Val(Ball(3)) = Val(BR1) Then FX(51) = 1
             If Val(Ball(4)) = Val(BR1) Then FX(52) = 1
             If Val(Ball(5)) = Val(BR1) Then FX(53) = 1
@@ -248,8 +248,8 @@ Sub New()
             ' The check is skipped when that sum is 1 or either digit is 0.
             For x = 1 To 5
                 If Val(BR2) <> 1 Then
-                    If Val(BallR(1)) <> 0 Then
-                        If Val(BallR(2)) <> 0 Then
+                    If Val(Tens(1)) <> 0 Then
+                        If Val(Tens(2)) <> 0 Then
                             If Val(Ball(x)) = Val(BR2) Then FX(55) = 1
                         End If
                     End If
@@ -332,7 +332,7 @@ Sub New()
             Next
 
             For x = 4 To 5
-                If CInt(Val(BallL(2)) & Val(BallR(5))) = Val(Ball(x)) Then FX(81) = 1
+                If CInt(Val(Units(2)) & Val(Tens(5))) = Val(Ball(x)) Then FX(81) = 1
             Next
 
             If CInt(Val(SecondLastA(3)) & Val(SecondLastA(2))) = Val(Ball(1)) Then FX(83) = 1
@@ -365,7 +365,7 @@ Sub New()
             If Math.Abs(Val(FirstLastA(5)) + Val(SecondLastA(5))) = Val(Ball(5)) Then FX(99) = 1
 
 
-            Dim BH1001 = Math.Abs(Val(BallR(5)) + Val(BallL(5)))
+            Dim BH1001 = Math.Abs(Val(Tens(5)) + Val(Units(5)))
             If BH1001 = Val(Ball(1)) Or BH1001 = Val(Ball(3)) Or BH1001 = Val(Ball(4)) Or BH1001 = Val(Ball(5)) Then FX(100) = 1
 
 
@@ -381,36 +381,36 @@ Sub New()
             If Pass30 = Val(Ball(4)) Then FX(104) = 1
             If Pass30 = Val(Ball(5)) Then FX(104) = 1
 
-            If CInt(Val(BallL(4)) & Val(BallR(4))) = Val(Ball(2)) Then FX(105) = 1
+            If CInt(Val(Units(4)) & Val(Tens(4))) = Val(Ball(2)) Then FX(105) = 1
 
 
-            If Math.Abs(Val(BallR(2)) - Val(BallL(4))) = Val(Ball(1)) Then FX(107) = 1
+            If Math.Abs(Val(Tens(2)) - Val(Units(4))) = Val(Ball(1)) Then FX(107) = 1
 
 
             ' A zero digit in SecondLastA skips its check, leaving FX(109) to FX(113) at 0 for
             ' that position.
             If Val(SecondLastA(1)) <> 0 Then
-                If Math.Abs(Val(BallL(1)) + Val(SecondLastA(1))) = Val(Ball(1)) Then FX(109) = 1
+                If Math.Abs(Val(Units(1)) + Val(SecondLastA(1))) = Val(Ball(1)) Then FX(109) = 1
             End If
             If Val(SecondLastA(2)) <> 0 Then
-                If Math.Abs(Val(BallL(2)) + Val(SecondLastA(2))) = Val(Ball(2)) Then FX(110) = 1
+                If Math.Abs(Val(Units(2)) + Val(SecondLastA(2))) = Val(Ball(2)) Then FX(110) = 1
             End If
             If Val(SecondLastA(3)) <> 0 Then
-                If Math.Abs(Val(BallL(3)) + Val(SecondLastA(3))) = Val(Ball(3)) Then FX(111) = 1
+                If Math.Abs(Val(Units(3)) + Val(SecondLastA(3))) = Val(Ball(3)) Then FX(111) = 1
             End If
             If Val(SecondLastA(4)) <> 0 Then
-                If Math.Abs(Val(BallL(4)) + Val(SecondLastA(4))) = Val(Ball(4)) Then FX(112) = 1
+                If Math.Abs(Val(Units(4)) + Val(SecondLastA(4))) = Val(Ball(4)) Then FX(112) = 1
             End If
             If Val(SecondLastA(5)) <> 0 Then
-                If Math.Abs(Val(BallL(5)) + Val(SecondLastA(5))) = Val(Ball(5)) Then FX(113) = 1
+                If Math.Abs(Val(Units(5)) + Val(SecondLastA(5))) = Val(Ball(5)) Then FX(113) = 1
             End If
             If Math.Abs(Val(FirstLastA(1)) + Val(SecondLastA(1))) = Val(Ball(2)) Then FX(114) = 1
             If Math.Abs(Val(SecondLastA(1)) - Val(FirstLastA(1))) = Val(Ball(2)) Then FX(115) = 1
             If Math.Abs(Val(BothLastA(4)) - 2) = Val(Ball(2)) Then FX(116) = 1
             If Math.Abs(Val(SecondLastA(2)) - Val(FirstLastA(2))) = Val(Ball(2)) Then FX(117) = 1
 
-            Dim BL11 As Integer = Val(BallL(4))
-            Dim BL22 As Integer = Val(BallL(1))
+            Dim BL11 As Integer = Val(Units(4))
+            Dim BL22 As Integer = Val(Units(1))
             If BL11 = 0 Then BL11 = 1
             If BL22 = 0 Then BL22 = 1
             If BL11 = 0 And BL22 = 0 Then
@@ -424,11 +424,11 @@ Sub New()
                 End If
             End If
 
-            If Val(BallR(1)) = 3 Then
+            If Val(Tens(1)) = 3 Then
                 FX(122) = 1
             End If
 
-            If Math.Abs(Val(SecondLastA(5)) - 2) = 2 Then If Val(BallL(5)) = 2 Then FX(128) = 1
+            If Math.Abs(Val(SecondLastA(5)) - 2) = 2 Then If Val(Units(5)) = 2 Then FX(128) = 1
 
 
             '-------------------- Filters ----------------------------

@@ -138,75 +138,75 @@ Public Class Filter23
                 LineCount += 1
                 FilterLine(LineCount) = sr.ReadLine()
                 ' Parses fixed-width two-digit fields starting at columns 1, 4, 7, 10, 13 and 16.
-                ' For example, "05 12 23 34 45 06" gives strArray7(1) = "05" and strArray7(6) =
+                ' For example, "05 12 23 34 45 06" gives Ball(1) = "05" and Ball(6) =
                 ' "06". The sixth number is only copied to the results and labels; no check below
                 ' scores it.
-                Dim strArray7(7) As String
-                strArray7(6) = Mid$(FilterLine(LineCount), 16, 2)
-                strArray7(5) = Mid$(FilterLine(LineCount), 13, 2)
-                strArray7(4) = Mid$(FilterLine(LineCount), 10, 2)
-                strArray7(3) = Mid$(FilterLine(LineCount), 7, 2)
-                strArray7(2) = Mid$(FilterLine(LineCount), 4, 2)
-                strArray7(1) = Mid$(FilterLine(LineCount), 1, 2)
+                Dim Ball(7) As String
+                Ball(6) = Mid$(FilterLine(LineCount), 16, 2)
+                Ball(5) = Mid$(FilterLine(LineCount), 13, 2)
+                Ball(4) = Mid$(FilterLine(LineCount), 10, 2)
+                Ball(3) = Mid$(FilterLine(LineCount), 7, 2)
+                Ball(2) = Mid$(FilterLine(LineCount), 4, 2)
+                Ball(1) = Mid$(FilterLine(LineCount), 1, 2)
                 ' Holds the tens digits, e.g. "23" gives "2".
-                Dim strArray34(7) As String
-                strArray34(6) = Mid$(strArray7(6), 1, 1)
-                strArray34(5) = Mid$(strArray7(5), 1, 1)
-                strArray34(4) = Mid$(strArray7(4), 1, 1)
-                strArray34(3) = Mid$(strArray7(3), 1, 1)
-                strArray34(2) = Mid$(strArray7(2), 1, 1)
-                strArray34(1) = Mid$(strArray7(1), 1, 1)
+                Dim Tens(7) As String
+                Tens(6) = Mid$(Ball(6), 1, 1)
+                Tens(5) = Mid$(Ball(5), 1, 1)
+                Tens(4) = Mid$(Ball(4), 1, 1)
+                Tens(3) = Mid$(Ball(3), 1, 1)
+                Tens(2) = Mid$(Ball(2), 1, 1)
+                Tens(1) = Mid$(Ball(1), 1, 1)
                 ' Holds the units digits, e.g. "23" gives "3".
-                Dim strArray35(7) As String
-                strArray35(1) = Mid$(strArray7(1), 2, 1)
-                strArray35(2) = Mid$(strArray7(2), 2, 1)
-                strArray35(3) = Mid$(strArray7(3), 2, 1)
-                strArray35(4) = Mid$(strArray7(4), 2, 1)
-                strArray35(5) = Mid$(strArray7(5), 2, 1)
-                strArray35(6) = Mid$(strArray7(6), 2, 1)
+                Dim Units(7) As String
+                Units(1) = Mid$(Ball(1), 2, 1)
+                Units(2) = Mid$(Ball(2), 2, 1)
+                Units(3) = Mid$(Ball(3), 2, 1)
+                Units(4) = Mid$(Ball(4), 2, 1)
+                Units(5) = Mid$(Ball(5), 2, 1)
+                Units(6) = Mid$(Ball(6), 2, 1)
                 'Last line.
                 For x = 1 To 5
                     'Last line.
-                    If CInt(strArray34(x)) > 0 Then
+                    If CInt(Tens(x)) > 0 Then
                         ' Compares the gap between entries i and i+5 of SecondLastA with the tens
                         ' digit. For example, 17 and 12 give a gap of 5, which matches a number in
                         ' the 50s.
-                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(strArray34(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(Tens(x)) Then Save(1) = 1
                         ' Also accepts a tens digit 3 above the gap.
-                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) + 3 = Val(strArray34(x)) Then Save(1) = 1
-                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(strArray34(x)) Then Save(1) = 1
-                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(strArray34(x)) Then Save(1) = 1
-                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(strArray34(x)) Then Save(1) = 1
-                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(strArray34(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) + 3 = Val(Tens(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(Tens(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(Tens(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(Tens(x)) Then Save(1) = 1
+                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(Tens(x)) Then Save(1) = 1
                     End If
                     ' Only runs when the units digit is not 0. It mixes tens-digit tests with
                     ' units-digit-minus-1 tests.
-                    If CInt(strArray35(x)) <> 0 Then
-                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(strArray34(x)) Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(strArray34(x)) Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(strArray35(x)) Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(strArray34(x)) Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(strArray34(x)) Then Save(2) = 1
+                    If CInt(Units(x)) <> 0 Then
+                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(Tens(x)) Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(Tens(x)) Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(Units(x)) Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(Tens(x)) Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(Tens(x)) Then Save(2) = 1
 
-                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(strArray34(x)) Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(strArray35(x)) - 1 Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(strArray35(x)) - 1 Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(strArray35(x)) - 1 Then Save(2) = 1
-                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(strArray35(x)) - 1 Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(1)) - Val(SecondLastA(6))) = Val(Tens(x)) Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(2)) - Val(SecondLastA(7))) = Val(Units(x)) - 1 Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(3)) - Val(SecondLastA(8))) = Val(Units(x)) - 1 Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(4)) - Val(SecondLastA(9))) = Val(Units(x)) - 1 Then Save(2) = 1
+                        If Math.Abs(Val(SecondLastA(5)) - Val(SecondLastA(10))) = Val(Units(x)) - 1 Then Save(2) = 1
                     End If
                     ' Same gap test on FirstLastA, with no digit gate, so a tens digit of 0 can
                     ' match a gap of 0.
-                    If Math.Abs(Val(FirstLastA(1)) - Val(FirstLastA(6))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(2)) - Val(FirstLastA(7))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(3)) - Val(FirstLastA(8))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(4)) - Val(FirstLastA(9))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(5)) - Val(FirstLastA(10))) = Val(strArray34(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(1)) - Val(FirstLastA(6))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(2)) - Val(FirstLastA(7))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(3)) - Val(FirstLastA(8))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(4)) - Val(FirstLastA(9))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(5)) - Val(FirstLastA(10))) = Val(Tens(x)) Then Save(3) = 1
 
-                    If Math.Abs(Val(FirstLastA(1)) - Val(FirstLastA(6))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(2)) - Val(FirstLastA(7))) = Val(strArray34(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(3)) - Val(FirstLastA(8))) = Val(strArray35(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(4)) - Val(FirstLastA(9))) = Val(strArray35(x)) Then Save(3) = 1
-                    If Math.Abs(Val(FirstLastA(5)) - Val(FirstLastA(10))) = Val(strArray35(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(1)) - Val(FirstLastA(6))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(2)) - Val(FirstLastA(7))) = Val(Tens(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(3)) - Val(FirstLastA(8))) = Val(Units(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(4)) - Val(FirstLastA(9))) = Val(Units(x)) Then Save(3) = 1
+                    If Math.Abs(Val(FirstLastA(5)) - Val(FirstLastA(10))) = Val(Units(x)) Then Save(3) = 1
                 Next
                 '-----------------------------------------------------------------
                 'Last line.
@@ -224,7 +224,7 @@ Public Class Filter23
                     For x_Total = 1 To 10
                         ' Accepts a candidate within 3 of the joined value. For example, 25
                         ' matches anything from 22 to 28. Any single hit sets the flag.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(4) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(4) = 1
                     Next
                 Next
                 '-----------------------------------------------------------------
@@ -247,7 +247,7 @@ Public Class Filter23
                 For x = 1 To 5
                     For x_Total = 1 To 10
                         ' Same window as above, plus a value exactly 10 above.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 10 Then Save(5) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 10 Then Save(5) = 1
                     Next
                 Next
                 'First line.
@@ -271,7 +271,7 @@ Public Class Filter23
                 For x = 1 To 5
                     For x_Total = 1 To 10
                         ' The window here also accepts +6.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 6 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(6) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 6 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(6) = 1
                     Next
                 Next
                 'End of Sp13.
@@ -297,7 +297,7 @@ Public Class Filter23
                 'End of Sp18.
                 For x = 1 To 5
                     For x_Total = 1 To 10
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(7) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(7) = 1
                     Next
                 Next
                 'End of Sp18.
@@ -325,7 +325,7 @@ Public Class Filter23
                 For x = 1 To 5
                     For x_Total = 1 To 10
                         ' The window here also accepts +8.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 8 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(8) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 8 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(8) = 1
                     Next
                 Next
                 'End of Sp23.
@@ -352,7 +352,7 @@ Public Class Filter23
                 'End of Sp28.
                 For x = 1 To 5
                     For x_Total = 1 To 10
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(9) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(9) = 1
                     Next
                 Next
                 'End of Sp28.
@@ -380,7 +380,7 @@ Public Class Filter23
                 For x = 1 To 5
                     For x_Total = 1 To 10
                         ' The window here also accepts +4.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 4 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(10) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 4 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(10) = 1
                     Next
                 Next
                 'End of Sp33.
@@ -407,7 +407,7 @@ Public Class Filter23
                 For x = 1 To 5
                     For x_Total = 1 To 10
                         ' The window here also accepts +10.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 10 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(11) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 10 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(11) = 1
                     Next
                 Next
                 'End of Sp38.
@@ -428,7 +428,7 @@ Public Class Filter23
                 Sp1(10) = Val(FirstLastA(15)) & Val(SecondLastA(5))
                 For x = 1 To 5
                     For x_Total = 1 To 10
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(12) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(12) = 1
                     Next
                 Next
                 '----------------------------------------------------------------------------------
@@ -448,7 +448,7 @@ Public Class Filter23
                 Sp1(10) = Val(SecondLastA(20)) & Val(FirstLastA(5))
                 For x = 1 To 5
                     For x_Total = 1 To 10
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(13) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(13) = 1
                     Next
                 Next
                 '----------------------------------------------------------------------------------
@@ -476,7 +476,7 @@ Public Class Filter23
                         ' This window differs from the others. It accepts 0, +1, +3, +10, -1 and
                         ' -2 around the joined value, and also a candidate 5 below it. It does not
                         ' accept +2 or -3.
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) + 5 = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 10 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 Then Save(14) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) + 5 = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 10 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 Then Save(14) = 1
                     Next
                 Next
                 'End of Sp43.
@@ -485,31 +485,31 @@ Public Class Filter23
                     Sp1(x_Total) = 0
                 Next
                 'Check new line combos.
-                Sp1(1) = Val(strArray34(1)) & Val(FirstLastA(1))
-                Sp1(2) = Val(FirstLastA(1)) & Val(strArray34(1))
-                Sp1(3) = Val(strArray34(2)) & Val(FirstLastA(2))
-                Sp1(4) = Val(FirstLastA(2)) & Val(strArray34(2))
-                Sp1(5) = Val(strArray34(3)) & Val(FirstLastA(3))
-                Sp1(6) = Val(FirstLastA(3)) & Val(strArray34(3))
-                Sp1(7) = Val(strArray34(4)) & Val(FirstLastA(4))
-                Sp1(8) = Val(FirstLastA(4)) & Val(strArray34(4))
-                Sp1(9) = Val(strArray34(5)) & Val(FirstLastA(5))
-                Sp1(10) = Val(FirstLastA(5)) & Val(strArray34(5))
+                Sp1(1) = Val(Tens(1)) & Val(FirstLastA(1))
+                Sp1(2) = Val(FirstLastA(1)) & Val(Tens(1))
+                Sp1(3) = Val(Tens(2)) & Val(FirstLastA(2))
+                Sp1(4) = Val(FirstLastA(2)) & Val(Tens(2))
+                Sp1(5) = Val(Tens(3)) & Val(FirstLastA(3))
+                Sp1(6) = Val(FirstLastA(3)) & Val(Tens(3))
+                Sp1(7) = Val(Tens(4)) & Val(FirstLastA(4))
+                Sp1(8) = Val(FirstLastA(4)) & Val(Tens(4))
+                Sp1(9) = Val(Tens(5)) & Val(FirstLastA(5))
+                Sp1(10) = Val(FirstLastA(5)) & Val(Tens(5))
 
-                Sp1(11) = Val(strArray35(1)) & Val(SecondLastA(1))
-                Sp1(12) = Val(SecondLastA(1)) & Val(strArray35(1))
-                Sp1(13) = Val(strArray35(2)) & Val(SecondLastA(2))
-                Sp1(14) = Val(SecondLastA(2)) & Val(strArray35(2))
-                Sp1(15) = Val(strArray35(3)) & Val(SecondLastA(3))
-                Sp1(16) = Val(SecondLastA(3)) & Val(strArray35(3))
-                Sp1(17) = Val(strArray35(4)) & Val(SecondLastA(4))
-                Sp1(18) = Val(SecondLastA(4)) & Val(strArray35(4))
-                Sp1(19) = Val(strArray35(5)) & Val(SecondLastA(5))
-                Sp1(20) = Val(SecondLastA(5)) & Val(strArray35(5))
+                Sp1(11) = Val(Units(1)) & Val(SecondLastA(1))
+                Sp1(12) = Val(SecondLastA(1)) & Val(Units(1))
+                Sp1(13) = Val(Units(2)) & Val(SecondLastA(2))
+                Sp1(14) = Val(SecondLastA(2)) & Val(Units(2))
+                Sp1(15) = Val(Units(3)) & Val(SecondLastA(3))
+                Sp1(16) = Val(SecondLastA(3)) & Val(Units(3))
+                Sp1(17) = Val(Units(4)) & Val(SecondLastA(4))
+                Sp1(18) = Val(SecondLastA(4)) & Val(Units(4))
+                Sp1(19) = Val(Units(5)) & Val(SecondLastA(5))
+                Sp1(20) = Val(SecondLastA(5)) & Val(Units(5))
                 For x = 1 To 5
                     ' Scans 20 joined values, so the clearing below covers 20 slots.
                     For x_Total = 1 To 20
-                        If Val(strArray7(x)) = Val(Sp1(x_Total)) OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(strArray7(x)) = Val(Sp1(x_Total)) - 3 Then Save(15) = 1
+                        If Val(Ball(x)) = Val(Sp1(x_Total)) OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) + 3 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 1 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 2 OrElse Val(Ball(x)) = Val(Sp1(x_Total)) - 3 Then Save(15) = 1
                     Next
                 Next
                 'Check last numbers.
@@ -524,21 +524,21 @@ Public Class Filter23
                 Sp1(1) = Val(FirstLastA(4)) + Val(FirstLastA(9))
                 Sp1(2) = Val(FirstLastA(4)) + Val(FirstLastA(14))
                 'End of Sp53.
-                If Val(strArray7(3)) = Val(Sp1(1)) OrElse Val(strArray7(4)) = Val(Sp1(1)) OrElse Val(strArray7(5)) = Val(Sp1(1)) OrElse Val(strArray7(3)) = Val(Sp1(2)) OrElse Val(strArray7(4)) = Val(Sp1(2)) OrElse Val(strArray7(5)) = Val(Sp1(2)) Then Save(17) = 1
+                If Val(Ball(3)) = Val(Sp1(1)) OrElse Val(Ball(4)) = Val(Sp1(1)) OrElse Val(Ball(5)) = Val(Sp1(1)) OrElse Val(Ball(3)) = Val(Sp1(2)) OrElse Val(Ball(4)) = Val(Sp1(2)) OrElse Val(Ball(5)) = Val(Sp1(2)) Then Save(17) = 1
                 For x_Total = 1 To 2
                     Sp1(x_Total) = 0
                 Next
                 Sp1(1) = Val(FirstLastA(5)) + Val(FirstLastA(10))
                 Sp1(2) = Val(FirstLastA(5)) + Val(FirstLastA(15))
                 'End of Sp54.
-                If Val(strArray7(3)) = Val(Sp1(1)) OrElse Val(strArray7(3)) = Val(Sp1(2)) OrElse Val(strArray7(4)) = Val(Sp1(1)) OrElse Val(strArray7(4)) = Val(Sp1(2)) OrElse Val(strArray7(5)) = Val(Sp1(1)) OrElse Val(strArray7(5)) = Val(Sp1(2)) Then Save(18) = 1
+                If Val(Ball(3)) = Val(Sp1(1)) OrElse Val(Ball(3)) = Val(Sp1(2)) OrElse Val(Ball(4)) = Val(Sp1(1)) OrElse Val(Ball(4)) = Val(Sp1(2)) OrElse Val(Ball(5)) = Val(Sp1(1)) OrElse Val(Ball(5)) = Val(Sp1(2)) Then Save(18) = 1
                 For x_Total = 1 To 2
                     Sp1(x_Total) = 0
                 Next
                 ' A single sum compared against all five positions.
                 Sp1(1) = Val(FirstLastA(1)) + Val(FirstLastA(6))
                 For x = 1 To 5
-                    If Val(strArray7(x)) = Val(Sp1(1)) Then Save(19) = 1
+                    If Val(Ball(x)) = Val(Sp1(1)) Then Save(19) = 1
                 Next
                 'End of Sp55.
                 Sp1(1) = 0
@@ -550,7 +550,7 @@ Public Class Filter23
                 Sp1(4) = Val(FirstLastA(4)) + Val(SecondLastA(4))
                 Sp1(5) = Val(FirstLastA(5)) + Val(SecondLastA(5))
                 For x_Total = 1 To 5
-                    If Val(strArray7(3)) = Val(Sp1(x_Total)) OrElse Val(strArray7(4)) = Val(Sp1(x_Total)) OrElse Val(strArray7(5)) = Val(Sp1(x_Total)) Then Save(20) = 1
+                    If Val(Ball(3)) = Val(Sp1(x_Total)) OrElse Val(Ball(4)) = Val(Sp1(x_Total)) OrElse Val(Ball(5)) = Val(Sp1(x_Total)) Then Save(20) = 1
                 Next
                 'End of Sp56.
                 For x_Total = 1 To 5
@@ -561,7 +561,7 @@ Public Class Filter23
                 ' Positions 1 to 4 are compared with the value itself, and position 5 with the
                 ' value minus 10. A negative result matches nothing.
                 Sp1(2) = CInt(Val(BothLastA(5))) - 10
-                If Val(strArray7(1)) = Val(Sp1(1)) OrElse Val(strArray7(2)) = Val(Sp1(1)) OrElse Val(strArray7(3)) = Val(Sp1(1)) OrElse Val(strArray7(4)) = Val(Sp1(1)) OrElse Val(strArray7(5)) = Val(Sp1(2)) Then Save(21) = 1
+                If Val(Ball(1)) = Val(Sp1(1)) OrElse Val(Ball(2)) = Val(Sp1(1)) OrElse Val(Ball(3)) = Val(Sp1(1)) OrElse Val(Ball(4)) = Val(Sp1(1)) OrElse Val(Ball(5)) = Val(Sp1(2)) Then Save(21) = 1
                 '-------------------------------------------------------------------
                 'End all types Sp57.
                 'Additional line checks.
@@ -574,16 +574,16 @@ Public Class Filter23
                 Sp1(3) = CInt(Val(BothLastA(4))) + 10
                 Sp1(4) = CInt(Val(BothLastA(5))) + 10
                 ' Positions 1 to 3 are compared with the third and fourth values plus 10.
-                If Val(strArray7(1)) = Val(Sp1(2)) OrElse Val(strArray7(2)) = Val(Sp1(2)) OrElse Val(strArray7(3)) = Val(Sp1(2)) OrElse Val(strArray7(1)) = Val(Sp1(3)) OrElse Val(strArray7(2)) = Val(Sp1(3)) OrElse Val(strArray7(3)) = Val(Sp1(3)) Then Save(22) = 1 'Different line.
+                If Val(Ball(1)) = Val(Sp1(2)) OrElse Val(Ball(2)) = Val(Sp1(2)) OrElse Val(Ball(3)) = Val(Sp1(2)) OrElse Val(Ball(1)) = Val(Sp1(3)) OrElse Val(Ball(2)) = Val(Sp1(3)) OrElse Val(Ball(3)) = Val(Sp1(3)) Then Save(22) = 1 'Different line.
 
                 'Lines minus the 10.
-                If Val(strArray7(1)) = Val(Sp1(1)) Then Save(22) = 1
-                If Val(strArray7(3)) = Val(Sp1(1)) Then Save(22) = 1
-                If Val(strArray7(4)) = Val(Sp1(1)) Then Save(22) = 1
-                If Val(strArray7(5)) = Val(Sp1(1)) Then Save(22) = 1
+                If Val(Ball(1)) = Val(Sp1(1)) Then Save(22) = 1
+                If Val(Ball(3)) = Val(Sp1(1)) Then Save(22) = 1
+                If Val(Ball(4)) = Val(Sp1(1)) Then Save(22) = 1
+                If Val(Ball(5)) = Val(Sp1(1)) Then Save(22) = 1
                 ' The fifth value plus 10 is tested against all five positions.
                 For x = 1 To 5
-                    If Val(strArray7(x)) = Val(Sp1(4)) Then Save(22) = 1
+                    If Val(Ball(x)) = Val(Sp1(4)) Then Save(22) = 1
                 Next
                 'Check less 5.
                 For x_Total = 1 To 5
@@ -594,8 +594,8 @@ Public Class Filter23
                 Sp1(2) = CInt(Val(BothLastA(5))) - 5
                 If Val(Sp1(1)) < 1 Then Sp1(1) += 10
                 If Val(Sp1(2)) < 1 Then Sp1(2) += 10
-                If Val(strArray7(1)) = Val(Sp1(1)) OrElse Val(strArray7(3)) = Val(Sp1(1)) OrElse
-                   Val(strArray7(1)) = Val(Sp1(2)) OrElse Val(strArray7(2)) = Val(Sp1(2)) OrElse Val(strArray7(3)) = Val(Sp1(2)) Then Save(23) = 1 'Last line less 15.
+                If Val(Ball(1)) = Val(Sp1(1)) OrElse Val(Ball(3)) = Val(Sp1(1)) OrElse
+                   Val(Ball(1)) = Val(Sp1(2)) OrElse Val(Ball(2)) = Val(Sp1(2)) OrElse Val(Ball(3)) = Val(Sp1(2)) Then Save(23) = 1 'Last line less 15.
                 'End of last line Sp58.
 
                 'Check more lines.
@@ -606,7 +606,7 @@ Public Class Filter23
                 ' positions 1 to 3.
                 Sp1(1) = CInt(Val(BothLastA(2))) + 5
                 Sp1(2) = CInt(Val(BothLastA(5))) + 5
-                If Val(strArray7(1)) = Val(Sp1(2)) OrElse Val(strArray7(2)) = Val(Sp1(2)) OrElse Val(strArray7(3)) = Val(Sp1(2)) Then Save(24) = 1
+                If Val(Ball(1)) = Val(Sp1(2)) OrElse Val(Ball(2)) = Val(Sp1(2)) OrElse Val(Ball(3)) = Val(Sp1(2)) Then Save(24) = 1
                 '----------------------------------------------------------------
                 'Reset.
                 For x_Total = 1 To 25
@@ -675,7 +675,7 @@ Public Class Filter23
                     Dim RESULTS_TM As StreamWriter
                     RESULTS_TM = New StreamWriter(TMfile23, True)
                     ' Writes the score followed by the first five numbers of the candidate.
-                    RESULTS_TM.Write(Skip_Total & "   " & strArray7(1) & " " & strArray7(2) & " " & strArray7(3) & " " & strArray7(4) & " " & strArray7(5) & vbCrLf)
+                    RESULTS_TM.Write(Skip_Total & "   " & Ball(1) & " " & Ball(2) & " " & Ball(3) & " " & Ball(4) & " " & Ball(5) & vbCrLf)
                     RESULTS_TM.Close()
                     My.Application.DoEvents()
                 End If
@@ -696,7 +696,7 @@ Public Class Filter23
                     ' Results are stored from index 1 in the same "nn nn nn nn nn nn" layout that
                     ' is parsed above, so the next stage can read the saved file with the same
                     ' column offsets.
-                    ResultsSave += 1 : Results(ResultsSave) = $"{strArray7(1)} {strArray7(2)} {strArray7(3)} {strArray7(4)} {strArray7(5)} {strArray7(6)}"
+                    ResultsSave += 1 : Results(ResultsSave) = $"{Ball(1)} {Ball(2)} {Ball(3)} {Ball(4)} {Ball(5)} {Ball(6)}"
                     frmSYDEDEX.Ft += 1 : frmSYDEDEX.lblFT.Text = frmSYDEDEX.Ft
                 Else
                     Fnm += 1 : frmSYDEDEX.lblMatch.Text = "No Match" : frmSYDEDEX.lblFNM.Text = Fnm
@@ -716,7 +716,7 @@ Public Class Filter23
                 ' Refreshes the display only every 30 lines, to limit the cost of DoEvents.
                 If SavePlace >= 30 Then
                     My.Application.DoEvents()
-                    frmSYDEDEX.lblB1.Text = strArray7(1) : frmSYDEDEX.lblB2.Text = strArray7(2) : frmSYDEDEX.lblB3.Text = strArray7(3) : frmSYDEDEX.lblB4.Text = strArray7(4) : frmSYDEDEX.lblB5.Text = strArray7(5) : frmSYDEDEX.lblB6.Text = strArray7(6)
+                    frmSYDEDEX.lblB1.Text = Ball(1) : frmSYDEDEX.lblB2.Text = Ball(2) : frmSYDEDEX.lblB3.Text = Ball(3) : frmSYDEDEX.lblB4.Text = Ball(4) : frmSYDEDEX.lblB5.Text = Ball(5) : frmSYDEDEX.lblB6.Text = Ball(6)
                     SavePlace = Nothing
                     frmSYDEDEX.lblRemaining_Time.Text = "Remaining Time: " & SecsHhmmss(Remain_Time)
                 End If
