@@ -22,8 +22,7 @@ Public Class Filter05
             frmSYDEDEX.lblDT.Text = FileLength
         End If
         If FilterNumber > 1 Then
-            ' For example, FilterNumber 3 reads
-            ' lotto_filter2.txt, which is the previous filter's output.
+            ' For example, FilterNumber 3 reads lotto_filter2.txt, the previous filter's output.
             FilterFile = $"lotto_filter{FilterNumber - 1}.txt"
             ' lblDT was lowered once for every line the previous filter rejected, so it holds that
             ' filter's kept count. For example, 1000 lines read with 200 rejected leaves 800.
